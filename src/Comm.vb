@@ -18,7 +18,9 @@ Module Comm
     ''' <summary>
     ''' Blocks the calling thread for the given number of milliseconds.
     ''' </summary>
-    Public Declare Sub Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Int32)
+    Public Sub Sleep(ByVal dwMilliseconds As Int32)
+        Thread.Sleep(dwMilliseconds)
+    End Sub
 
     Private StatusBarUpdates As Boolean
     Public Echo As String

@@ -19,4 +19,18 @@ Module EE_SOLVEVIA
 	Public Const EE_ChannelFreq As Integer = 389
 	Public Const EE_TCVXO_NegPull As Integer = 469
 	Public Const EE_TCVXO_PosPull As Integer = 471
+	
+	''' <summary>
+	''' The EE addresses of the pulling values, by the names of the debug window's boxes.
+	''' </summary>
+	Public Enum ControlValues
+		TX_R_NegPullFreq = EE_TX_R_NegPullFreq
+		TX_N_NegPullFreq = EE_TX_N_NegPullFreq
+		TX_R_CntrPullFreq = EE_TX_R_CntrPullFreq
+		TX_N_CntrPullFreq = EE_TX_N_CntrPullFreq
+		TX_R_PosPullFreq = EE_TX_R_PosPullFreq
+		TX_N_PosPullFreq = EE_TX_N_PosPullFreq
+		TCVXO_NegPull = EE_TCVXO_NegPull
+		TCVXO_PosPull = EE_TCVXO_PosPull
+	End Enum
 End Module

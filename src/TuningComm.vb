@@ -216,16 +216,6 @@ Module TuningComm
         GetAlignmentFreq = Mid(Echo, 3, 4)
     End Function
     ''' <summary>
-    ''' Pads to two digits, for example &amp;HA gives "0A".
-    ''' </summary>
-    Public Function formattedHex(ByRef dataIn As Byte) As String
-        Dim tmpstr As String
-        tmpstr = Hex(dataIn)
-        If Len(tmpstr) = 1 Then tmpstr = "0" + tmpstr
-        formattedHex = tmpstr
-    End Function
-
-    ''' <summary>
     ''' Pads but never truncates: 255 with length 4 gives "00FF", &amp;H12345 with length 2 gives
     ''' "12345".
     ''' </summary>

@@ -193,7 +193,7 @@ Public Class diaDebug
             Case ControlChars.Back
                 Exit Select
 
-            Case ControlChars.Escape
+            Case Chr(27)
                 sender.text = OldValue
                 sender.SelectionAlignment = HorizontalAlignment.Center
                 Exit Select

@@ -5,6 +5,63 @@ Partial Public Class frmAlign
 
 #Region "Scanner Tuning Procedures"
 
+    Private Sub TuneFreq()
+
+        Dim myCommand As String
+        Dim CommandLength As Short
+        Dim CommandTest As String
+
+        _OptSelect_1.Enabled = False
+        _OptSelect_2.Enabled = False
+        _OptSelect_3.Enabled = False
+
+        If _OptSelect_1.Checked = True Then
+            _OptSelect_1.Enabled = True
+            NowTuning = 1
+            OldValue = Val(_txtSelect_1.Text)
+        ElseIf _OptSelect_2.Checked = True Then
+            _OptSelect_2.Enabled = True
+            NowTuning = 2
+            OldValue = Val(_txtSelect_2.Text)
+        ElseIf _OptSelect_3.Checked = True Then
+            _OptSelect_3.Enabled = True
+            NowTuning = 3
+            OldValue = Val(_txtSelect_3.Text)
+        End If
+
+        ' The code names no frequency command: *7714 and *14 are the channel select and test
+        ' numbers that the other frames leave free.
+        myCommand = "*7714" & vbCr
+        CommandLength = 4
+        SendCommandToRadio2(myCommand, CommandLength, Echo)
+
+        ActivateRadioTx()
+
+        CommandTest = "*14"
+        CommandLength = 6
+        SendCommandToRadio(CommandTest, CommandLength, Echo)
+
+        _cmdSave_1.Enabled = True
+        _cmdCancel_1.Enabled = True
+        _cmdTune_1.Enabled = False
+        If _hsbAdjust_1.Minimum <= OldValue And _hsbAdjust_1.Maximum >= OldValue Then
+            _hsbAdjust_1.Value = OldValue
+        Else
+            _hsbAdjust_1.Value = (_hsbAdjust_1.Maximum - _hsbAdjust_1.Minimum) / 2 + _hsbAdjust_1.Minimum
+            If _OptSelect_1.Checked = True Then
+                _txtSelect_1.Text = Str((_hsbAdjust_1.Value))
+            ElseIf _OptSelect_2.Checked = True Then
+                _txtSelect_2.Text = Str((_hsbAdjust_1.Value))
+            ElseIf _OptSelect_3.Checked = True Then
+                _txtSelect_3.Text = Str((_hsbAdjust_1.Value))
+            End If
+        End If
+        myCommand = FormattedHex(_hsbAdjust_1.Value)
+        SendDatatoRadio(myCommand)
+        _hsbAdjust_1.Enabled = True
+
+    End Sub
+
     Private Sub TuneMod()
 
         Dim myCommand As String

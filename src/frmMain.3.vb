@@ -37,6 +37,8 @@ Partial Public Class frmMain
         JMX141QcTblLoad()
         frmConvChnl.DQCTableInit()
         RadioData.UserPrefs.ChnlLim = 4
+        ' Mono maps a form only after its Load, so it is hidden and shown again to appear now.
+        Me.Visible = False
         Me.Visible = True
 
         'Set the title for the main program
@@ -266,7 +268,12 @@ Partial Public Class frmMain
         Array.Clear(AvComPorts, 0, 256)
         cbComPorts.Items.Clear()
         AvComPortsStr = ""
-        ComPorts = IO.Ports.SerialPort.GetPortNames
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Mono opens "COMn" in the working folder, so its COMn entries are the ports here.
+            ComPorts = Array.FindAll(Array.ConvertAll(Directory.GetFileSystemEntries(".", "COM*"), AddressOf Path.GetFileName), Function(n) IsNumeric(VB.Mid(n, 4)))
+        Else
+            ComPorts = IO.Ports.SerialPort.GetPortNames
+        End If
         For Each PortName In ComPorts
             ' "COM" is stripped and the number serves as both index and value. For example,
             ' "COM12" stores "12" at index 12.

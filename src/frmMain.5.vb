@@ -1,12 +1,6 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' ANSI entry point, so the string arguments are passed as ANSI text.
-    ''' </summary>
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As Integer, ByVal lpszOp As String, ByVal lpszFile As String, ByVal lpszParams As String, ByVal lpszDir As String, ByVal FsShowCmd As Integer) As Integer
-    Private Declare Function GetDesktopWindow Lib "user32" () As Integer
-
     Private Sub CopyCh2Ch()
         Dim Ctr As Short
         '----------------------------------------------------------
@@ -314,13 +308,13 @@ Partial Public Class frmMain
         ' Only results of 32 or less are errors; nothing is shown on success.
         If retVal <= 32 Then
             Select Case retVal
-                Case ERROR_FILE_NOT_FOUND
+                Case SE_ERR_FNF
                     Msg = "File not found"
-                Case ERROR_PATH_NOT_FOUND
+                Case SE_ERR_PNF
                     Msg = "Path not found"
-                Case ERROR_ACCESS_DENIED
+                Case SE_ERR_ACCESSDENIED
                     Msg = "Access denied"
-                Case ERROR_NOT_ENOUGH_MEMORY
+                Case SE_ERR_OOM
                     Msg = "Out of memory"
                 Case 32
                     Msg = "DLL not found"
