@@ -1,0 +1,115 @@
+Imports System.IO
+Imports System.Threading
+Imports BELDATIX
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as a user does, on a UI thread of its own and in a fresh working folder, and
+''' acts on its windows there. The program's modules reach the main window through the default
+''' instance of that thread, so every call into the program is made on it.
+''' </summary>
+Friend Class Session
+    Public ReadOnly Folder As String
+    Public Main As frmMain
+    Public Radio As RadioStub.Radio
+
+    Public Sub New()
+        Folder = Path.Combine(Path.GetTempPath(), "beldatix-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(Folder)
+        Environment.CurrentDirectory = Folder
+        ' rcps.ini lives under the user's application data: each session gets its own.
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
+    End Sub
+
+    ''' <summary>
+    ''' Puts the stand-in radio on COM1 of the working folder, its image from a shipped default file.
+    ''' </summary>
+    Public Function Plug(ByVal typeCode As Byte, ByVal modelCode As Byte, ByVal firmware As String, ByVal rdf As String) As RadioStub.Radio
+        Radio = New RadioStub.Radio(typeCode, modelCode, firmware)
+        If rdf <> "" Then Radio.LoadRdf(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, rdf))
+        Radio.Start(Folder, 1)
+        Return Radio
+    End Function
+
+    Public Sub Start()
+        Dim ui As New Thread(Sub()
+                                 Main = BELDATIX.My.MyProject.Forms.frmMain
+                                 Application.Run(Main)
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        WaitFor(Function() Main IsNot Nothing AndAlso Main.IsHandleCreated)
+    End Sub
+
+    ''' <summary>
+    ''' Runs f on the UI thread and returns what it gives.
+    ''' </summary>
+    Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        Return DirectCast(Main.Invoke(f), T)
+    End Function
+
+    Public Sub Ui(ByVal a As Action)
+        Main.Invoke(a)
+    End Sub
+
+    ''' <summary>
+    ''' Starts a user action that may open a modal window and does not wait for it to end.
+    ''' </summary>
+    Public Sub Click(ByVal a As Action)
+        Main.BeginInvoke(a)
+    End Sub
+
+    ''' <summary>
+    ''' Waits for a modal window of the UI thread whose caption is title, and clicks its button.
+    ''' </summary>
+    Public Sub Answer(ByVal title As String, ByVal button As String, Optional ByVal timeout As Integer = 120000)
+        WaitFor(Function() Ui(Function() PressOn(title, button)), timeout)
+    End Sub
+
+    Private Function PressOn(ByVal title As String, ByVal button As String) As Boolean
+        For Each f As Form In Application.OpenForms
+            If f IsNot Main AndAlso Not f.InvokeRequired AndAlso f.Visible AndAlso f.Text = title Then
+                Dim b As Button = FindButton(f, button)
+                If b IsNot Nothing Then
+                    b.PerformClick()
+                    Return True
+                End If
+            End If
+        Next
+        Return False
+    End Function
+
+    Public Shared Function FindButton(ByVal c As Control, ByVal text As String) As Button
+        For Each child As Control In c.Controls
+            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = text Then Return DirectCast(child, Button)
+            Dim inner As Button = FindButton(child, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal timeout As Integer = 120000)
+        Dim limit As Date = Now.AddMilliseconds(timeout)
+        Do Until cond()
+            If Now > limit Then Throw New TimeoutException("condition not met in " & timeout & " ms")
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Frees the port and the radio, and parks the UI thread for good: closing the main window
+    ''' would end the process, and a window still waiting for a model would keep a core busy.
+    ''' </summary>
+    Public Sub Finish()
+        If Main IsNot Nothing Then
+            Ui(Sub()
+                   Main.Timer1.Stop()
+                   Main.SerialPort1.Close()
+               End Sub)
+            Click(Sub() Thread.Sleep(Timeout.Infinite))
+        End If
+        If Radio IsNot Nothing Then Radio.Stop()
+    End Sub
+End Class
