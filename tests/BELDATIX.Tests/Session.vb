@@ -70,7 +70,7 @@ Friend Class Session
 
     Private Function PressOn(ByVal title As String, ByVal button As String) As Boolean
         For Each f As Form In Application.OpenForms
-            If f IsNot Main AndAlso Not f.InvokeRequired AndAlso f.Visible AndAlso f.Text = title Then
+            If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
                 Dim b As Button = FindButton(f, button)
                 If b IsNot Nothing Then
                     b.PerformClick()
@@ -80,6 +80,21 @@ Friend Class Session
         Next
         Return False
     End Function
+
+    ''' <summary>
+    ''' Types a file name into the file dialog whose caption is title and presses its button.
+    ''' </summary>
+    Public Sub PickFile(ByVal title As String, ByVal file As String, ByVal button As String)
+        WaitFor(Function() Ui(Function()
+                                  For Each f As Form In Application.OpenForms
+                                      If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
+                                          f.Controls.OfType(Of ComboBox)().First().Text = file
+                                          Return PressOn(title, button)
+                                      End If
+                                  Next
+                                  Return False
+                              End Function))
+    End Sub
 
     Public Shared Function FindButton(ByVal c As Control, ByVal text As String) As Button
         For Each child As Control In c.Controls
