@@ -11,6 +11,9 @@ Public Class Radio
 
     Public Memory(511) As Byte      ' the radio's EEPROM image: *08 returns it, *02 writes change it
     Public Flash(65535) As Byte     ' the firmware flash: 0x89 frames write it, J/0x1A read it
+    Public Heard As New List(Of Byte)   ' every byte received, in order
+    Public Off As Boolean           ' switched off: hears nothing, answers nothing
+    Public Locked As Boolean        ' write-protected memory: *02 writes do not stick
 
     Private ReadOnly typeCode As Byte, modelCode As Byte, firmware As String
 
@@ -78,6 +81,8 @@ Public Class Radio
     ''' <summary>One byte in: returns what the radio writes back (two echoes, then any reply).</summary>
     Public Function Feed(ByVal b As Byte) As Byte()
         SyncLock Me
+            If Off Then Return New Byte() {}
+            Heard.Add(b)
             Dim reply() As Byte = Handle(b)
             Dim out(reply.Length + 1) As Byte
             out(0) = b : out(1) = b
@@ -119,7 +124,7 @@ Public Class Radio
                 ElseIf nibble < 0 Then
                     nibble = v
                 Else
-                    Memory(addr) = CByte(nibble * 16 + v)
+                    If Not Locked Then Memory(addr) = CByte(nibble * 16 + v)
                     addr = (addr + 1) Mod 512 : nibble = -1
                 End If
             Case St.FwIdle

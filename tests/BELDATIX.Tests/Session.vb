@@ -14,8 +14,11 @@ Friend Class Session
     Public Main As frmMain
     Public Radio As RadioStub.Radio
 
-    Public Sub New()
-        Folder = Path.Combine(Path.GetTempPath(), "beldatix-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+    ''' <summary>
+    ''' A new start in the folder of an earlier session keeps that session's rcps.ini.
+    ''' </summary>
+    Public Sub New(Optional ByVal earlier As Session = Nothing)
+        Folder = If(earlier Is Nothing, Path.Combine(Path.GetTempPath(), "beldatix-" & Guid.NewGuid().ToString("N").Substring(0, 8)), earlier.Folder)
         Directory.CreateDirectory(Folder)
         Environment.CurrentDirectory = Folder
         ' rcps.ini lives under the user's application data: each session gets its own.
@@ -27,7 +30,7 @@ Friend Class Session
     ''' </summary>
     Public Function Plug(ByVal typeCode As Byte, ByVal modelCode As Byte, ByVal firmware As String, ByVal rdf As String) As RadioStub.Radio
         Radio = New RadioStub.Radio(typeCode, modelCode, firmware)
-        If rdf <> "" Then Radio.LoadRdf(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, rdf))
+        If rdf <> "" Then Radio.LoadRdf(Path.Combine(Path.GetDirectoryName(GetType(Session).Assembly.Location), rdf))
         Radio.Start(Folder, 1)
         Return Radio
     End Function
@@ -104,6 +107,24 @@ Friend Class Session
         Next
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' Raises the key events a key stroke raises on c (the X server of the tests has no window
+    ''' manager to give the window the keyboard): KeyDown with the modifiers, or KeyPress per character.
+    ''' </summary>
+    Public Sub Press(ByVal c As Control, ByVal keyData As Keys)
+        Ui(Sub() Raise(c, "OnKeyDown", New KeyEventArgs(keyData)))
+    End Sub
+
+    Public Sub Type(ByVal c As Control, ByVal text As String)
+        For Each ch As Char In text
+            Ui(Sub() Raise(c, "OnKeyPress", New KeyPressEventArgs(ch)))
+        Next
+    End Sub
+
+    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
 
     Public Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal timeout As Integer = 120000)
         Dim limit As Date = Now.AddMilliseconds(timeout)
