@@ -53,6 +53,10 @@ Module Print_Renamed
         Dim ftable As Font = New Font("Courier New", 10, FontStyle.Bold)
         Dim fheader As Font = New Font("Courier New", 10, FontStyle.Regular)
 
+        ' Mono draws on a printed page in points, not in hundredths of an inch as Windows does;
+        ' unscaled, the last alignment rows and the power table fell off the bottom of the page.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then e.Graphics.ScaleTransform(0.72, 0.72)
+
         Dim Line As Integer
         Line = 30
 
