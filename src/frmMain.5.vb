@@ -286,17 +286,27 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Opens DocName with the program Windows associates with its file type, using the desktop
-    ''' window as owner. Returns the raw ShellExecute result: above 32 on success, 32 or less as an
-    ''' error code.
+    ''' Opens DocName with the desktop's viewer for its file type. Returns the codes ShellExecute
+    ''' gave: above 32 on success, 32 or less as an error code (SE_ERR_FNF for a missing file).
     ''' </summary>
     Function StartDoc(ByRef DocName As String) As Integer
 
-        Dim Scr_hDC As Integer
         Dim retVal As Integer
 
-        Scr_hDC = GetDesktopWindow()
-        retVal = ShellExecute(Scr_hDC, "Open", DocName, "", "", SW_SHOWNORMAL)
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                ' Mono opens no document by itself: xdg-open hands it to the desktop's viewer, and
+                ' reports a missing file only after it has started.
+                If Not IO.File.Exists(DocName) Then Return SE_ERR_FNF
+                Process.Start("xdg-open", DocName)
+            Else
+                Process.Start(DocName)
+            End If
+            retVal = 33
+        Catch ex As System.ComponentModel.Win32Exception
+            ' The system error code: 2 (SE_ERR_FNF) when the file or its viewer is missing.
+            retVal = ex.NativeErrorCode
+        End Try
         StartDoc = retVal
     End Function
 
