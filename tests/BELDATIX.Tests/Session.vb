@@ -38,6 +38,12 @@ Friend Class Session
     Public Sub Start()
         Dim ui As New Thread(Sub()
                                  Main = BELDATIX.My.MyProject.Forms.frmMain
+                                 Dim pump As New System.Windows.Forms.Timer With {.Interval = 20}
+                                 AddHandler pump.Tick, Sub()
+                                                           Dim a As Action = Nothing
+                                                           If work.TryDequeue(a) Then a()
+                                                       End Sub
+                                 pump.Start()
                                  Application.Run(Main)
                              End Sub)
         ui.SetApartmentState(ApartmentState.STA)
@@ -47,21 +53,44 @@ Friend Class Session
     End Sub
 
     ''' <summary>
+    ''' Work for the UI thread. It is run from a timer of that thread's own message loop, not through
+    ''' Invoke: Mono runs an invoked delegate in the caller's call context, where the program's
+    ''' default instances (frmMain) would be new ones.
+    ''' </summary>
+    Private ReadOnly work As New Concurrent.ConcurrentQueue(Of Action)
+
+    ''' <summary>
     ''' Runs f on the UI thread and returns what it gives.
     ''' </summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
-        Return DirectCast(Main.Invoke(f), T)
+        Dim result As T, failure As Exception = Nothing
+        Using done As New ManualResetEventSlim()
+            work.Enqueue(Sub()
+                             Try
+                                 result = f()
+                             Catch ex As Exception
+                                 failure = ex
+                             End Try
+                             done.Set()
+                         End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception("on the UI thread: " & failure.Message, failure)
+        Return result
     End Function
 
     Public Sub Ui(ByVal a As Action)
-        Main.Invoke(a)
+        Ui(Function()
+               a()
+               Return True
+           End Function)
     End Sub
 
     ''' <summary>
     ''' Starts a user action that may open a modal window and does not wait for it to end.
     ''' </summary>
     Public Sub Click(ByVal a As Action)
-        Main.BeginInvoke(a)
+        work.Enqueue(a)
     End Sub
 
     ''' <summary>
@@ -109,21 +138,22 @@ Friend Class Session
     End Function
 
     ''' <summary>
-    ''' Raises the key events a key stroke raises on c (the X server of the tests has no window
-    ''' manager to give the window the keyboard): KeyDown with the modifiers, or KeyPress per character.
+    ''' Raises the key events a key stroke raises on c, a control or menu item (the X server of
+    ''' the tests has no window manager to give the window the keyboard): KeyDown with the
+    ''' modifiers, or KeyPress per character.
     ''' </summary>
-    Public Sub Press(ByVal c As Control, ByVal keyData As Keys)
+    Public Sub Press(ByVal c As Object, ByVal keyData As Keys)
         Ui(Sub() Raise(c, "OnKeyDown", New KeyEventArgs(keyData)))
     End Sub
 
-    Public Sub Type(ByVal c As Control, ByVal text As String)
+    Public Sub Type(ByVal c As Object, ByVal text As String)
         For Each ch As Char In text
             Ui(Sub() Raise(c, "OnKeyPress", New KeyPressEventArgs(ch)))
         Next
     End Sub
 
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
+    Public Shared Sub Raise(ByVal c As Object, ByVal name As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
 
     Public Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal timeout As Integer = 120000)
