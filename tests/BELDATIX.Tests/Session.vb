@@ -41,7 +41,16 @@ Friend Class Session
                                  Dim pump As New System.Windows.Forms.Timer With {.Interval = 20}
                                  AddHandler pump.Tick, Sub()
                                                            Dim a As Action = Nothing
-                                                           If work.TryDequeue(a) Then a()
+                                                           If Not work.TryDequeue(a) Then Return
+                                                           ' A timer of its own: a modal window that the
+                                                           ' work opens does not stop the pump.
+                                                           Dim once As New System.Windows.Forms.Timer With {.Interval = 1}
+                                                           AddHandler once.Tick, Sub()
+                                                                                     once.Stop()
+                                                                                     a()
+                                                                                     once.Dispose()
+                                                                                 End Sub
+                                                           once.Start()
                                                        End Sub
                                  pump.Start()
                                  Application.Run(Main)
