@@ -23,7 +23,7 @@ Public Class FirmwareTests
 
     Private Shared Sub PickFirmware(ByVal s As Session, ByVal name As String, ByVal header As String)
         File.WriteAllText(Path.Combine(s.Folder, name), header & vbCrLf & S19)
-        s.ClickModal(Sub() s.Main.mradioFirmware.PerformClick())
+        s.Click(Sub() s.Main.mradioFirmware.PerformClick())
         s.PickFileName("Open", Path.Combine(s.Folder, name), "Open")
     End Sub
 
@@ -82,15 +82,6 @@ Public Class FirmwareTests
 End Class
 
 Partial Friend Class Session
-    ''' <summary>
-    ''' Starts a user action that opens modal windows from the UI thread's message loop. Click runs
-    ''' it inside the work timer's Tick, and Mono fires no Tick of a timer still in its Tick, so
-    ''' nothing could then answer those windows.
-    ''' </summary>
-    Public Sub ClickModal(ByVal a As Action)
-        Ui(Sub() Main.BeginInvoke(a))
-    End Sub
-
     ''' <summary>
     ''' Types a file name into the File name box of Mono's file dialog (its first ComboBox is the
     ''' file type list) and presses the button.
