@@ -2041,7 +2041,8 @@ ProgRad_Sub_End:
         chars = frmMain.SerialPort1.BytesToRead
 
         ReDim q(chars)
-        frmMain.SerialPort1.Read(q, 0, chars)
+        ' Mono's Read waits for data even when none is asked for, so a silent radio is not read.
+        If chars > 0 Then frmMain.SerialPort1.Read(q, 0, chars)
 
         Echo = Chr(q(0))
 
@@ -2079,7 +2080,8 @@ ProgRad_Sub_End:
         chars = frmMain.SerialPort1.BytesToRead
 
         ReDim q(chars)
-        frmMain.SerialPort1.Read(q, 0, chars)
+        ' Mono's Read waits for data even when none is asked for, so a silent radio is not read.
+        If chars > 0 Then frmMain.SerialPort1.Read(q, 0, chars)
         Echo = Chr(q(0))
         For i = 1 To chars - 1
             Echo = Echo + Chr(q(i))

@@ -24,7 +24,7 @@ Public Class FirmwareTests
     Private Shared Sub PickFirmware(ByVal s As Session, ByVal name As String, ByVal header As String)
         File.WriteAllText(Path.Combine(s.Folder, name), header & vbCrLf & S19)
         s.Click(Sub() s.Main.mradioFirmware.PerformClick())
-        s.PickFileName("Open", Path.Combine(s.Folder, name), "Open")
+        s.PickFile("Open", Path.Combine(s.Folder, name), "Open")
     End Sub
 
     ''' <summary>
@@ -78,24 +78,5 @@ Public Class FirmwareTests
         s.WaitFor(Function() s.Ui(Function() s.Main.mradioFirmware.Enabled))
         Assert.True(r.Flash.All(Function(b) b = 0))
         s.Finish()
-    End Sub
-End Class
-
-Partial Friend Class Session
-    ''' <summary>
-    ''' Types a file name into the File name box of Mono's file dialog (its first ComboBox is the
-    ''' file type list) and presses the button.
-    ''' </summary>
-    Public Sub PickFileName(ByVal title As String, ByVal file As String, ByVal button As String)
-        WaitFor(Function() Ui(Function()
-                                  For Each f As Form In Application.OpenForms
-                                      If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
-                                          f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                          FindButton(f, button).PerformClick()
-                                          Return True
-                                      End If
-                                  Next
-                                  Return False
-                              End Function))
     End Sub
 End Class

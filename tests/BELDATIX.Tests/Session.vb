@@ -123,13 +123,14 @@ Friend Class Session
     End Function
 
     ''' <summary>
-    ''' Types a file name into the file dialog whose caption is title and presses its button.
+    ''' Types a file name into the File name box (the editable one) of the file dialog whose caption
+    ''' is title and presses its button.
     ''' </summary>
     Public Sub PickFile(ByVal title As String, ByVal file As String, ByVal button As String)
         WaitFor(Function() Ui(Function()
                                   For Each f As Form In Application.OpenForms
                                       If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
-                                          f.Controls.OfType(Of ComboBox)().First().Text = file
+                                          f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                           Return PressOn(title, button)
                                       End If
                                   Next

@@ -1,0 +1,146 @@
+Imports System.IO
+Imports System.Text
+
+''' <summary>
+''' The main window's serial jobs against the stand-in radio on COM1: port, read, auto read,
+''' program, terminal and the key combinations, and the error paths they rest on.
+''' </summary>
+Public Class SerialTests
+
+    Private Const Image As String = "DTX-445-O_default.rdf"
+
+    ''' <summary>
+    ''' Starts the program beside a DTX-445-O and waits for the read it does by itself at the first
+    ''' start (no rcps.ini yet: port 1, auto read on).
+    ''' </summary>
+    Private Shared Function Reads(Optional ByVal earlier As Session = Nothing) As Session
+        Dim s As New Session(earlier)
+        s.Plug(&HB0, &H91, "3004", Image)
+        s.Start()
+        ' Work for the window waits while the read runs at its Load.
+        s.WaitFor(Function() s.Radio.Heard.Count > 0)
+        s.WaitFor(Function() s.Ui(Function() s.Main.dgvChannel.Enabled))
+        Return s
+    End Function
+
+    Private Shared Function CustomerID(ByVal r As RadioStub.Radio) As String
+        Return Encoding.ASCII.GetString(r.Memory, 88, 35).TrimEnd(Chr(0))
+    End Function
+
+    <Fact>
+    Public Sub PortBoxOpensThePickedOrTypedPortAndKeepsIt()
+        Dim s As New Session()
+        s.Start()
+        s.WaitFor(Function() s.Ui(Function() s.Main.cbComPorts.Text = "No Com Available"))
+        s.Plug(&HB0, &H91, "3004", Image)
+        ' Opening the Radio menu lists the ports again; the user picks COM 1.
+        s.Ui(Sub() Session.Raise(s.Main._menuRadio_0, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.Equal({"COM 1"}, s.Ui(Function() s.Main.cbComPorts.Items.Cast(Of String).ToArray()))
+        s.Ui(Sub() s.Main.cbComPorts.SelectedIndex = 0)
+        Assert.True(s.Ui(Function() s.Main.SerialPort1.IsOpen AndAlso s.Main.mradioRead.Enabled))
+        ' Typed: "COM1" and Enter.
+        s.Ui(Sub() s.Main.cbComPorts.Text = "COM1")
+        s.Type(s.Main.cbComPorts, vbCr)
+        Assert.Equal("COM 1", s.Ui(Function() s.Main.cbComPorts.Text))
+        s.Finish()
+        ' The next start takes port 1 from rcps.ini and reads the radio on it.
+        Dim s2 As Session = Reads(s)
+        Assert.Equal("DTX-445-O", s2.Ui(Function() s2.Main.cmbType.Text))
+        s2.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub ProgramWritesTheEditAndReadShowsTheRadio()
+        Dim s As Session = Reads()
+        Assert.Equal("DTX-445-O", s.Ui(Function() s.Main.cmbType.Text))
+        Assert.Equal(CustomerID(s.Radio), s.Ui(Function() s.Main.rtbCustID.Text))
+        Assert.Equal(CStr(s.Radio.Memory(230)), s.Ui(Function() s.Main._txtMain_0.Text))
+        s.Ui(Sub() s.Main.rtbCustID.Text = "FLEET 9")
+        s.Type(s.Main.rtbCustID, vbCr)
+        s.Click(Sub() s.Main.mradioProgram.PerformClick())
+        s.WaitFor(Function() CustomerID(s.Radio) = "FLEET 9" AndAlso s.Ui(Function() s.Main._menuRadio_0.Enabled), 300000)
+        ' Something changed in the radio since: Radio > Read shows it.
+        s.Radio.Memory(230) = 45
+        s.Ui(Sub() s.Main.mradioRead.PerformClick())
+        Assert.Equal("45", s.Ui(Function() s.Main._txtMain_0.Text))
+        Assert.Equal("FLEET 9", s.Ui(Function() s.Main.rtbCustID.Text))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub AutoReadOffIsKeptAndTheNextStartDoesNotRead()
+        Dim s As Session = Reads()
+        s.Ui(Sub() s.Main.AutoRead.PerformClick())
+        Assert.False(s.Ui(Function() s.Main.AutoRead.Checked))
+        s.Finish()
+        Dim s2 As New Session(s)
+        s2.Plug(&HB0, &H91, "3004", Image)
+        s2.Start()
+        s2.WaitFor(Function() s2.Ui(Function() s2.Main.cmbType.Text = "select model or read radio"))
+        Assert.False(s2.Ui(Function() s2.Main.AutoRead.Checked))
+        Assert.Empty(s2.Radio.Heard)
+        ' On again: the start after reads by itself.
+        s2.Ui(Sub() s2.Main.AutoRead.PerformClick())
+        s2.Finish()
+        Reads(s2).Finish()
+    End Sub
+
+    <Fact>
+    Public Sub TerminalShowsWhatTheRadioAnswers()
+        Dim s As Session = Reads()
+        s.Radio.Heard.Clear()
+        s.Ui(Sub() s.Main.mradioTerminal.PerformClick())
+        s.Type(s.Main.rtbTerminal, "?a")
+        Assert.Equal("?A", s.Ui(Function() s.Main.rtbTerminal.Text))
+        Assert.Equal("?A", Encoding.ASCII.GetString(s.Radio.Heard.ToArray()))
+        s.Ui(Sub() s.Main.mradioTerminal.PerformClick())
+        Assert.False(s.Ui(Function() s.Main.rtbTerminal.Visible))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub KeyCombinationsSendTheResetFrameAndAllowAnyFrequency()
+        Dim s As Session = Reads()
+        s.Radio.Heard.Clear()
+        s.Press(s.Main, Keys.P Or Keys.Control Or Keys.Shift)
+        s.WaitFor(Function() s.Radio.Heard.Count = 19)
+        Assert.Equal({&HAA, 0, &HFE}, s.Radio.Heard.Take(3).ToArray())
+        Assert.Equal({&HF5, &HB0}, s.Radio.Heard.Skip(17).ToArray())
+        Assert.True(s.Ui(Function() s.Main.SerialPort1.IsOpen AndAlso s.Main.SerialPort1.BaudRate = 2400))
+        s.Press(s.Main, Keys.F12 Or Keys.Shift Or Keys.Alt)
+        Assert.True(s.Ui(Function() BELDATIX.AnyFreq))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub ReadWithNoRadioAnsweringSaysSoAndGivesTheMenusBack()
+        Dim s As Session = Reads()
+        s.Radio.Off = True
+        s.Click(Sub() s.Main.mradioRead.PerformClick())
+        s.Answer("No Radio!", "OK")
+        s.WaitFor(Function() s.Ui(Function() s.Main._menuRadio_0.Enabled AndAlso Not BELDATIX.Reading))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub ReadOfAnUnknownModelSaysItIsNotRecognized()
+        Dim s As New Session()
+        s.Plug(&HB0, &H77, "3004", Image)
+        s.Start()
+        s.Answer("New Model!", "OK")
+        s.WaitFor(Function() s.Ui(Function() s.Main.cmbType.Text = "select model or read radio"))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub ProgramWhoseReadBackDiffersFails()
+        Dim s As Session = Reads()
+        s.Radio.Locked = True
+        s.Ui(Sub() s.Main.rtbCustID.Text = "FLEET 9")
+        s.Type(s.Main.rtbCustID, vbCr)
+        s.Click(Sub() s.Main.mradioProgram.PerformClick())
+        s.Answer("Radio Programming Error!", "OK", 600000)
+        Assert.NotEqual("FLEET 9", CustomerID(s.Radio))
+        s.Finish()
+    End Sub
+End Class
