@@ -81,6 +81,58 @@ Partial Public Class frmAlign
                 End If
         End Select
     End Sub
+
+    ''' <summary>
+    ''' When a move of the slider ends, its value goes into the box of the option being tuned and
+    ''' out to the radio the way the Tune routine sent the starting value.
+    ''' </summary>
+    Private Sub hsbAdjust_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles _hsbAdjust_1.Scroll, _hsbAdjust_2.Scroll, _hsbAdjust_3.Scroll, _hsbAdjust_5.Scroll, _hsbAdjust_6.Scroll
+        Dim myCommand As String
+        Dim inValue As Byte
+
+        If eventArgs.Type <> System.Windows.Forms.ScrollEventType.EndScroll Then Exit Sub
+
+        If (NowTuning = 1) Then _txtSelect_1.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 2) Then _txtSelect_2.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 3) Then _txtSelect_3.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 4) Then _txtSelect_4.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 5) Then _txtSelect_5.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 6) Then _txtSelect_6.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 7) Then _txtSelect_7.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 10) Then _txtSelect_10.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 11) Then _txtSelect_11.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 14) Then _txtSelect_14.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 15) Then _txtSelect_15.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 18) Then _txtSelect_18.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 19) Then _txtSelect_19.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 20) Then _txtSelect_20.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 21) Then _txtSelect_21.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 22) Then _txtSelect_22.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 23) Then _txtSelect_23.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 24) Then _txtSelect_24.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 25) Then _txtSelect_25.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 38) Then _txtSelect_38.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 39) Then _txtSelect_39.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 40) Then _txtSelect_40.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 41) Then _txtSelect_41.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 42) Then _txtSelect_42.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 43) Then _txtSelect_43.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 44) Then _txtSelect_44.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 45) Then _txtSelect_45.Text = Str(eventArgs.NewValue)
+        If (NowTuning = 26) Then _txtSelect_26.Text = CStr(eventArgs.NewValue)
+        If (NowTuning = 27) Then _txtSelect_27.Text = CStr(eventArgs.NewValue)
+        If (NowTuning = 28) Then _txtSelect_28.Text = CStr(eventArgs.NewValue)
+        If (NowTuning = 29) Then _txtSelect_29.Text = CStr(eventArgs.NewValue)
+
+        ' Noise squelch is shown as 255 minus what the radio takes, as TuneMisc sends it.
+        If NowTuning = 26 Then
+            inValue = 255 - eventArgs.NewValue
+        Else
+            inValue = eventArgs.NewValue
+        End If
+        myCommand = FormattedHex(inValue)
+        SendDatatoRadio(myCommand)
+    End Sub
 #End Region
 #Region "General Functions"
 	''' <summary>
