@@ -127,9 +127,10 @@ Module TuningComm
         retAlignments.MODBAL_HIGH = inbuf(&H105S)
         retAlignments.DEV_LOW = inbuf(&H106S)
         retAlignments.DEV_HIGH = inbuf(&H107S)
-        ' PWRH and PWRL are the same bytes as IndPWRH(0) and IndPWRL(0).
-        retAlignments.PWRH = inbuf(&H108S)
-        retAlignments.PWRL = inbuf(&H112S)
+        ' PWRH and PWRL are the same bytes as IndPWRH(8) and IndPWRL(8), where the power frame
+        ' saves them.
+        retAlignments.PWRH = inbuf(&H110S)
+        retAlignments.PWRL = inbuf(&H11AS)
         For i = 0 To 9
             retAlignments.IndPWRH(i) = inbuf(&H108S + i)
             retAlignments.IndPWRL(i) = inbuf(&H112S + i)
