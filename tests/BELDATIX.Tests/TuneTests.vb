@@ -134,7 +134,7 @@ Public Class TuneTests
         TuneOne(s, a.cmdPower, a._OptSelect_20, a._cmdTune_5, a._hsbAdjust_5, a._cmdSave_5)
         Assert.Equal(172, CInt(s.Radio.Memory(&H10A)))
         ' The inverted-power box sets option bit 0 and swaps the high and low tables.
-        s.ClickOn(a.chkInvPow)
+        s.Ui(Sub() Session.Raise(a.chkInvPow, "OnClick", EventArgs.Empty))
         Assert.Equal(1, CInt(s.Radio.Memory(&HFB) And 1))
         Assert.Equal({80, 160, 92, 172}, {CInt(s.Radio.Memory(&H108)), CInt(s.Radio.Memory(&H112)), CInt(s.Radio.Memory(&H10A)), CInt(s.Radio.Memory(&H114))})
         Assert.Equal(160, Box(s, a._txtSelect_18))
@@ -219,18 +219,9 @@ Public Class TuneTests
                  d.rtbTCVXO_PosPull.Text = "12"
              End Sub)
         s.Press(d.rtbTCVXO_PosPull, Keys.Enter)
-        s.Click(Sub() s.Type(d.rtbTCVXO_PosPull, vbCr))
+        s.Click(Sub() Session.Raise(d.rtbTCVXO_PosPull, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
         s.Answer("rtbTCVXO_PosPull Code Length Error", "OK")
         Assert.Equal({&H78, &H56}, s.Radio.Memory.Skip(ControlValues.TCVXO_PosPull).Take(2).Select(Function(b) CInt(b)))
         s.Finish()
-    End Sub
-End Class
-
-Partial Friend Class Session
-    ''' <summary>
-    ''' Raises the click a mouse click raises on c (a check box toggles on it).
-    ''' </summary>
-    Public Sub ClickOn(ByVal c As Control)
-        Ui(Sub() Raise(c, "OnClick", EventArgs.Empty))
     End Sub
 End Class
