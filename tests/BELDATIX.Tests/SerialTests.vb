@@ -33,15 +33,17 @@ Public Class SerialTests
         s.Start()
         s.WaitFor(Function() s.Ui(Function() s.Main.cbComPorts.Text = "No Com Available"))
         s.Plug(&HB0, &H91, "3004", Image)
-        ' Opening the Radio menu lists the ports again; the user picks COM 1.
+        ' Typed: its number and Enter.
+        s.Ui(Sub() s.Main.cbComPorts.Text = "1")
+        s.Type(s.Main.cbComPorts, vbCr)
+        Assert.True(s.Ui(Function() s.Main.SerialPort1.IsOpen AndAlso s.Main.mradioRead.Enabled))
+        Assert.Equal("COM 1", s.Ui(Function() s.Main.cbComPorts.Text))
+        s.Ui(Sub() s.Main.SerialPort1.Close())
+        ' Picked: opening the Radio menu lists the ports again, and the user picks COM 1.
         s.Ui(Sub() Session.Raise(s.Main._menuRadio_0, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
         Assert.Equal({"COM 1"}, s.Ui(Function() s.Main.cbComPorts.Items.Cast(Of String).ToArray()))
         s.Ui(Sub() s.Main.cbComPorts.SelectedIndex = 0)
-        Assert.True(s.Ui(Function() s.Main.SerialPort1.IsOpen AndAlso s.Main.mradioRead.Enabled))
-        ' Typed: "COM1" and Enter.
-        s.Ui(Sub() s.Main.cbComPorts.Text = "COM1")
-        s.Type(s.Main.cbComPorts, vbCr)
-        Assert.Equal("COM 1", s.Ui(Function() s.Main.cbComPorts.Text))
+        Assert.True(s.Ui(Function() s.Main.SerialPort1.IsOpen))
         s.Finish()
         ' The next start takes port 1 from rcps.ini and reads the radio on it.
         Dim s2 As Session = Reads(s)
