@@ -18,6 +18,13 @@ Friend Class Session
     ''' A new start in the folder of an earlier session keeps that session's rcps.ini.
     ''' </summary>
     Public Sub New(Optional ByVal earlier As Session = Nothing)
+        ' A session that a failed test left running is ended first: its program shares the modules.
+        If running IsNot Nothing Then
+            Try
+                running.Finish()
+            Catch ex As Exception
+            End Try
+        End If
         Folder = If(earlier Is Nothing, Path.Combine(Path.GetTempPath(), "beldatix-" & Guid.NewGuid().ToString("N").Substring(0, 8)), earlier.Folder)
         Directory.CreateDirectory(Folder)
         Environment.CurrentDirectory = Folder
@@ -35,7 +42,10 @@ Friend Class Session
         Return Radio
     End Function
 
+    Private Shared running As Session
+
     Public Sub Start()
+        running = Me
         Dim ui As New Thread(Sub()
                                  Main = BELDATIX.My.MyProject.Forms.frmMain
                                  Dim pump As New System.Windows.Forms.Timer With {.Interval = 20}
@@ -73,17 +83,16 @@ Friend Class Session
     ''' </summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
         Dim result As T, failure As Exception = Nothing
-        Using done As New ManualResetEventSlim()
-            work.Enqueue(Sub()
-                             Try
-                                 result = f()
-                             Catch ex As Exception
-                                 failure = ex
-                             End Try
-                             done.Set()
-                         End Sub)
-            done.Wait()
-        End Using
+        Dim done As New ManualResetEventSlim()
+        work.Enqueue(Sub()
+                         Try
+                             result = f()
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                         done.Set()
+                     End Sub)
+        If Not done.Wait(120000) Then Throw New TimeoutException("the UI thread did not answer")
         If failure IsNot Nothing Then Throw New Exception("on the UI thread: " & failure.Message, failure)
         Return result
     End Function
@@ -179,6 +188,7 @@ Friend Class Session
     ''' would end the process, and a window still waiting for a model would keep a core busy.
     ''' </summary>
     Public Sub Finish()
+        running = Nothing
         If Main IsNot Nothing Then
             Ui(Sub()
                    Main.Timer1.Stop()
