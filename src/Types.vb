@@ -1073,9 +1073,9 @@ Module Types
     Public Structure RadioDataType
         '---------------------------------------------  
         '                    Header Data
-        <VBFixedString(10), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=10)> Public FileID As String
+        <VBFixedString(10), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=10)> Public FileID As String
         Dim RadioType As Byte
-        <VBFixedString(18), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=18)> Public ModelName As String
+        <VBFixedString(18), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=18)> Public ModelName As String
         Dim FWRev As Single
         <VBFixedArray(12)> Dim Future() As Byte
 
