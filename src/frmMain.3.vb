@@ -242,8 +242,11 @@ Partial Public Class frmMain
             mTuneRadio.Enabled = False
             mradioFirmware.Enabled = False
             Me.Focus()
+            ' A model picked in the list is acted on while waiting.
+            Reading = False
             ' Load does not finish until WaitForModel goes False. ReadRadio clears it after a full
-            ' successful read, and DoEvents keeps the form responsive in the meantime.
+            ' successful read, Init_Channels after a model's defaults load, and DoEvents keeps the
+            ' form responsive in the meantime.
             Do While WaitForModel
                 Application.DoEvents()
             Loop

@@ -642,6 +642,7 @@ Partial Public Class frmMain
         mfileSave.Enabled = True
         mfilePrint.Enabled = True
         mRadioID.Enabled = True
+        WaitForModel = False
         Init_Channels = True
     End Function
 
