@@ -76,9 +76,9 @@ Partial Friend Class frmConvChnl
 								Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G"
 									' Radio type 22 only reformats the entry and does not snap it
 									' to a step.
-									CurText.Text = Format(Freq_Renamed, "###.00000")
+									CurText.Text = Format(CDbl(Freq_Renamed), "###.00000")
 								Case "DTX-442-G", "DTX-442-O", "DR-442-O", "DR-442-G"
-									CurText.Text = Format(Freq_Renamed, "###.00000")
+									CurText.Text = Format(CDbl(Freq_Renamed), "###.00000")
 							End Select
 					End Select
 					' Committed text becomes the value that a later non-numeric entry falls back
