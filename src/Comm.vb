@@ -1858,10 +1858,10 @@ ProgRad_Sub_End:
                 For findex = 0 To 7
                     Dim str, strtmp As String
                     Dim tstdouble As Double
-                    ' Removes the point that InBuftoRadioData inserted after the third digit, so
-                    ' "151.625000" becomes 151625000, hex 09099D28.
-                    str = Mid(crd.UserPrefs.RXFreq(findex), 1, 3) & Mid(crd.UserPrefs.RXFreq(findex), 5)
-                    tstdouble = str
+                    ' The text is in MHz, whether it has six decimals as InBuftoRadioData gives or
+                    ' five as the channel window gives, so "151.625000" becomes 151625000, hex
+                    ' 09099D28.
+                    tstdouble = crd.UserPrefs.RXFreq(findex) * 1000000
                     strtmp = Hex(tstdouble)
                     ' Zero-pads to eight hex digits so the four two-digit slices below always
                     ' exist.
@@ -1874,8 +1874,7 @@ ProgRad_Sub_End:
                     outBuf(index + 2) = str2num(Mid(str, 3, 2))
                     outBuf(index + 3) = str2num(Mid(str, 1, 2))
 
-                    str = Mid(crd.UserPrefs.TXFreq(findex), 1, 3) & Mid(crd.UserPrefs.TXFreq(findex), 5)
-                    tstdouble = str
+                    tstdouble = crd.UserPrefs.TXFreq(findex) * 1000000
                     strtmp = Hex(tstdouble)
                     While Len(strtmp) < 8                 'Make rfhex 8 digits
                         strtmp = "0" + strtmp
