@@ -479,6 +479,15 @@ Partial Public Class frmMain
         tempint = RadioChannelData.TXChanDataA(Index)
         RadioChannelData.TXChanDataA(Index) = RadioChannelData.TXChanDataA(Index - 1)
         RadioChannelData.TXChanDataA(Index - 1) = tempint
+        ' Type 48 shows and programs its frequencies from the UserPrefs texts, so they move too.
+        If RadioType = 48 Then
+            Dim tempstr As String = RadioData.UserPrefs.RXFreq(Index)
+            RadioData.UserPrefs.RXFreq(Index) = RadioData.UserPrefs.RXFreq(Index - 1)
+            RadioData.UserPrefs.RXFreq(Index - 1) = tempstr
+            tempstr = RadioData.UserPrefs.TXFreq(Index)
+            RadioData.UserPrefs.TXFreq(Index) = RadioData.UserPrefs.TXFreq(Index - 1)
+            RadioData.UserPrefs.TXFreq(Index - 1) = tempstr
+        End If
         ' The selection number follows the moved channel to its new row.
         chanselect = chanselect - 1
         LoadChannelData()
@@ -551,6 +560,15 @@ Partial Public Class frmMain
         tempint = RadioChannelData.TXChanDataA(Index)
         RadioChannelData.TXChanDataA(Index) = RadioChannelData.TXChanDataA(Index + 1)
         RadioChannelData.TXChanDataA(Index + 1) = tempint
+        ' Type 48 shows and programs its frequencies from the UserPrefs texts, so they move too.
+        If RadioType = 48 Then
+            Dim tempstr As String = RadioData.UserPrefs.RXFreq(Index)
+            RadioData.UserPrefs.RXFreq(Index) = RadioData.UserPrefs.RXFreq(Index + 1)
+            RadioData.UserPrefs.RXFreq(Index + 1) = tempstr
+            tempstr = RadioData.UserPrefs.TXFreq(Index)
+            RadioData.UserPrefs.TXFreq(Index) = RadioData.UserPrefs.TXFreq(Index + 1)
+            RadioData.UserPrefs.TXFreq(Index + 1) = tempstr
+        End If
         ' The selection number follows the moved channel to its new row.
         chanselect = chanselect + 1
         LoadChannelData()
