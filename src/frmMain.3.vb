@@ -440,6 +440,7 @@ Partial Public Class frmMain
             ModelName = VB.Left(cmbType.Text, 8)
         End If
         ModelDescription = CStr(cmbType.Items.Item(cmbType.SelectedIndex))
+        cmbType.Enabled = True
         ' If no power adjustment setting, disable it
         If ModelName = "DT-142-O" Or ModelName = "DT-142-G" Or _
         ModelName = "DT-442-O" Or ModelName = "DT-442-G" Then
