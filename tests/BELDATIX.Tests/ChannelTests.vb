@@ -1,0 +1,219 @@
+Imports System.IO
+Imports BELDATIX
+
+Partial Friend Class Session
+
+    ''' <summary>
+    ''' Full path of a data file the build ships beside the program.
+    ''' </summary>
+    Public Shared Function Shipped(ByVal name As String) As String
+        Return Path.Combine(Path.GetDirectoryName(GetType(Session).Assembly.Location), name)
+    End Function
+
+    ''' <summary>
+    ''' Starts the program from a folder that holds the shipped default files, as a user keeps
+    ''' them beside it, and waits for the model list to be ready.
+    ''' </summary>
+    Public Sub StartWithDefaults()
+        For Each f As String In Directory.GetFiles(Path.GetDirectoryName(Shipped("x")), "*_default.rdf")
+            File.Copy(f, Path.Combine(Folder, Path.GetFileName(f)))
+        Next
+        Start()
+        WaitFor(Function() Ui(Function() Main.cmbType.Items.Contains("select model or read radio")))
+    End Sub
+
+    ''' <summary>
+    ''' A DTX-445-O data file of type 48, made from the shipped type-30 default: the type byte,
+    ''' wideband allowed, and the ten channel Hz records (460 MHz up) and TCVXO pulls of that type.
+    ''' </summary>
+    Public Function Type48File() As String
+        Dim f() As Byte = File.ReadAllBytes(Shipped("DTX-445-O_default.rdf"))
+        f(10) = &HC8
+        f(48 + 87) = 1
+        For ch As Integer = 0 To 9
+            BitConverter.GetBytes(460000000 + ch * 1000000).CopyTo(f, 48 + 389 + ch * 8)
+            BitConverter.GetBytes(460000000 + ch * 1000000).CopyTo(f, 48 + 393 + ch * 8)
+        Next
+        BitConverter.GetBytes(&HEB50EB5).CopyTo(f, 48 + 469)
+        Dim name As String = Path.Combine(Folder, "type48.rdf")
+        File.WriteAllBytes(name, f)
+        Return name
+    End Function
+
+    ''' <summary>
+    ''' File > Open of a data file; waits until its channels are in the grid.
+    ''' </summary>
+    Public Sub OpenFile(ByVal file As String)
+        Click(Sub() Main.mfileOpen.PerformClick())
+        PickFileName("Open", file, "Open")
+        WaitFor(Function() Ui(Function() Main.dgvChannel.Rows.Count = 8 AndAlso Application.OpenForms.Count = 1))
+    End Sub
+
+    ''' <summary>
+    ''' Picks a model in the model list and waits until its channels are in the grid.
+    ''' </summary>
+    Public Sub Pick(ByVal model As String)
+        Ui(Sub() Main.dgvChannel.Rows.Clear())
+        Click(Sub() Main.cmbType.SelectedItem = model)
+        WaitFor(Function() Ui(Function() Main.dgvChannel.Rows.Count = 8 AndAlso ModelName = model))
+    End Sub
+
+    ''' <summary>
+    ''' The text of a grid row, its cells joined by "|".
+    ''' </summary>
+    Public Function Row(ByVal i As Integer) As String
+        Return Ui(Function() If(Main.dgvChannel.Rows.Count <= i, "", String.Join("|", {0, 1, 2}.Select(Function(c) CStr(Main.dgvChannel.Rows(i).Cells(c).Value)))))
+    End Function
+
+    ''' <summary>
+    ''' Presses the right mouse button on a grid row, which opens the grid's right-click menu.
+    ''' </summary>
+    Public Sub RightClickRow(ByVal i As Integer)
+        Ui(Sub()
+               Dim g As DataGridView = Main.dgvChannel
+               Dim e As New MouseEventArgs(MouseButtons.Right, 1, 10, g.GetRowDisplayRectangle(i, False).Top + 2, 0)
+               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {e})
+               g.ContextMenuStrip.Show(g, e.Location)
+           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks an item of the grid's right-click menu.
+    ''' </summary>
+    Public Sub Menu(ByVal item As String)
+        Click(Sub()
+                  Dim m As ContextMenuStrip = Main.ContextMenuStrip1
+                  Dim b As Drawing.Rectangle = m.Items.Cast(Of ToolStripItem)().First(Function(x) x.Text = item).Bounds
+                  Dim e As New MouseEventArgs(MouseButtons.Left, 1, b.X + b.Width \ 2, b.Y + b.Height \ 2, 0)
+                  For Each ev As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+                      GetType(ToolStrip).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {e})
+                  Next
+              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Selects a grid row and presses Edit; returns the channel window once it shows the channel.
+    ''' </summary>
+    Public Function EditChannel(ByVal i As Integer) As frmConvChnl
+        Ui(Sub() Main.dgvChannel.CurrentCell = Main.dgvChannel.Item(0, i))
+        Click(Sub() Main.cmdEdit.PerformClick())
+        Dim w As frmConvChnl = Nothing
+        WaitFor(Function() Ui(Function()
+                                  w = Application.OpenForms.OfType(Of frmConvChnl)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = " Channel " & (i + 1))
+                                  Return w IsNot Nothing AndAlso w.cmbRxScc.SelectedIndex >= 0
+                              End Function))
+        Return w
+    End Function
+
+    ''' <summary>
+    ''' Types a full path into the file name box of the file dialog whose caption is title and
+    ''' presses its button. (PickFile types into the first combo box, which in Mono's dialog is
+    ''' the file type list.)
+    ''' </summary>
+    Public Sub PickFileName(ByVal title As String, ByVal file As String, ByVal button As String)
+        WaitFor(Function() Ui(Function()
+                                  Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.Text = title)
+                                  If f Is Nothing Then Return False
+                                  f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                  FindButton(f, button).PerformClick()
+                                  Return True
+                              End Function))
+    End Sub
+
+    ''' <summary>
+    ''' Types text into a box and moves on to the next control, as a user tabs out of it.
+    ''' </summary>
+    Public Sub Type(ByVal box As Control, ByVal text As String, ByVal nextOne As Control)
+        Ui(Sub()
+               box.Focus()
+               box.Text = text
+               nextOne.Focus()
+           End Sub)
+    End Sub
+End Class
+
+Public Class ChannelTests
+
+    <Fact>
+    Public Sub CopyPastePasteToAllAndDeleteChannels()
+        Dim s As New Session()
+        s.StartWithDefaults()
+        s.Pick("DTX-445-O")
+        s.RightClickRow(2)
+        s.Menu("Copy Channel")
+        s.RightClickRow(5)
+        s.Menu("Paste Channel")
+        s.WaitFor(Function() s.Row(5) = s.Row(2))
+        Assert.StartsWith("Rx: 462.00000", s.Row(5))
+        s.RightClickRow(0)
+        s.Menu("Delete Channel")
+        s.Answer("Delete Channel?", "Yes")
+        s.WaitFor(Function() s.Row(0) = "Deleted||")
+        ' The Delete button asks the same; No keeps the channel.
+        s.Ui(Sub() s.Main.dgvChannel.CurrentCell = s.Main.dgvChannel.Item(0, 1))
+        s.Click(Sub() s.Main.cmdDelete.PerformClick())
+        s.Answer("Delete Channel?", "No")
+        Assert.StartsWith("Rx: 461.00000", s.Row(1))
+        s.RightClickRow(7)
+        s.Menu("Copy Channel")
+        s.RightClickRow(3)
+        s.Menu("Paste to All Channels")
+        s.WaitFor(Function() Enumerable.Range(0, 8).All(Function(i) s.Row(i).StartsWith("Rx: 467.00000, 00 None")))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub UpAndDownMoveTheSelectedChannel()
+        Dim s As New Session()
+        ' Type 48 keeps its frequencies as text beside the channel bytes: they move as well.
+        s.Plug(&HC8, &H91, "0560", "").LoadRdf(s.Type48File())
+        s.Start()
+        s.WaitFor(Function() s.Row(7).StartsWith("Rx: 467.00000"))
+        s.Ui(Sub() s.Main.dgvChannel.CurrentCell = s.Main.dgvChannel.Item(0, 3))
+        s.Ui(Sub() s.Main.cmdUp.PerformClick())
+        Assert.StartsWith("Rx: 463.00000", s.Row(2))
+        Assert.StartsWith("Rx: 462.00000", s.Row(3))
+        ' The selection follows the channel, so Down twice takes it below its old place.
+        s.Ui(Sub() s.Main.cmdDown.PerformClick())
+        s.Ui(Sub() s.Main.cmdDown.PerformClick())
+        Assert.Equal({"462", "464", "463"}, {2, 3, 4}.Select(Function(i) s.Row(i).Substring(4, 3)))
+        ' The first row has nothing above it, the last nothing below.
+        s.Ui(Sub() s.Main.dgvChannel.CurrentCell = s.Main.dgvChannel.Item(0, 7))
+        s.Ui(Sub() s.Main.cmdDown.PerformClick())
+        s.Ui(Sub() s.Main.dgvChannel.CurrentCell = s.Main.dgvChannel.Item(0, 0))
+        s.Ui(Sub() s.Main.cmdUp.PerformClick())
+        Assert.StartsWith("Rx: 467.00000", s.Row(7))
+        Assert.StartsWith("Rx: 460.00000", s.Row(0))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub ChannelWindowEditShowsInGridAndProgramWritesIt()
+        Dim s As New Session()
+        ' A DTX-445-O of type 48 that allows wideband.
+        Dim r As RadioStub.Radio = s.Plug(&HC8, &H91, "0560", "")
+        r.LoadRdf(s.Type48File())
+        s.Start()
+        s.WaitFor(Function() s.Row(0).StartsWith("Rx: 460.00000"))
+        Dim w As frmConvChnl = s.EditChannel(0)
+        s.Type(w.txtRxFreq, "462.5", w.txtTxFreq)
+        s.Type(w.txtTxFreq, "462.5", w.cmbTxScc)
+        s.Ui(Sub()
+                 w.cmbRxScc.SelectedIndex = 12
+                 w.cmbTxScc.SelectedIndex = 52
+                 w.chkNarrow.Checked = False
+             End Sub)
+        s.Click(Sub() w.cmdDone.PerformClick())
+        s.WaitFor(Function() s.Row(0) = "Rx: 462.50000, 12 QC 100.0, |Tx: 462.50000, DQC 023|WB")
+        Dim image() As Byte = CType(r.Memory.Clone(), Byte())
+        s.Click(Sub() s.Main.mradioProgram.PerformClick())
+        s.WaitFor(Function() s.Ui(Function() s.Main._menuRadio_0.Enabled), 300000)
+        Assert.Equal(462500000, BitConverter.ToInt32(r.Memory, 389))
+        Assert.Equal(462500000, BitConverter.ToInt32(r.Memory, 393))
+        Assert.Equal(New Byte() {12, &H11, 19}, {r.Memory(2), r.Memory(3), r.Memory(6)})
+        ' New synthesizer counts for both sides of channel 1.
+        Assert.NotEqual(image.Skip(0).Take(2), r.Memory.Skip(0).Take(2))
+        Assert.NotEqual(image.Skip(288).Take(8), r.Memory.Skip(288).Take(8))
+        s.Finish()
+    End Sub
+End Class
