@@ -121,6 +121,13 @@ Partial Friend Class Session
     End Sub
 
     ''' <summary>
+    ''' Presses Enter in a box.
+    ''' </summary>
+    Public Sub PressEnter(ByVal box As Control)
+        Click(Sub() GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ChrW(13))}))
+    End Sub
+
+    ''' <summary>
     ''' Types text into a box and moves on to the next control, as a user tabs out of it.
     ''' </summary>
     Public Sub Type(ByVal box As Control, ByVal text As String, ByVal nextOne As Control)
