@@ -14,8 +14,11 @@ Friend Class Session
     Public Main As frmMain
     Public Radio As RadioStub.Radio
 
-    Public Sub New()
-        Folder = Path.Combine(Path.GetTempPath(), "beldatix-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+    ''' <summary>
+    ''' A new start in the folder of an earlier session keeps that session's rcps.ini.
+    ''' </summary>
+    Public Sub New(Optional ByVal earlier As Session = Nothing)
+        Folder = If(earlier Is Nothing, Path.Combine(Path.GetTempPath(), "beldatix-" & Guid.NewGuid().ToString("N").Substring(0, 8)), earlier.Folder)
         Directory.CreateDirectory(Folder)
         Environment.CurrentDirectory = Folder
         ' rcps.ini lives under the user's application data: each session gets its own.
@@ -27,7 +30,7 @@ Friend Class Session
     ''' </summary>
     Public Function Plug(ByVal typeCode As Byte, ByVal modelCode As Byte, ByVal firmware As String, ByVal rdf As String) As RadioStub.Radio
         Radio = New RadioStub.Radio(typeCode, modelCode, firmware)
-        If rdf <> "" Then Radio.LoadRdf(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, rdf))
+        If rdf <> "" Then Radio.LoadRdf(Path.Combine(Path.GetDirectoryName(GetType(Session).Assembly.Location), rdf))
         Radio.Start(Folder, 1)
         Return Radio
     End Function
@@ -35,6 +38,21 @@ Friend Class Session
     Public Sub Start()
         Dim ui As New Thread(Sub()
                                  Main = BELDATIX.My.MyProject.Forms.frmMain
+                                 Dim pump As New System.Windows.Forms.Timer With {.Interval = 20}
+                                 AddHandler pump.Tick, Sub()
+                                                           Dim a As Action = Nothing
+                                                           If Not work.TryDequeue(a) Then Return
+                                                           ' A timer of its own: a modal window that the
+                                                           ' work opens does not stop the pump.
+                                                           Dim once As New System.Windows.Forms.Timer With {.Interval = 1}
+                                                           AddHandler once.Tick, Sub()
+                                                                                     once.Stop()
+                                                                                     a()
+                                                                                     once.Dispose()
+                                                                                 End Sub
+                                                           once.Start()
+                                                       End Sub
+                                 pump.Start()
                                  Application.Run(Main)
                              End Sub)
         ui.SetApartmentState(ApartmentState.STA)
@@ -44,21 +62,44 @@ Friend Class Session
     End Sub
 
     ''' <summary>
+    ''' Work for the UI thread. It is run from a timer of that thread's own message loop, not through
+    ''' Invoke: Mono runs an invoked delegate in the caller's call context, where the program's
+    ''' default instances (frmMain) would be new ones.
+    ''' </summary>
+    Private ReadOnly work As New Concurrent.ConcurrentQueue(Of Action)
+
+    ''' <summary>
     ''' Runs f on the UI thread and returns what it gives.
     ''' </summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
-        Return DirectCast(Main.Invoke(f), T)
+        Dim result As T, failure As Exception = Nothing
+        Using done As New ManualResetEventSlim()
+            work.Enqueue(Sub()
+                             Try
+                                 result = f()
+                             Catch ex As Exception
+                                 failure = ex
+                             End Try
+                             done.Set()
+                         End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception("on the UI thread: " & failure.Message, failure)
+        Return result
     End Function
 
     Public Sub Ui(ByVal a As Action)
-        Main.Invoke(a)
+        Ui(Function()
+               a()
+               Return True
+           End Function)
     End Sub
 
     ''' <summary>
     ''' Starts a user action that may open a modal window and does not wait for it to end.
     ''' </summary>
     Public Sub Click(ByVal a As Action)
-        Main.BeginInvoke(a)
+        work.Enqueue(a)
     End Sub
 
     ''' <summary>
@@ -82,13 +123,14 @@ Friend Class Session
     End Function
 
     ''' <summary>
-    ''' Types a file name into the file dialog whose caption is title and presses its button.
+    ''' Types a file name into the File name box (the editable one) of the file dialog whose caption
+    ''' is title and presses its button.
     ''' </summary>
     Public Sub PickFile(ByVal title As String, ByVal file As String, ByVal button As String)
         WaitFor(Function() Ui(Function()
                                   For Each f As Form In Application.OpenForms
                                       If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
-                                          f.Controls.OfType(Of ComboBox)().First().Text = file
+                                          f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                           Return PressOn(title, button)
                                       End If
                                   Next
@@ -104,6 +146,25 @@ Friend Class Session
         Next
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' Raises the key events a key stroke raises on c, a control or menu item (the X server of
+    ''' the tests has no window manager to give the window the keyboard): KeyDown with the
+    ''' modifiers, or KeyPress per character.
+    ''' </summary>
+    Public Sub Press(ByVal c As Object, ByVal keyData As Keys)
+        Ui(Sub() Raise(c, "OnKeyDown", New KeyEventArgs(keyData)))
+    End Sub
+
+    Public Sub Type(ByVal c As Object, ByVal text As String)
+        For Each ch As Char In text
+            Ui(Sub() Raise(c, "OnKeyPress", New KeyPressEventArgs(ch)))
+        Next
+    End Sub
+
+    Public Shared Sub Raise(ByVal c As Object, ByVal name As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
 
     Public Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal timeout As Integer = 120000)
         Dim limit As Date = Now.AddMilliseconds(timeout)
