@@ -10,14 +10,20 @@ Partial Friend Class Session
         Return Path.Combine(Path.GetDirectoryName(GetType(Session).Assembly.Location), name)
     End Function
 
+    Public Sub CopyDefaults()
+        ' The data in hand of an earlier session in this process would pick B files.
+        RadioData.ReadOnlys.RMODEL = 0
+        For Each f As String In Directory.GetFiles(Path.GetDirectoryName(Shipped("x")), "*_default.rdf")
+            File.Copy(f, Path.Combine(Folder, Path.GetFileName(f)))
+        Next
+    End Sub
+
     ''' <summary>
     ''' Starts the program from a folder that holds the shipped default files, as a user keeps
     ''' them beside it, and waits for the model list to be ready.
     ''' </summary>
     Public Sub StartWithDefaults()
-        For Each f As String In Directory.GetFiles(Path.GetDirectoryName(Shipped("x")), "*_default.rdf")
-            File.Copy(f, Path.Combine(Folder, Path.GetFileName(f)))
-        Next
+        CopyDefaults()
         Start()
         WaitFor(Function() Ui(Function() Main.cmbType.Items.Contains("select model or read radio")))
     End Sub
@@ -45,7 +51,7 @@ Partial Friend Class Session
     ''' </summary>
     Public Sub OpenFile(ByVal file As String)
         Click(Sub() Main.mfileOpen.PerformClick())
-        PickFileName("Open", file, "Open")
+        PickFile("Open", file, "Open")
         WaitFor(Function() Ui(Function() Main.dgvChannel.Rows.Count = 8 AndAlso Application.OpenForms.Count = 1))
     End Sub
 
@@ -72,7 +78,7 @@ Partial Friend Class Session
         Ui(Sub()
                Dim g As DataGridView = Main.dgvChannel
                Dim e As New MouseEventArgs(MouseButtons.Right, 1, 10, g.GetRowDisplayRectangle(i, False).Top + 2, 0)
-               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {e})
+               Raise(g, "OnMouseDown", e)
                g.ContextMenuStrip.Show(g, e.Location)
            End Sub)
     End Sub
@@ -86,7 +92,7 @@ Partial Friend Class Session
                   Dim b As Drawing.Rectangle = m.Items.Cast(Of ToolStripItem)().First(Function(x) x.Text = item).Bounds
                   Dim e As New MouseEventArgs(MouseButtons.Left, 1, b.X + b.Width \ 2, b.Y + b.Height \ 2, 0)
                   For Each ev As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-                      GetType(ToolStrip).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {e})
+                      Raise(m, ev, e)
                   Next
               End Sub)
     End Sub
@@ -104,28 +110,6 @@ Partial Friend Class Session
                               End Function))
         Return w
     End Function
-
-    ''' <summary>
-    ''' Types a full path into the file name box of the file dialog whose caption is title and
-    ''' presses its button. (PickFile types into the first combo box, which in Mono's dialog is
-    ''' the file type list.)
-    ''' </summary>
-    Public Sub PickFileName(ByVal title As String, ByVal file As String, ByVal button As String)
-        WaitFor(Function() Ui(Function()
-                                  Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.Text = title)
-                                  If f Is Nothing Then Return False
-                                  f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                  FindButton(f, button).PerformClick()
-                                  Return True
-                              End Function))
-    End Sub
-
-    ''' <summary>
-    ''' Presses Enter in a box.
-    ''' </summary>
-    Public Sub PressEnter(ByVal box As Control)
-        Click(Sub() GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ChrW(13))}))
-    End Sub
 
     ''' <summary>
     ''' Types text into a box and moves on to the next control, as a user tabs out of it.
@@ -191,6 +175,55 @@ Public Class ChannelTests
         s.Ui(Sub() s.Main.cmdUp.PerformClick())
         Assert.StartsWith("Rx: 467.00000", s.Row(7))
         Assert.StartsWith("Rx: 460.00000", s.Row(0))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub EachRadioTypeShowsATypedFrequencyBackFromItsStoredValues()
+        Dim s As New Session()
+        s.CopyDefaults()
+        s.Plug(&HC8, &H91, "0560", "").LoadRdf(s.Type48File())
+        s.Start()
+        s.WaitFor(Function() s.Row(7).StartsWith("Rx: 467.00000"))
+        ' Type 48 from the read radio, then 21, 30 and 45 from defaults, and 22 from the B file a
+        ' pick loads with type-22 data in hand (as after reading such a radio).
+        For Each c As String() In {({"", "462.5625"}), ({"DTX-142-O", "162.5125"}), ({"DTX-145-O", "151.8125"}), ({"DTX-446-G", "412.3375"}), ({"22", ""}), ({"DTX-442-O", "462.5625"})}
+            If c(0) = "22" Then
+                s.Ui(Sub() RadioData.ReadOnlys.RMODEL = 22)
+                Continue For
+            End If
+            If c(0) <> "" Then s.Pick(c(0))
+            Dim w As frmConvChnl = s.EditChannel(1)
+            s.Type(w.txtRxFreq, c(1), w.txtTxFreq)
+            s.Type(w.txtTxFreq, c(1), w.cmbTxScc)
+            s.Click(Sub() w.cmdDone.PerformClick())
+            Dim f As String = CDbl(c(1)).ToString("0.00000")
+            s.WaitFor(Function() s.Row(1) = "Rx: " & f & ", 00 None, |Tx: " & f & ", 00 None|NB" OrElse s.Row(1) = "Rx: " & f & ", 00 None, |Tx: " & f & ", 00 None|")
+        Next
+        Assert.Equal(22, s.Ui(Function() CInt(RadioType)))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub DigitalCodesKeepTheirNinthBitAndPolarity()
+        Dim s As New Session()
+        s.StartWithDefaults()
+        s.Pick("DTX-445-O")
+        Dim w As frmConvChnl = s.EditChannel(0)
+        s.Ui(Sub()
+                 w.cmbRxScc.SelectedIndex = 102
+                 w.chkQCDecodePol.Checked = True
+                 w.cmbTxScc.SelectedIndex = 134
+                 w.chkQCEncodePol.Checked = True
+             End Sub)
+        s.Click(Sub() w.cmdDone.PerformClick())
+        s.WaitFor(Function() s.Row(0) = "Rx: 460.00000, DQC 411, |Tx: 460.00000, DQC 754|NB")
+        ' 411 is 265 (&H109) and 754 is 492 (&H1EC): the low bytes, the ninth bits (&H20, &H4), the
+        ' digital flags (&H80, &H10) and the inverted polarities (&H40, &H8).
+        Assert.Equal({9, &HFC, &HEC}, s.Ui(Function() {CInt(RadioData.ChanStruct(0, 2)), RadioData.ChanStruct(0, 3), RadioData.ChanStruct(0, 6)}))
+        w = s.EditChannel(0)
+        Assert.Equal({102, 134, 1, 1}, s.Ui(Function() {w.cmbRxScc.SelectedIndex, w.cmbTxScc.SelectedIndex, w.chkQCDecodePol.CheckState, w.chkQCEncodePol.CheckState}))
+        s.Click(Sub() w.cmdDone.PerformClick())
         s.Finish()
     End Sub
 

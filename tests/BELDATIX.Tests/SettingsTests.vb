@@ -13,22 +13,22 @@ Public Class SettingsTests
         s.Type(s.Main.rtbCustID, "FLEET 7", tot)
         ' Out of range: the program says so and the box gets back the value it had.
         s.Ui(Sub() tot.Text = "300")
-        s.PressEnter(tot)
+        s.Click(Sub() Session.Raise(tot, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
         s.Answer("Out of Range!", "OK")
         s.WaitFor(Function() s.Ui(Function() tot.Text = "60"))
         ' An emptied box gets back the value it had too.
         s.Ui(Sub() tot.Text = "")
-        s.PressEnter(tot)
+        s.Type(tot, vbCr)
         s.WaitFor(Function() s.Ui(Function() tot.Text = "60"))
         s.Ui(Sub() tot.Text = "120")
-        s.PressEnter(tot)
+        s.Type(tot, vbCr)
         s.Ui(Sub()
                  s.Main.chkPowerSave.Checked = True
                  s.Main.chkQuickSleep.Checked = True
                  s.Main.chk_Aux_Out_On.Checked = True
              End Sub)
         s.Click(Sub() s.Main.mfileSave.PerformClick())
-        s.PickFileName("Save As", saved, "Save")
+        s.PickFile("Save As", saved, "Save")
         s.WaitFor(Function() File.Exists(saved) AndAlso New FileInfo(saved).Length = 561)
         Dim buf() As Byte = File.ReadAllBytes(saved).Skip(48).ToArray()
         Assert.Equal("FLEET 7", Text.Encoding.ASCII.GetString(buf, 88, 35).TrimEnd(Chr(0)))
