@@ -23,7 +23,7 @@ Partial Friend Class Session
     ''' The text of the open message box whose caption is title ("" if none), as Mono's box holds it.
     ''' </summary>
     Public Function MessageText(ByVal title As String) As String
-        For Each f As Form In Application.OpenForms
+        For Each f As Form In Windows()
             If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
                 Dim t As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 If t IsNot Nothing Then Return CStr(t.GetValue(f))

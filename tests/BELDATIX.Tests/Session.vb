@@ -119,7 +119,7 @@ Friend Class Session
     End Sub
 
     Private Function PressOn(ByVal title As String, ByVal button As String) As Boolean
-        For Each f As Form In Application.OpenForms
+        For Each f As Form In Windows()
             If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
                 Dim b As Button = FindButton(f, button)
                 If b IsNot Nothing Then
@@ -137,7 +137,7 @@ Friend Class Session
     ''' </summary>
     Public Sub PickFile(ByVal title As String, ByVal file As String, ByVal button As String)
         WaitFor(Function() Ui(Function()
-                                  For Each f As Form In Application.OpenForms
+                                  For Each f As Form In Windows()
                                       If f IsNot Main AndAlso f.Visible AndAlso f.Text = title Then
                                           f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                           Return PressOn(title, button)
@@ -146,6 +146,14 @@ Friend Class Session
                                   Return False
                               End Function))
     End Sub
+
+    ''' <summary>
+    ''' The shown windows of the UI thread that calls it: Application.OpenForms holds every
+    ''' session's, and forms not shown yet.
+    ''' </summary>
+    Public Shared Function Windows() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not f.InvokeRequired).ToList()
+    End Function
 
     Public Shared Function FindButton(ByVal c As Control, ByVal text As String) As Button
         For Each child As Control In c.Controls
