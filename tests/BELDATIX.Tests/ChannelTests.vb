@@ -52,7 +52,7 @@ Partial Friend Class Session
     Public Sub OpenFile(ByVal file As String)
         Click(Sub() Main.mfileOpen.PerformClick())
         PickFile("Open", file, "Open")
-        WaitFor(Function() Ui(Function() Main.dgvChannel.Rows.Count = 8 AndAlso Session.Windows().Count = 1))
+        WaitFor(Function() Ui(Function() Main.dgvChannel.Rows.Count = 8 AndAlso Windows().Count = 1))
     End Sub
 
     ''' <summary>
@@ -105,7 +105,7 @@ Partial Friend Class Session
         Click(Sub() Main.cmdEdit.PerformClick())
         Dim w As frmConvChnl = Nothing
         WaitFor(Function() Ui(Function()
-                                  w = Session.Windows().OfType(Of frmConvChnl)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = " Channel " & (i + 1))
+                                  w = Windows().OfType(Of frmConvChnl)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = " Channel " & (i + 1))
                                   Return w IsNot Nothing AndAlso w.cmbRxScc.SelectedIndex >= 0
                               End Function))
         Return w

@@ -42,7 +42,7 @@ Public Class DataFileTests
         s.Ui(Sub() s.Main.chkPowerSave.Checked = True)
         s.Click(Sub() s.Main.mfileSave.PerformClick())
         s.PickFile("Save As", saved, "Save")
-        s.WaitFor(Function() File.Exists(saved) AndAlso s.Ui(Function() Session.Windows().Count = 1))
+        s.WaitFor(Function() File.Exists(saved) AndAlso s.Ui(Function() s.Windows().Count = 1))
         s.Pick("DTX-445-O")
         s.Click(Sub() s.Main.mfileOpen.PerformClick())
         s.PickFile("Open", saved, "Open")

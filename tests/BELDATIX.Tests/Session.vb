@@ -44,8 +44,11 @@ Friend Class Session
 
     Private Shared running As Session
 
+    Private others As New List(Of Form)
+
     Public Sub Start()
         running = Me
+        others = Application.OpenForms.Cast(Of Form)().ToList()
         Dim ui As New Thread(Sub()
                                  Main = BELDATIX.My.MyProject.Forms.frmMain
                                  Dim pump As New System.Windows.Forms.Timer With {.Interval = 20}
@@ -148,11 +151,11 @@ Friend Class Session
     End Sub
 
     ''' <summary>
-    ''' The shown windows of the UI thread that calls it: Application.OpenForms holds every
-    ''' session's, and forms not shown yet.
+    ''' The shown windows of this session: Application.OpenForms holds those of every session of
+    ''' the run.
     ''' </summary>
-    Public Shared Function Windows() As List(Of Form)
-        Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not f.InvokeRequired).ToList()
+    Public Function Windows() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not others.Contains(f)).ToList()
     End Function
 
     Public Shared Function FindButton(ByVal c As Control, ByVal text As String) As Button

@@ -46,13 +46,13 @@ Public Class SettingsTests
         s.Click(Sub() s.Main.mRadioID.PerformClick())
         Dim w As frmReadOnlyHidden = Nothing
         s.WaitFor(Function() s.Ui(Function()
-                                      w = Session.Windows().OfType(Of frmReadOnlyHidden)().FirstOrDefault(Function(f) f.Visible)
+                                      w = s.Windows().OfType(Of frmReadOnlyHidden)().FirstOrDefault(Function(f) f.Visible)
                                       Return w IsNot Nothing AndAlso w.Text = " Radio Information"
                                   End Function))
         Assert.Equal({"Case Serial Number: A0001", "Firmware Version:  30.04", "Maximum Frequency:  470.00000 MHz", "Minimum Frequency:  450.00000 MHz", "Date of Manufacture:  2024 week 1"},
                      s.Ui(Function() {w.lblSERIALN.Text, w.lblFWRev.Text, w.lblMaxFreq.Text, w.lblMinFreq.Text, w.lblEEDOM.Text}))
         s.Answer(" Radio Information", "OK")
-        s.WaitFor(Function() s.Ui(Function() Session.Windows().Count = 1))
+        s.WaitFor(Function() s.Ui(Function() s.Windows().Count = 1))
         s.Finish()
     End Sub
 End Class
