@@ -474,28 +474,7 @@ Partial Public Class frmAlign
             chkInvPow.CheckState = CheckState.Unchecked
         End If
         FraPwrIndChan.Enabled = False 'this greys out the frame
-        ' Low and high per-channel levels use the same channel order 0 to 7 as the channel options
-        ' 18 to 25.
-        _txtSelect_18.Text = CStr(currAlignmentData.IndPWRL(0))
-        _txtSelect_19.Text = CStr(currAlignmentData.IndPWRL(1))
-        _txtSelect_20.Text = CStr(currAlignmentData.IndPWRL(2))
-        _txtSelect_21.Text = CStr(currAlignmentData.IndPWRL(3))
-        _txtSelect_22.Text = CStr(currAlignmentData.IndPWRL(4))
-        _txtSelect_23.Text = CStr(currAlignmentData.IndPWRL(5))
-        _txtSelect_24.Text = CStr(currAlignmentData.IndPWRL(6))
-        _txtSelect_25.Text = CStr(currAlignmentData.IndPWRL(7))
-
-        _txtSelect_38.Text = CStr(currAlignmentData.IndPWRH(0))
-        _txtSelect_39.Text = CStr(currAlignmentData.IndPWRH(1))
-        _txtSelect_40.Text = CStr(currAlignmentData.IndPWRH(2))
-        _txtSelect_41.Text = CStr(currAlignmentData.IndPWRH(3))
-        _txtSelect_42.Text = CStr(currAlignmentData.IndPWRH(4))
-        _txtSelect_43.Text = CStr(currAlignmentData.IndPWRH(5))
-        _txtSelect_44.Text = CStr(currAlignmentData.IndPWRH(6))
-        _txtSelect_45.Text = CStr(currAlignmentData.IndPWRH(7))
-
-        _txtSelect_14.Text = CStr(currAlignmentData.PWRL)
-        _txtSelect_15.Text = CStr(currAlignmentData.PWRH)
+        ShowPowerLevels()
 
         ' Starts on option 14 with channel row 0 selected.
         _OptSelect_14.Checked = True
@@ -530,6 +509,34 @@ Partial Public Class frmAlign
         _hsbAdjust_5.Enabled = False 'disables when first loaded
         LoadPowerData = LoadOK
     End Function
+
+    ''' <summary>
+    ''' Fills the power boxes from the alignment data read from the radio.
+    ''' </summary>
+    Private Sub ShowPowerLevels()
+        ' Low and high per-channel levels use the same channel order 0 to 7 as the channel options
+        ' 18 to 25.
+        _txtSelect_18.Text = CStr(currAlignmentData.IndPWRL(0))
+        _txtSelect_19.Text = CStr(currAlignmentData.IndPWRL(1))
+        _txtSelect_20.Text = CStr(currAlignmentData.IndPWRL(2))
+        _txtSelect_21.Text = CStr(currAlignmentData.IndPWRL(3))
+        _txtSelect_22.Text = CStr(currAlignmentData.IndPWRL(4))
+        _txtSelect_23.Text = CStr(currAlignmentData.IndPWRL(5))
+        _txtSelect_24.Text = CStr(currAlignmentData.IndPWRL(6))
+        _txtSelect_25.Text = CStr(currAlignmentData.IndPWRL(7))
+
+        _txtSelect_38.Text = CStr(currAlignmentData.IndPWRH(0))
+        _txtSelect_39.Text = CStr(currAlignmentData.IndPWRH(1))
+        _txtSelect_40.Text = CStr(currAlignmentData.IndPWRH(2))
+        _txtSelect_41.Text = CStr(currAlignmentData.IndPWRH(3))
+        _txtSelect_42.Text = CStr(currAlignmentData.IndPWRH(4))
+        _txtSelect_43.Text = CStr(currAlignmentData.IndPWRH(5))
+        _txtSelect_44.Text = CStr(currAlignmentData.IndPWRH(6))
+        _txtSelect_45.Text = CStr(currAlignmentData.IndPWRH(7))
+
+        _txtSelect_14.Text = CStr(currAlignmentData.PWRL)
+        _txtSelect_15.Text = CStr(currAlignmentData.PWRH)
+    End Sub
 	
 	Private Function LoadMiscData() As Boolean
 		Dim LoadOK As Boolean

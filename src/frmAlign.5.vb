@@ -226,24 +226,7 @@ Partial Public Class frmAlign
             Case "&Power"
                 ' re-assign the saved values to the controls; TunePower also comes here for a
                 ' deleted channel before it has set NowTuning and OldValue.
-                _txtSelect_14.Text = CStr(currAlignmentData.PWRL)
-                _txtSelect_15.Text = CStr(currAlignmentData.PWRH)
-                _txtSelect_18.Text = CStr(currAlignmentData.IndPWRL(0))
-                _txtSelect_19.Text = CStr(currAlignmentData.IndPWRL(1))
-                _txtSelect_20.Text = CStr(currAlignmentData.IndPWRL(2))
-                _txtSelect_21.Text = CStr(currAlignmentData.IndPWRL(3))
-                _txtSelect_22.Text = CStr(currAlignmentData.IndPWRL(4))
-                _txtSelect_23.Text = CStr(currAlignmentData.IndPWRL(5))
-                _txtSelect_24.Text = CStr(currAlignmentData.IndPWRL(6))
-                _txtSelect_25.Text = CStr(currAlignmentData.IndPWRL(7))
-                _txtSelect_38.Text = CStr(currAlignmentData.IndPWRH(0))
-                _txtSelect_39.Text = CStr(currAlignmentData.IndPWRH(1))
-                _txtSelect_40.Text = CStr(currAlignmentData.IndPWRH(2))
-                _txtSelect_41.Text = CStr(currAlignmentData.IndPWRH(3))
-                _txtSelect_42.Text = CStr(currAlignmentData.IndPWRH(4))
-                _txtSelect_43.Text = CStr(currAlignmentData.IndPWRH(5))
-                _txtSelect_44.Text = CStr(currAlignmentData.IndPWRH(6))
-                _txtSelect_45.Text = CStr(currAlignmentData.IndPWRH(7))
+                ShowPowerLevels()
 
                 ' re-enable group of controls on the radio channel combination 
                 _OptSelect_14.Enabled = True
