@@ -265,7 +265,9 @@ Partial Friend Class frmConvChnl
                 End If
         End Select
         ' Show is not modal, so the caller's thread continues into loading the data and then into
-        ' the wait loop.
+        ' the wait loop. Mono maps a form only after its Load, so it is hidden and shown again to
+        ' appear now.
+        Visible = False
         Show()
 
         If (Not Default_Renamed) Then
