@@ -529,7 +529,9 @@ ErrorHandler:
         txtRxFreq.SelectionLength = Len(txtRxFreq.Text)
     End Sub
 	
-    Private Sub txtRxFreq_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtRxFreq.Leave
+    ' Validated follows Validating, as VB6's LostFocus followed Validate: EnterFreq has committed
+    ' the entry, or put the last one back, before the range check reads it.
+    Private Sub txtRxFreq_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtRxFreq.Validated
         Dim ReturnVal As Boolean
         ' Leaving the field always switches the channel to manual entry, even when the text is
         ' unchanged.

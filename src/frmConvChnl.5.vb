@@ -151,7 +151,8 @@ Partial Friend Class frmConvChnl
 		txtTxFreq.SelectionLength = Len(txtTxFreq.Text)
 	End Sub
 	
-	Private Sub txtTxFreq_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTxFreq.Leave
+	' Runs after Validating, like txtRxFreq_Leave.
+	Private Sub txtTxFreq_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTxFreq.Validated
 		cmbRxFrqTable.SelectedIndex = 0
 		Select Case RadioType
 			Case 21

@@ -205,6 +205,20 @@ Public Class ChannelTests
     End Sub
 
     <Fact>
+    Public Sub NonNumericFrequencyLeftByTheFocusGivesBackTheCommittedOne()
+        Dim s As New Session()
+        s.StartWithDefaults()
+        s.Pick("DTX-445-O")
+        Dim w As frmConvChnl = s.EditChannel(0)
+        s.Type(w.txtRxFreq, "abc", w.txtTxFreq)
+        s.Type(w.txtTxFreq, "abc", w.cmbTxScc)
+        Assert.Equal({"460.00000", "460.00000"}, s.Ui(Function() {w.txtRxFreq.Text, w.txtTxFreq.Text}))
+        s.Click(Sub() w.cmdDone.PerformClick())
+        s.WaitFor(Function() s.Row(0).StartsWith("Rx: 460.00000, 00 None, |Tx: 460.00000"))
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub DigitalCodesKeepTheirNinthBitAndPolarity()
         Dim s As New Session()
         s.StartWithDefaults()
