@@ -154,6 +154,18 @@ Public Class ChannelTests
     End Sub
 
     <Fact>
+    Public Sub DownMovesAChannelOfTheDTX142GDefaults()
+        Dim s As New Session()
+        s.StartWithDefaults()
+        s.Pick("DTX-142-G")
+        Dim third As String = s.Row(2)
+        s.Ui(Sub() s.Main.dgvChannel.CurrentCell = s.Main.dgvChannel.Item(0, 2))
+        s.Ui(Sub() s.Main.cmdDown.PerformClick())
+        Assert.Equal(third, s.Row(3))
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub UpAndDownMoveTheSelectedChannel()
         Dim s As New Session()
         ' Type 48 keeps its frequencies as text beside the channel bytes: they move as well.
