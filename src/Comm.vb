@@ -2115,6 +2115,7 @@ ProgRad_Sub_End:
         Or (Rtype = 22 And (sline <> "RADIOTYPE=DTX142C" And sline <> "RADIOTYPE=DTX442C")) _
         Or (Rtype = 30 And (sline <> "RADIOTYPE=DTX145D" And sline <> "RADIOTYPE=DTX445D")) Then
             MsgBox("This file is not for this radio!")
+            FileClose(fnumber)
             UpgradeFirmware = False
             GoTo updatefwsubend
         End If
@@ -2129,6 +2130,7 @@ ProgRad_Sub_End:
 
         If rtn <> Echo Then
             MsgBox("No response from radio!")
+            FileClose(fnumber)
             UpgradeFirmware = False
             GoTo updatefwsubend
         End If
@@ -2156,7 +2158,7 @@ ProgRad_Sub_End:
                     'Continue
                 Else
                     'Break in address occured... write data
-                    If addrlow <> 0 Or addrhi <> 0 Then 'only if there is data
+                    If addrhi <> 0 Then 'only if there is data
                         wblock(addrlow, FBuf, progok)
 
                         For i = 1 To 8
@@ -2322,7 +2324,10 @@ updatefwsubend:
                 Exit Function
         End Select
 
-        If Not Test_Com() Then Return False
+        If Not Test_Com() Then
+            FileClose(fnumber)
+            Return False
+        End If
 
         'Make sure the radio is in progmode
         rtn = "*04"
@@ -2330,6 +2335,7 @@ updatefwsubend:
 
         If rtn <> Echo Then
             MsgBox("No response from radio!")
+            FileClose(fnumber)
             UpgradeFirmware168 = False
             Exit Function
         End If
@@ -2357,7 +2363,7 @@ updatefwsubend:
                         'Continue
                     Else
                         'Break in address occured... write data
-                        If addrlow <> 0 Or addrhi <> 0 Then 'only if there is data
+                        If addrhi <> 0 Then 'only if there is data
                             wblock1(addrlow, tmpBsp, progok)
                             For i = 1 To 8
                                 outbuf(addrlow + i - 1) = tmpBsp(i)
@@ -2375,13 +2381,11 @@ updatefwsubend:
                         addrhi = low Mod 8
 
                         ' Unlike UpgradeFirmware, a block entered part way is not read back from
-                        ' the radio first.
-                        If addrhi = 0 Then
-                            'Create a new block in this case
-                            For index = 1 To 8
-                                tmpBsp(index) = 0
-                            Next index
-                        End If
+                        ' the radio first: the bytes before its offset are zeros.
+                        'Create a new block in this case
+                        For index = 1 To 8
+                            tmpBsp(index) = 0
+                        Next index
                     End If
                     Do
                         tmpBsp(addrhi + 1) = CByte("&H" & Mid(sline, record, 2))
