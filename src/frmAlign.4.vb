@@ -233,7 +233,7 @@ Partial Public Class frmAlign
 		ElseIf InStr(ModelName, "445-O") Then 
 			' Only firmware revision 30.04 gets separate low, center and high reference
 			' frequencies. Every other revision uses one frequency for all three.
-			If FWRev = 30.04 Then
+			If FWRev = 30.04F Then
 				If Index = 1 Then txtFreq.Text = "460.00000"
 				If Index = 2 Then txtFreq.Text = "467.99375"
 				If Index = 3 Then txtFreq.Text = "468.00625"

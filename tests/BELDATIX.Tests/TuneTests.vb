@@ -87,6 +87,8 @@ Public Class TuneTests
         Assert.Equal({100, 127, 73}, {Box(s, a._txtSelect_1), Box(s, a._txtSelect_2), Box(s, a._txtSelect_3)})
         Assert.Equal("6E", TuneOne(s, a.cmdFreq, a._OptSelect_1, a._cmdTune_1, a._hsbAdjust_1, a._cmdSave_1))
         Assert.Equal(110, Box(s, a._txtSelect_1))
+        ' Firmware 30.04 has a low reference frequency of its own.
+        Assert.Equal("460.00000", s.Ui(Function() a.txtFreq.Text))
         ' 255 - 110; (127 - 110) / 108 * 256 = 40.3; (110 - 73) / 108 * 256 = 87.7
         Assert.Equal({145, 40, 88}, s.Radio.Memory.Skip(&H11C).Take(3).Select(Function(b) CInt(b)))
         ExitTune(s, a)
