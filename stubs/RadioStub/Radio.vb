@@ -1,6 +1,6 @@
 ' RadioStub: a stand-in for the radio hardware, which these machines lack.
 ' It serves a pseudo-terminal linked as "COMn" in a folder, echoes every byte twice and answers
-' the program's commands (see /work/shared/RADIO.md and src/Comm.vb) from a real memory image
+' the program's commands (see ../shared/RADIO.md and src/Comm.vb) from a real memory image
 ' (Memory) and a firmware flash array (Flash). Nothing is canned.
 Imports System.IO
 Imports System.Runtime.InteropServices
