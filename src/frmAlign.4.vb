@@ -474,7 +474,7 @@ Partial Public Class frmAlign
             chkInvPow.CheckState = CheckState.Unchecked
         End If
         FraPwrIndChan.Enabled = False 'this greys out the frame
-        ShowPowerLevels(currAlignmentData.IndPWRL, currAlignmentData.IndPWRH, currAlignmentData.PWRL, currAlignmentData.PWRH)
+        ShowPowerLevels()
 
         ' Starts on option 14 with channel row 0 selected.
         _OptSelect_14.Checked = True
@@ -511,32 +511,31 @@ Partial Public Class frmAlign
     End Function
 
     ''' <summary>
-    ''' Fills the power boxes: per-channel levels of the low table in 18 to 25 and of the high table
-    ''' in 38 to 45, the all-channel levels in 14 (low) and 15 (high).
+    ''' Fills the power boxes from the alignment data read from the radio.
     ''' </summary>
-    Private Sub ShowPowerLevels(ByVal low() As Byte, ByVal high() As Byte, ByVal allLow As Byte, ByVal allHigh As Byte)
+    Private Sub ShowPowerLevels()
         ' Low and high per-channel levels use the same channel order 0 to 7 as the channel options
         ' 18 to 25.
-        _txtSelect_18.Text = CStr(low(0))
-        _txtSelect_19.Text = CStr(low(1))
-        _txtSelect_20.Text = CStr(low(2))
-        _txtSelect_21.Text = CStr(low(3))
-        _txtSelect_22.Text = CStr(low(4))
-        _txtSelect_23.Text = CStr(low(5))
-        _txtSelect_24.Text = CStr(low(6))
-        _txtSelect_25.Text = CStr(low(7))
+        _txtSelect_18.Text = CStr(currAlignmentData.IndPWRL(0))
+        _txtSelect_19.Text = CStr(currAlignmentData.IndPWRL(1))
+        _txtSelect_20.Text = CStr(currAlignmentData.IndPWRL(2))
+        _txtSelect_21.Text = CStr(currAlignmentData.IndPWRL(3))
+        _txtSelect_22.Text = CStr(currAlignmentData.IndPWRL(4))
+        _txtSelect_23.Text = CStr(currAlignmentData.IndPWRL(5))
+        _txtSelect_24.Text = CStr(currAlignmentData.IndPWRL(6))
+        _txtSelect_25.Text = CStr(currAlignmentData.IndPWRL(7))
 
-        _txtSelect_38.Text = CStr(high(0))
-        _txtSelect_39.Text = CStr(high(1))
-        _txtSelect_40.Text = CStr(high(2))
-        _txtSelect_41.Text = CStr(high(3))
-        _txtSelect_42.Text = CStr(high(4))
-        _txtSelect_43.Text = CStr(high(5))
-        _txtSelect_44.Text = CStr(high(6))
-        _txtSelect_45.Text = CStr(high(7))
+        _txtSelect_38.Text = CStr(currAlignmentData.IndPWRH(0))
+        _txtSelect_39.Text = CStr(currAlignmentData.IndPWRH(1))
+        _txtSelect_40.Text = CStr(currAlignmentData.IndPWRH(2))
+        _txtSelect_41.Text = CStr(currAlignmentData.IndPWRH(3))
+        _txtSelect_42.Text = CStr(currAlignmentData.IndPWRH(4))
+        _txtSelect_43.Text = CStr(currAlignmentData.IndPWRH(5))
+        _txtSelect_44.Text = CStr(currAlignmentData.IndPWRH(6))
+        _txtSelect_45.Text = CStr(currAlignmentData.IndPWRH(7))
 
-        _txtSelect_14.Text = CStr(allLow)
-        _txtSelect_15.Text = CStr(allHigh)
+        _txtSelect_14.Text = CStr(currAlignmentData.PWRL)
+        _txtSelect_15.Text = CStr(currAlignmentData.PWRH)
     End Sub
 	
 	Private Function LoadMiscData() As Boolean

@@ -226,7 +226,7 @@ Partial Public Class frmAlign
             Case "&Power"
                 ' re-assign the saved values to the controls; TunePower also comes here for a
                 ' deleted channel before it has set NowTuning and OldValue.
-                ShowPowerLevels(currAlignmentData.IndPWRL, currAlignmentData.IndPWRH, currAlignmentData.PWRL, currAlignmentData.PWRH)
+                ShowPowerLevels()
 
                 ' re-enable group of controls on the radio channel combination 
                 _OptSelect_14.Enabled = True

@@ -44,9 +44,25 @@ Partial Public Class frmAlign
                 outBuf(251) = outBuf(251) Or &H20S
             End If
         End If
-        ' Shows the stored high table where the low one stands and the low where the high, so the
-        ' commit below saves them swapped.
-        ShowPowerLevels(currAlignmentData.IndPWRH, currAlignmentData.IndPWRL, currAlignmentData.PWRH, currAlignmentData.PWRL)
+        ' Shows the stored high and low power indication tables, eight entries each.
+        _txtSelect_18.Text = CStr(currAlignmentData.IndPWRH(0))
+        _txtSelect_19.Text = CStr(currAlignmentData.IndPWRH(1))
+        _txtSelect_20.Text = CStr(currAlignmentData.IndPWRH(2))
+        _txtSelect_21.Text = CStr(currAlignmentData.IndPWRH(3))
+        _txtSelect_22.Text = CStr(currAlignmentData.IndPWRH(4))
+        _txtSelect_23.Text = CStr(currAlignmentData.IndPWRH(5))
+        _txtSelect_24.Text = CStr(currAlignmentData.IndPWRH(6))
+        _txtSelect_25.Text = CStr(currAlignmentData.IndPWRH(7))
+        _txtSelect_38.Text = CStr(currAlignmentData.IndPWRL(0))
+        _txtSelect_39.Text = CStr(currAlignmentData.IndPWRL(1))
+        _txtSelect_40.Text = CStr(currAlignmentData.IndPWRL(2))
+        _txtSelect_41.Text = CStr(currAlignmentData.IndPWRL(3))
+        _txtSelect_42.Text = CStr(currAlignmentData.IndPWRL(4))
+        _txtSelect_43.Text = CStr(currAlignmentData.IndPWRL(5))
+        _txtSelect_44.Text = CStr(currAlignmentData.IndPWRL(6))
+        _txtSelect_45.Text = CStr(currAlignmentData.IndPWRL(7))
+        _txtSelect_15.Text = CStr(currAlignmentData.PWRL)
+        _txtSelect_14.Text = CStr(currAlignmentData.PWRH)
         _OptSelect_14.Checked = True
         _OptSelect_18.Checked = True
         ' FB in the command is hex for 251, the same index as the outBuf entry whose value follows
