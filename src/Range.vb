@@ -102,7 +102,7 @@ Module Range
 		
 		Select Case ModelName
 			' Models 142 and 145 use a fixed band of 136 to 174.265 MHz, while 442 and 445 read
-			' the radio's own limits. Any other model keeps whatever limits the last check set.
+			' the radio's own limits. Any other model has no band here and passes every value.
 			Case "DR-142-O", "DR-142-G", "DTX-142-G", "DTX-142-O"
 				thisMin = 136
 				thisMax = 174.265
@@ -115,6 +115,9 @@ Module Range
 			Case "DTX-445-G", "DTX-445-O", "DR-445-G", "DR-445-O"
 				thisMax = Val(FreqToStr3(RadioData.ReadOnlys.RADFRQH))
 				thisMin = Val(FreqToStr3(RadioData.ReadOnlys.RADFRQL))
+			Case Else
+				thisMin = 0
+				thisMax = Double.MaxValue
 		End Select
 		
 		If field.Text = "" Then
@@ -126,12 +129,13 @@ Module Range
 			Return True
 		End If
 		
-		' Out-of-range values only change colors here, and the function returns True in every
-		' case.
+		' An out-of-range value shows red while the message is open and returns False.
 		If CDbl(field.Text) < thisMin Or CDbl(field.Text) > thisMax Then
             field.ForeColor = System.Drawing.Color.Red
+			MsgBox("Value must be between " & thisMin & " and " & thisMax, MsgBoxStyle.Exclamation, "Out of Range!")
             field.ForeColor = System.Drawing.Color.Black
             field.BackColor = System.Drawing.Color.White
+			Return False
 		End If
 		Return True
 	End Function

@@ -231,6 +231,26 @@ Public Class ChannelTests
     End Sub
 
     <Fact>
+    Public Sub FrequencyOutsideTheModelsBandIsRefusedWithAWarning()
+        Dim s As New Session()
+        s.StartWithDefaults()
+        s.Pick("DTX-445-O")
+        Dim w As frmConvChnl = s.EditChannel(0)
+        s.Ui(Sub()
+                 w.txtRxFreq.Focus()
+                 w.txtRxFreq.Text = "300"
+             End Sub)
+        s.Click(Sub() w.txtTxFreq.Focus())
+        s.Answer("Out of Range!", "OK", 30000)
+        ' The box keeps the focus until it holds a frequency of the band (450 to 470 MHz).
+        Assert.Same(w.txtRxFreq, s.Ui(Function() w.ActiveControl))
+        s.Type(w.txtRxFreq, "462.5", w.txtTxFreq)
+        s.Click(Sub() w.cmdDone.PerformClick())
+        s.WaitFor(Function() s.Row(0).StartsWith("Rx: 462.50000, 00 None, |Tx: 460.00000"))
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub DigitalCodesKeepTheirNinthBitAndPolarity()
         Dim s As New Session()
         s.StartWithDefaults()
