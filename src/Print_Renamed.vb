@@ -253,6 +253,8 @@ Module Print_Renamed
         RxMod = ""
         strTXcode = ""
         strRXcode = ""
+        RXstring = ""
+        TXstring = ""
 
         PrintJMX141Channel = False
 
@@ -267,7 +269,9 @@ Module Print_Renamed
         strTXcode = frmConvChnl.cmbTxScc.Items(data.TxSCC)
         If data.TxSCC > 51 Then strTXcode = strTXcode & "   ENCODE INVERT: " & BoolYesNo(data.QCEncodePol)
         '***************BANDWIDTH******************
-        If data.TableFreq = 0 Then
+        ' Types 22, 30, 48 and 45 keep the frequencies in the channel whatever byte 7 holds, as
+        ' the grid shows them; for the others a table channel's RX and TX lines stay empty.
+        If data.TableFreq = 0 Or RadioType = 22 Or RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
             '******************************************
             If RadioType = 45 Then
                 ' Type 45 prints no bandwidth.
@@ -334,7 +338,8 @@ Module Print_Renamed
             If (ModelName = "DTX-145-G" Or ModelName = "DTX-145-O") Or
                 (ModelName = "DTX-445-G" Or ModelName = "DTX-445-O") Or
                 (ModelName = "DTX-446-O") Or (ModelName = "DTX-445-H") Or
-                (ModelName = "DTX-446-G") Then
+                (ModelName = "DTX-446-G") Or (ModelName = "DTX-145M") Or
+                (Left(ModelName, 3) = "DT-") Then
 
                 If InStr(ModelName, "446-G") Then
                     freq = RadioChannelData.B_ChanStruct(Chan, 5) * 256 + RadioChannelData.B_ChanStruct(Chan, 4)
@@ -374,7 +379,7 @@ Module Print_Renamed
             End If
             JMX141Chnl.TxFreq = ChanStruct(Chan, 5) * 64 + ChanStruct(Chan, 4)
         End If
-        ' A nonzero byte 7 makes PrintJMX141Channel leave RXstring and TXstring as they were.
+        ' A nonzero byte 7 makes PrintJMX141Channel print no frequency for types 7, 11 and 21.
         JMX141Chnl.TableFreq = ChanStruct(Chan, 7)
 
         ' Read channel code squelch
@@ -416,9 +421,9 @@ Module Print_Renamed
         ' End of read channel code squelch
 
         If ChanStruct(Chan, 3) And &H10S Then
-            ' Bit 0x10 marks a table-based transmit code, with bit 0x04 as its ninth bit. The
-            ' lookup and index mapping are the same as for receive.
-            codesquelch = ChanStruct(Chan, 2)
+            ' Bit 0x10 marks a table-based transmit code in byte 6, with bit 0x04 as its ninth bit.
+            ' The lookup and index mapping are the same as for receive.
+            codesquelch = ChanStruct(Chan, 6)
             If ChanStruct(Chan, 3) And &H4S Then
                 codesquelch = codesquelch + 256
             End If
