@@ -235,6 +235,9 @@ Module Print_Renamed
             e.Graphics.DrawString(inbuf(271), fheader, Brushes.Black, 125, Line)
             e.Graphics.DrawString(inbuf(281), fheader, Brushes.Black, 225, Line)
         End If
+        ftable1.Dispose()
+        ftable.Dispose()
+        fheader.Dispose()
 
     End Sub
 
