@@ -588,10 +588,11 @@ Module Types
                 Loop Until YP = True
                 ' After both loops LowFreq < target <= HighFreq. HighFreq is the first 250 Hz grid
                 ' point, counted from minFreq, at or above the target. The second loop never
-                ' advances, because FreqIf has already reached the target in the first loop.
-                LowDiff = Int(LowFreq - (FreqCode * 1000000))
+                ' advances, because FreqIf has already reached the target in the first loop. The
+                ' nearer of the two is taken, HighFreq on a tie.
+                LowDiff = Int((FreqCode * 1000000) - LowFreq)
                 HighDiff = Int(HighFreq - (FreqCode * 1000000))
-                If LowDiff > HighDiff Then
+                If LowDiff < HighDiff Then
                     FreqCode = LowFreq / 1000000
                 Else
                     FreqCode = HighFreq / 1000000

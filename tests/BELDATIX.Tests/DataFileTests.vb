@@ -33,6 +33,20 @@ Public Class DataFileTests
     End Sub
 
     <Fact>
+    Public Sub Type22FileShowsAFrequencyOnItsNearest250HzStep()
+        Dim s As New Session()
+        s.StartWithDefaults()
+        ' Channel 1's correction byte one above the default's puts it at 460.0001 MHz.
+        Dim f() As Byte = File.ReadAllBytes(Session.Shipped("DTX-442-OB_default.rdf"))
+        f(48 + 177) = 131
+        Dim name As String = Path.Combine(s.Folder, "offset.rdf")
+        File.WriteAllBytes(name, f)
+        s.OpenFile(name)
+        Assert.StartsWith("Rx: 460.00000,", s.Row(0))
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub SavedFileReopensWithItsChannelsAndSettings()
         Dim s As New Session()
         Dim saved As String = Path.Combine(s.Folder, "mine.rdf")
