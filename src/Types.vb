@@ -711,9 +711,7 @@ Module Types
                 FreqOffset = 396.35
             End If
             If InStr(ModelName, "446-G") Then
-                ' For 446-G, FreqOffset is a ratio here, so the correction below grows with FreqIf
-                ' squared rather than with FreqIf as for the other models.
-                FreqOffset = 358.35 / FreqIf
+                FreqOffset = 358.35
             End If
             If TXorRX Then
                 ' Values above 128 are read as a signed byte: 200 becomes -56 and 255 becomes -1,
