@@ -143,6 +143,7 @@ Module DiskLayer
 			ModelName = SourceRadio.ModelName
 			ModelName = RTrim(ModelName)
 			MURS = False
+			DTOnly = False
 			' Older names ending in L or H, or in G or O without a hyphen, map to the current -G
 			' and -O forms. Names not listed are kept as read.
 			Select Case ModelName
@@ -244,10 +245,10 @@ Module DiskLayer
 				MemMapID = 5
 			Case 30
 				' 60 = DTXx45 from FW V4.60 thru FW V5.33
-				mem_map_id = 60
+				MemMapID = 60
 			Case 48
 				' 65 = DTXx45 from FW V5.60
-				mem_map_id = 65
+				MemMapID = 65
 		End Select
 		readData = True
 		

@@ -116,7 +116,7 @@ Module Globals_Renamed
     Public ModelDescription As String
     Public Model As Byte
     ''' <summary>
-    ''' readData stores map IDs 60 and 65 here, while the other types set MemMapID.
+    ''' Set by nothing: readData stores map IDs 60 and 65 in MemMapID too.
     ''' </summary>
     Public mem_map_id As Integer
     Public MyLength As Integer

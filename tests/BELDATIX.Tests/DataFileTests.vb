@@ -33,6 +33,19 @@ Public Class DataFileTests
     End Sub
 
     <Fact>
+    Public Sub AnOpenedFileSetsItsOwnMemoryLayoutAndTransmitterFlag()
+        Dim s As New Session()
+        s.StartWithDefaults()
+        s.OpenFile(Path.Combine(s.Folder, "DTX-142-OB_default.rdf"))
+        s.OpenFile(Path.Combine(s.Folder, "DT-445-O_default.rdf"))
+        s.OpenFile(Path.Combine(s.Folder, "DTX-445-O_default.rdf"))
+        ' Type 30's layout, and a transceiver, not the transmitter opened before it.
+        Assert.Equal(60, s.Ui(Function() CInt(MemMapID)))
+        Assert.False(s.Ui(Function() DTOnly))
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub Type22FileShowsAFrequencyOnItsNearest250HzStep()
         Dim s As New Session()
         s.StartWithDefaults()
