@@ -286,6 +286,7 @@ Module DiskLayer
 		End If
 		Exit Function
 NoFileErr: 
+		FileClose(ff)
 		Exit Function
 	End Function
 End Module
