@@ -152,14 +152,14 @@ Module Range
 		'Freq.txt is a zero, then no check necessary
 		If field.Text = "0" And field.Text = frmConvChnl.txtTxFreq.Text Then
 			Return True
-		ElseIf CDbl(field.Text) > thisMax Then
+		ElseIf Val(field.Text) > thisMax Then
             field.ForeColor = System.Drawing.Color.Red
 			MsgBox("Value must be between " & thisMin & " and " & thisMax, MsgBoxStyle.Exclamation, "Out of Range!")
             field.ForeColor = System.Drawing.Color.Black
             field.BackColor = System.Drawing.Color.White
 			field.Text = ""
 			Return False
-		ElseIf CDbl(field.Text) < thisMin Then
+		ElseIf Val(field.Text) < thisMin Then
             field.ForeColor = System.Drawing.Color.Red
 			MsgBox("Value must be between " & thisMin & " and " & thisMax, MsgBoxStyle.Exclamation, "Out of Range!")
             field.ForeColor = System.Drawing.Color.Black
