@@ -335,7 +335,7 @@ Module Range
 		padded = inFreq
 		If freqLength = 3 Then padded = padded & "."
 		' Example: "146.52" has 6 characters and gets two zeros, giving "146.5200".
-		padded = padded & New String("0"c, 8 - freqLength)
+		padded = padded & New String("0"c, 8 - VB.Len(padded))
 		
 		PadFreqField = padded
 	End Function
