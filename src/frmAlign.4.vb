@@ -411,9 +411,9 @@ Partial Public Class frmAlign
             Center = CShort(L1 + (U1 - L1) * 0.58)
             ' A pull of 128 or more is read as a signed byte, so 250 becomes -6. Divided by 2.4 it
             ' moves the center: -6/2.4 = -2.5, giving 155.5, which CByte rounds to the even 156.
-            ' If the sum drops below 0, CByte throws OverflowException.
+            ' A sum below 0 shows as 0, as one above 255 shows as 255 below.
             If currAlignmentData.MODBAL_Pos_Pull >= 128 Then
-                _txtSelect_6.Text = CByte(((currAlignmentData.MODBAL_Pos_Pull - 256) / 2.4) + Center).ToString
+                _txtSelect_6.Text = CByte(Math.Max(((currAlignmentData.MODBAL_Pos_Pull - 256) / 2.4) + Center, 0)).ToString
             Else
                 ' A pull below 128 only moves the value up, e.g. 24/2.4 = 10 gives 168, so the
                 ' clamp caps it at 255 before the byte conversion.
@@ -422,7 +422,7 @@ Partial Public Class frmAlign
                 _txtSelect_6.Text = CByte(Pull_Value).ToString
             End If
             If currAlignmentData.MODBAL_Neg_Pull >= 128 Then
-                _txtSelect_7.Text = CByte(((currAlignmentData.MODBAL_Neg_Pull - 256) / 2.4) + Center).ToString
+                _txtSelect_7.Text = CByte(Math.Max(((currAlignmentData.MODBAL_Neg_Pull - 256) / 2.4) + Center, 0)).ToString
             Else
                 Pull_Value = CShort((currAlignmentData.MODBAL_Neg_Pull / 2.4) + Center)
                 If Pull_Value > 255 Then Pull_Value = 255

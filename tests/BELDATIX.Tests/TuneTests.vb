@@ -196,6 +196,14 @@ Public Class TuneTests
                                       End Function)
         ' 128 * 108 / 256 + 100; |27 - 100|; 200 + 50 * 0.58 + 100 / 2.4 = 270.7
         Assert.Equal({100, 154, 73, 255}, boxes)
+        ' A pull that takes a small mod balance below 0 shows 0: 10 + 10 * 0.58 - 128 / 2.4 = -37.
+        m(&H104) = 10 : m(&H105) = 20 : m(&H175) = 128
+        Assert.Equal("0", s.Ui(Function()
+                                   currAlignmentData = ParseAlignmentInBuf(m)
+                                   Dim a As New frmAlign()
+                                   a.Show()
+                                   Return a._txtSelect_7.Text
+                               End Function))
         s.Finish()
     End Sub
 
