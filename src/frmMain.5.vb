@@ -386,6 +386,10 @@ Partial Public Class frmMain
             If chanselect <= 0 Then
                 chanselect = 1
             End If
+            ' A click below the last row takes the last row in the same way.
+            If chanselect > dgvChannel.Rows.Count Then
+                chanselect = dgvChannel.Rows.Count
+            End If
             dgvChannel.CurrentCell = dgvChannel.Item(0, chanselect - 1)
         End If
     End Sub

@@ -150,6 +150,12 @@ Public Class ChannelTests
         s.RightClickRow(3)
         s.Menu("Paste to All Channels")
         s.WaitFor(Function() Enumerable.Range(0, 8).All(Function(i) s.Row(i).StartsWith("Rx: 467.00000, 00 None")))
+        ' Below the last row: the menu acts on the last channel.
+        s.Ui(Sub()
+                 Dim g As DataGridView = s.Main.dgvChannel
+                 Session.Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 10, g.GetRowDisplayRectangle(7, False).Bottom + 4, 0))
+             End Sub)
+        Assert.Equal(7, s.Ui(Function() s.Main.dgvChannel.CurrentCell.RowIndex))
         s.Finish()
     End Sub
 
