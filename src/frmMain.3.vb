@@ -154,8 +154,10 @@ Partial Public Class frmMain
         cbComPorts.Enabled = True ' re-enable
         If comavail Then
             ' This repeats the prompt until the entered port exists (Exit Do) or the user gives 0.
+            ' A number outside the port table (1 to 256) is an invalid port like any other; a typed
+            ' one is held within the range of CurrComPort.
             Do
-                If AvComPorts(CurrComPort) <> "" Then
+                If CurrComPort > 0 And CurrComPort <= 256 AndAlso AvComPorts(CurrComPort) <> "" Then
                     ' We have a valid Com Port currently defined
                     If Not SetSerialPort() Then
                         End
@@ -188,8 +190,8 @@ Partial Public Class frmMain
                 Else
                     ' Com port chosen via rcps.ini is invalid (aka does not exist)
                     ' Prompt for correct Com port
-                    CurrComPort = Val(InputBox("Comm Port " & CStr(CurrComPort) _
-                    & " is invalid. Enter new Comm Port (" & AvComPortsStr & ")"))
+                    CurrComPort = Math.Max(Math.Min(Val(InputBox("Comm Port " & CStr(CurrComPort) _
+                    & " is invalid. Enter new Comm Port (" & AvComPortsStr & ")")), Short.MaxValue), Short.MinValue)
                     ' Val returns 0 for a blank entry or a cancelled InputBox. That ends the
                     ' prompting and leaves the radio menus disabled until a model is chosen.
                     If CurrComPort = 0 Then

@@ -52,6 +52,29 @@ Public Class SerialTests
     End Sub
 
     <Fact>
+    Public Sub StartAsksAgainForAPortOutsideTheTable()
+        ' The first start keeps port 1 in rcps.ini; the next finds the radio on port 2 only.
+        Dim s As Session = Reads()
+        s.Finish()
+        Dim s2 As New Session(s)
+        s2.Radio = New RadioStub.Radio(&HB0, &H91, "3004")
+        s2.Radio.LoadRdf(Session.Shipped(Image))
+        s2.Radio.Start(s2.Folder, 2)
+        s2.Start()
+        For Each port As String In {"300", "2"}
+            s2.WaitFor(Function() s2.Ui(Function()
+                                            Dim f As Form = s2.Windows().FirstOrDefault(Function(w) w.Controls.OfType(Of Label)().Any(Function(l) l.Text.StartsWith("Comm Port")))
+                                            If f Is Nothing Then Return False
+                                            f.Controls.OfType(Of TextBox)().First().Text = port
+                                            Session.FindButton(f, "OK").PerformClick()
+                                            Return True
+                                        End Function))
+        Next
+        s2.WaitFor(Function() s2.Ui(Function() s2.Main.cmbType.Text = "DTX-445-O"))
+        s2.Finish()
+    End Sub
+
+    <Fact>
     Public Sub ProgramWritesTheEditAndReadShowsTheRadio()
         Dim s As Session = Reads()
         Assert.Equal("DTX-445-O", s.Ui(Function() s.Main.cmbType.Text))
