@@ -656,9 +656,10 @@ Partial Public Class frmMain
         Init_Channels = False
         Dim Filename As String
 
-        If RadioType = 22 Then
+        If RadioType = 22 And (InStr(ModelName, "142") > 0 Or InStr(ModelName, "442") > 0) Then
             ' Type 22 uses a "B" file: ModelName "DT-142-O" gives "DT-142-OB_default.rdf", while
-            ' other types give "DT-142-O_default.rdf".
+            ' other types give "DT-142-O_default.rdf". Only the 142 and 442 models come as type
+            ' 22, so the others load their own file whatever data is in hand.
             Filename = RTrim(ModelName) & "B_default.rdf"
             If Not readData(RadioData, Filename) Then Exit Function
         Else

@@ -29,6 +29,10 @@ Public Class DataFileTests
         s.Pick("DTX-442-G")
         Assert.Equal(22, s.Ui(Function() CInt(RadioType)))
         Assert.Equal("Rx: 410.00000, 00 None, |Tx: 410.00000, 00 None|NB", s.Row(0))
+        ' A model that is never of type 22 has no B file: it loads its own defaults.
+        s.Pick("DTX-145-O")
+        Assert.Equal(30, s.Ui(Function() CInt(RadioType)))
+        Assert.Equal("Rx: 150.00000, 00 None, |Tx: 150.00000, 00 None|NB", s.Row(0))
         s.Finish()
     End Sub
 
