@@ -124,14 +124,18 @@ Partial Public Class frmMain
                 Call frmConvChnl.PreConvfreqToValues3(TempTextBox, False, Counter)
                 RadioData.UserPrefs.TXFreq(Counter) = TempTextBox.Text
             Next
-        ElseIf (RadioType = 48 And RadioType = 30) Then
+        ElseIf (LocalType = 48 And Response = 30) Then
+            ' Type 48 data going into a radio that reports 30: the counts are made again from the
+            ' frequency texts, TX into the TX slots and RX into the RX slots, and the new counts
+            ' replace those AdjustRadioType copied into the channel bytes above.
             bConvertX10toX02B = True
             For Counter2 = 0 To 7
                 TempTextBox.Text = freqToStr6(RadioChannelData.B_ChanStruct(Counter2, 2 + 3) * 256 + RadioChannelData.B_ChanStruct(Counter2, 2 + 2), Counter2, False)
-                Call frmConvChnl.PreConvfreqToValues3(TempTextBox, True, Counter2)
-                TempTextBox.Text = freqToStr6(RadioChannelData.B_ChanStruct(Counter2, 1) * 256 + RadioChannelData.B_ChanStruct(Counter2, 0), Counter2, True)
                 Call frmConvChnl.PreConvfreqToValues3(TempTextBox, False, Counter2)
+                TempTextBox.Text = freqToStr6(RadioChannelData.B_ChanStruct(Counter2, 1) * 256 + RadioChannelData.B_ChanStruct(Counter2, 0), Counter2, True)
+                Call frmConvChnl.PreConvfreqToValues3(TempTextBox, True, Counter2)
             Next
+            AdjustRadioType(Response, RadioType)
         End If
         ' The scratch TextBox was only a carrier for the frequency conversion calls.
         TempTextBox.Dispose()

@@ -93,6 +93,23 @@ Public Class SerialTests
     End Sub
 
     <Fact>
+    Public Sub ProgramOfType48DataIntoAType30RadioConvertsTheFrequencies()
+        Dim s As Session = Reads()
+        ' Type-48 data whose channel 1 transmits on 465 MHz.
+        Dim f As String = s.Type48File()
+        Dim b() As Byte = File.ReadAllBytes(f)
+        BitConverter.GetBytes(465000000).CopyTo(b, 48 + 393)
+        File.WriteAllBytes(f, b)
+        s.OpenFile(f)
+        s.Click(Sub() s.Main.mradioProgram.PerformClick())
+        s.WaitFor(Function() s.Ui(Function() s.Main._menuRadio_0.Enabled AndAlso Not BELDATIX.Reading), 300000)
+        ' What the radio holds now.
+        s.Ui(Sub() s.Main.mradioRead.PerformClick())
+        Assert.StartsWith("Rx: 460.00000, 00 None, |Tx: 465.00000", s.Row(0))
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub AutoReadOffIsKeptAndTheNextStartDoesNotRead()
         Dim s As Session = Reads()
         s.Ui(Sub() s.Main.AutoRead.PerformClick())
