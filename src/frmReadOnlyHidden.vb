@@ -23,8 +23,10 @@ Friend Class frmReadOnlyHidden
         ' Any failure while copying makes this return False, and cmdDone then reports it.
         On Error GoTo EH
 
-        RadioData.Hidden.Password = Trim(txtPw.Text)
-        RadioData.Hidden.FINGER = Trim(txtFinger.Text)
+        ' LoadROHData fills the boxes only for type 6, and the password only when it equals
+        ' LastPW; a box it left blank keeps the stored value unless the user typed into it.
+        If txtPw.Text <> "" Or (RadioType = 6 And RadioData.Hidden.Password = LastPW) Then RadioData.Hidden.Password = Trim(txtPw.Text)
+        If txtFinger.Text <> "" Or RadioType = 6 Then RadioData.Hidden.FINGER = Trim(txtFinger.Text)
 
         Return True
 

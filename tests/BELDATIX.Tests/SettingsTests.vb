@@ -43,6 +43,11 @@ Public Class SettingsTests
         Dim s As New Session()
         s.StartWithDefaults()
         s.Pick("DTX-445-O")
+        ' A finger code and password in hand, which this type does not show, survive OK.
+        s.Ui(Sub()
+                 RadioData.Hidden.FINGER = "F12"
+                 RadioData.Hidden.Password = "PW34"
+             End Sub)
         s.Click(Sub() s.Main.mRadioID.PerformClick())
         Dim w As frmReadOnlyHidden = Nothing
         s.WaitFor(Function() s.Ui(Function()
@@ -53,6 +58,7 @@ Public Class SettingsTests
                      s.Ui(Function() {w.lblSERIALN.Text, w.lblFWRev.Text, w.lblMaxFreq.Text, w.lblMinFreq.Text, w.lblEEDOM.Text}))
         s.Answer(" Radio Information", "OK")
         s.WaitFor(Function() s.Ui(Function() s.Windows().Count = 1))
+        Assert.Equal({"F12", "PW34"}, s.Ui(Function() {RadioData.Hidden.FINGER, RadioData.Hidden.Password}))
         s.Finish()
     End Sub
 End Class
