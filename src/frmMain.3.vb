@@ -13,6 +13,8 @@ Partial Public Class frmMain
         ' ReDim bounds are inclusive upper bounds, so ChanStruct(9, 18) holds 10 by 19 elements.
         ReDim RadioData.ChanStruct(9, 18)
         ReDim RadioData.ChanData(10)
+        ReDim RadioData.FreqTable(20)
+        ReDim RadioData.BWTable(20)
         ReDim DestRadio.Buf(512)
         ReDim DestRadio.Future(12)
         ReDim SourceRadio.Buf(512)

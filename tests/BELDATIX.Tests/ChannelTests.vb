@@ -260,6 +260,18 @@ Public Class ChannelTests
     End Sub
 
     <Fact>
+    Public Sub TableChannelOfATypeElevenRadioShowsInTheGrid()
+        Dim s As New Session()
+        ' A DTX-142-O of type 11 whose channel 2 takes entry 1 of the frequency table, which no
+        ' file or read fills: it shows 0 MHz.
+        Dim m() As Byte = s.Plug(&H91, 1, "0481", "DTX-142-O_default.rdf").Memory
+        m(8 + 7) = 1 : m(8 + 6) = 5
+        s.Start()
+        s.WaitFor(Function() s.Row(1) = "Rx: 0, |Tx: 0, 05 QC 79.7|WB")
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub ChannelWindowEditShowsInGridAndProgramWritesIt()
         Dim s As New Session()
         ' A DTX-445-O of type 48 that allows wideband.
