@@ -44,8 +44,8 @@ Partial Friend Class frmConvChnl
                     Case Else
                         TwelvFreq = True
                         Dim iLenAFS As Integer '2.4.5.5 variable name change
-                        ' Dashes in frequency range text become zeros so that IsNumeric accepts
-                        ' it.
+                        ' Dashes in frequency range text become zeros so that Val reads it. Text
+                        ' that is not a number fails CDbl below, so the entry is refused.
                         For iLenAFS = 1 To Len(txtRxFreq.Text)
                             Temp = Mid(txtRxFreq.Text, iLenAFS, 1)
                             If Temp = "-" Then
@@ -54,7 +54,7 @@ Partial Friend Class frmConvChnl
                                 AFS = AFS & Temp
                             End If
                         Next iLenAFS
-                        If IsNumeric(AFS) = True Then
+                        If AFS <> "" Then
                             Select Case Globals_Renamed.ModelName
                                 Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G", "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DTX-145M"
                                     '2.4.5.5 convert Frequency Range to Frq format
@@ -103,7 +103,7 @@ Partial Friend Class frmConvChnl
                         AFS = AFS & Temp
                     End If
                 Next iLenAFS
-                If IsNumeric(AFS) = True Then
+                If AFS <> "" Then
                     Select Case Globals_Renamed.ModelName
                         ' DT-142 models reach this case too, so the 350 MHz-based TxVal from the
                         ' first pass is replaced here.
