@@ -213,7 +213,8 @@ Partial Friend Class frmConvChnl
 	Private Function DQCCodeFromIndex(ByRef Index As Short) As Integer
 		Dim DQCCode As String
 		
-		DQCCode = ""
+		' The code is the digits of the list entry at Index, so "DQC 023" gives 32768 + 23.
+		DQCCode = Mid(cmbRxScc.Items(Index), 5)
 		DQCCodeFromIndex = 32768 + CInt(DQCCode)
 	End Function
 	
