@@ -15,10 +15,10 @@ Partial Friend Class frmConvChnl
         ElseIf (Val(txtTxFreq.Text) = 452.9375 Or Val(txtTxFreq.Text) = 457.9375) And chkNarrow.CheckState Then
             sMsg = "This channel is programmed for EOT/HOT operation and Narrowband. For the proper operation for both EOT/HOT operation, uncheck the narrowband box. Failure to use this setting will result in too low a deviation for satisfactory EOT/HOT communication."
             MsgBox(sMsg, MsgBoxStyle.Exclamation, "Warning!")
-        ElseIf (Val(txtRxFreq.Text) = 459.4375 Or Val(txtRxFreq.Text) = 459.4375) And chkNarrow.CheckState Then
+        ElseIf (Val(txtRxFreq.Text) = 459.4375 Or Val(txtRxFreq.Text) = 469.4375) And chkNarrow.CheckState Then
             sMsg = "This channel is programmed for EOT/HOT operation and Narrowband. For the proper operation for both EOT/HOT operation, uncheck the narrowband box. Failure to use this setting will result in too low a deviation for satisfactory EOT/HOT communication."
             MsgBox(sMsg, MsgBoxStyle.Exclamation, "Warning!")
-        ElseIf (Val(txtTxFreq.Text) = 469.4375 Or Val(txtTxFreq.Text) = 469.4375) And chkNarrow.CheckState Then
+        ElseIf (Val(txtTxFreq.Text) = 459.4375 Or Val(txtTxFreq.Text) = 469.4375) And chkNarrow.CheckState Then
             sMsg = "This channel is programmed for EOT/HOT operation and Narrowband. For the proper operation for both EOT/HOT operation, uncheck the narrowband box. Failure to use this setting will result in too low a deviation for satisfactory EOT/HOT communication."
             MsgBox(sMsg, MsgBoxStyle.Exclamation, "Warning!")
         End If
@@ -375,7 +375,7 @@ Partial Friend Class frmConvChnl
 		If cmbTxScc.SelectedIndex = 0 Or cmbTxScc.SelectedIndex = 44 Then
 			chkTxInhibit.CheckState = 0
 			chkTxInhibit.Enabled = False
-        ElseIf RadioType <> 7 And RadioType <> 11 And RadioType <> 22 Then ' XPL does not have Tx Inhibit
+        ElseIf RadioType <> 7 And RadioType <> 11 And RadioType <> 21 And RadioType <> 22 And RadioType <> 30 And RadioType <> 45 And RadioType <> 48 Then ' XPL does not have Tx Inhibit
             chkTxInhibit.Enabled = True
         End If
 	End Sub
