@@ -167,6 +167,7 @@ Public Class diaDebug
             textline = file.ReadLine 'get the Pulling Config Data
             PullingConfig_Data(i) = textline
         Next
+        file.Close()
     End Sub
     Private Sub rtb_Enter(sender As System.Object, e As System.EventArgs) Handles rtbTCVXO_PosPull.Enter, rtbTCVXO_NegPull.Enter, rtbTX_R_PosPullFreq.Enter, rtbTX_R_NegPullFreq.Enter, rtbTX_R_CntrPullFreq.Enter, rtbTX_N_PosPullFreq.Enter, rtbTX_N_NegPullFreq.Enter, rtbTX_N_CntrPullFreq.Enter
         ' MyLength and OldValue hold the state of whichever box last gained focus. Escape puts
