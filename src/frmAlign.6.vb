@@ -296,6 +296,14 @@ Partial Public Class frmAlign
             End If
 
         ElseIf _OptSelect_17.Checked = True Then
+            _OptSelect_18.Enabled = False
+            _OptSelect_19.Enabled = False
+            _OptSelect_20.Enabled = False
+            _OptSelect_21.Enabled = False
+            _OptSelect_22.Enabled = False
+            _OptSelect_23.Enabled = False
+            _OptSelect_24.Enabled = False
+            _OptSelect_25.Enabled = False
             _OptSelect_38.Enabled = False
             _OptSelect_39.Enabled = False
             _OptSelect_40.Enabled = False
