@@ -150,6 +150,12 @@ Public Class ChannelTests
         s.RightClickRow(3)
         s.Menu("Paste to All Channels")
         s.WaitFor(Function() Enumerable.Range(0, 8).All(Function(i) s.Row(i).StartsWith("Rx: 467.00000, 00 None")))
+        ' Below the last row: the menu acts on the last channel.
+        s.Ui(Sub()
+                 Dim g As DataGridView = s.Main.dgvChannel
+                 Session.Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 10, g.GetRowDisplayRectangle(7, False).Bottom + 4, 0))
+             End Sub)
+        Assert.Equal(7, s.Ui(Function() s.Main.dgvChannel.CurrentCell.RowIndex))
         s.Finish()
     End Sub
 
@@ -270,6 +276,18 @@ Public Class ChannelTests
         w = s.EditChannel(0)
         Assert.Equal({102, 134, 1, 1}, s.Ui(Function() {w.cmbRxScc.SelectedIndex, w.cmbTxScc.SelectedIndex, w.chkQCDecodePol.CheckState, w.chkQCEncodePol.CheckState}))
         s.Click(Sub() w.cmdDone.PerformClick())
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub TableChannelOfATypeElevenRadioShowsInTheGrid()
+        Dim s As New Session()
+        ' A DTX-142-O of type 11 whose channel 2 takes entry 1 of the frequency table, which no
+        ' file or read fills: it shows 0 MHz.
+        Dim m() As Byte = s.Plug(&H91, 1, "0481", "DTX-142-O_default.rdf").Memory
+        m(8 + 7) = 1 : m(8 + 6) = 5
+        s.Start()
+        s.WaitFor(Function() s.Row(1) = "Rx: 0, |Tx: 0, 05 QC 79.7|WB")
         s.Finish()
     End Sub
 
