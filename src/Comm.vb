@@ -2706,7 +2706,9 @@ DoWriteBlock:
     End Sub
 
     ''' <summary>
-    ''' A character is resent 50 ms apart until it echoes correctly; there is no retry limit.
+    ''' A character is resent 50 ms apart until it echoes correctly, three sends at most. A
+    ''' character that never echoes ends the command, and Echo then holds only the characters
+    ''' echoed before it, so the caller's compare with the command fails.
     ''' </summary>
     Public Sub SendCmdOrig(ByVal Cmd As String, ByRef Echo As String)
         'sends a command to the radio.
@@ -2717,7 +2719,7 @@ DoWriteBlock:
         'If the echo is not correct, the routine waits 50 msec and sends the
         'same character again.
 
-        Dim i As Integer, s As String, echostr As String, rspstr As String, chars As Integer, EchoStr1 As String
+        Dim i As Integer, s As String, echostr As String, rspstr As String, chars As Integer, EchoStr1 As String, misses As Integer
 
         Echo = ""
         echostr = ""
@@ -2736,11 +2738,13 @@ DoWriteBlock:
             If rspstr = EchoStr1 Then
                 echostr = echostr & Left(EchoStr1, 1)
                 i = i + 1
+                misses = 0
                 Sleep(10)
             Else
+                misses = misses + 1
                 Sleep(50)
             End If
-        Loop While i <= chars
+        Loop While i <= chars And misses < 3
         Echo = echostr
     End Sub
 
