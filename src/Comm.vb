@@ -2137,6 +2137,7 @@ ProgRad_Sub_End:
 
         addrlow = 0
         addrhi = 0
+        progok = True
         While Not EOF(fnumber)
 
             sline = LineInput(fnumber)
@@ -2168,7 +2169,7 @@ ProgRad_Sub_End:
                         addrstartlist(nwrites) = addrlow
 
                         If Not progok Then
-                            UpgradeFirmware = True
+                            GoTo fwwriteend
                         End If
                     End If
 
@@ -2205,7 +2206,7 @@ ProgRad_Sub_End:
                         addrstartlist(nwrites) = addrlow
 
                         If Not progok Then
-                            UpgradeFirmware = True
+                            GoTo fwwriteend
                         End If
 
                         'Prepare for next write
@@ -2239,18 +2240,24 @@ ProgRad_Sub_End:
             addrstartlist(nwrites) = addrlow
 
             If Not progok Then
-                UpgradeFirmware = True
+                GoTo fwwriteend
             End If
         End If
+        ' A block that failed all its attempts ends the writing here with progok False.
+fwwriteend:
         FileClose(fnumber)
 
         'After last line check the checksum.
         Dim cmdstrg As String = "I" & Chr(0) & "5" & Chr(0)
         SendCommandToRadio(cmdstrg, 1, Echo)
         Beep()
-        MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        If progok Then
+            MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        Else
+            MsgBox("Error updating firmware.", MsgBoxStyle.Critical, "Radio Programming Error!")
+        End If
         ResetStatusBar()
-        UpgradeFirmware = True
+        UpgradeFirmware = progok
 
 updatefwsubend:
     End Function
@@ -2340,6 +2347,7 @@ updatefwsubend:
             Exit Function
         End If
 
+        progok = True
         Do
             'The programming may be repeated when the verification fails
 
@@ -2372,7 +2380,7 @@ updatefwsubend:
                             addrstartlist(nwrites) = addrlow
 
                             If Not progok Then
-                                UpgradeFirmware168 = True
+                                GoTo fwwriteend
                             End If
                         End If
 
@@ -2402,7 +2410,7 @@ updatefwsubend:
                             addrstartlist(nwrites) = addrlow
 
                             If Not progok Then
-                                UpgradeFirmware168 = True
+                                GoTo fwwriteend
                             End If
 
                             'Prepare for next write
@@ -2431,11 +2439,14 @@ updatefwsubend:
                 addrstartlist(nwrites) = addrlow
 
                 If Not progok Then
-                    UpgradeFirmware168 = True
+                    GoTo fwwriteend
                 End If
             End If
+            ' A block that failed all its attempts ends the writing here with progok False, and
+            ' the load fails without a verify.
+fwwriteend:
             FileClose(fnumber)
-            If (Verifyfw) Then
+            If Verifyfw And progok Then
                 If VerifyFirmware168(outbuf, nwrites, addrstartlist) Then
                     Exit Do
                 Else
@@ -2460,9 +2471,13 @@ updatefwsubend:
         Dim cmdstrg As String = "I" & Chr(0) & "5" & Chr(0)
         SendCommandToRadio(cmdstrg, 1, Echo)
         Beep()
-        MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        If progok Then
+            MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        Else
+            MsgBox("Error updating firmware.", MsgBoxStyle.Critical, "Radio Programming Error!")
+        End If
         ResetStatusBar()
-        UpgradeFirmware168 = True
+        UpgradeFirmware168 = progok
     End Function
     ''' <summary>
     ''' Reads back every block listed in startaddrs (1-based, nwrites entries) and compares it with

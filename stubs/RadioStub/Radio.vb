@@ -14,6 +14,7 @@ Public Class Radio
     Public Heard As New List(Of Byte)   ' every byte received, in order
     Public Off As Boolean           ' switched off: hears nothing, answers nothing
     Public Locked As Boolean        ' write-protected memory: *02 writes do not stick
+    Public OffAfter As String = ""  ' switches Off once it has heard these bytes (as chars) in a row
 
     Private ReadOnly typeCode As Byte, modelCode As Byte, firmware As String
 
@@ -83,6 +84,7 @@ Public Class Radio
         SyncLock Me
             If Off Then Return New Byte() {}
             Heard.Add(b)
+            If OffAfter <> "" AndAlso New String(Heard.Skip(Heard.Count - OffAfter.Length).Select(Function(x) ChrW(x)).ToArray()) = OffAfter Then Off = True
             Dim reply() As Byte = Handle(b)
             Dim out(reply.Length + 1) As Byte
             out(0) = b : out(1) = b

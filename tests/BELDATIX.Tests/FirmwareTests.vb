@@ -113,6 +113,21 @@ Public Class FirmwareTests
     End Sub
 
     ''' <summary>
+    ''' Type 11: a radio that falls silent once in loading mode fails the first block's writes; the
+    ''' load ends there and says it failed.
+    ''' </summary>
+    <Fact>
+    Public Sub LoadIntoARadioThatFallsSilentSaysItFailed()
+        Dim s As New Session()
+        Dim r As RadioStub.Radio = Ready(s, &H91, &H81, "0481")
+        r.OffAfter = "*04"
+        PickFirmware(s, "DTX442.S19", "RADIOTYPE=DTX442")
+        s.Answer("Radio Programming Error!", "OK")
+        s.WaitFor(Function() s.Ui(Function() s.Main.mradioFirmware.Enabled))
+        s.Finish()
+    End Sub
+
+    ''' <summary>
     ''' A narrowband type 30 refuses a file without the "N" mark, and a file for another radio type;
     ''' nothing is written.
     ''' </summary>
