@@ -2458,6 +2458,7 @@ fwwriteend:
                         fsize = LOF(fnumber)
                         sline = LineInput(fnumber)
                     Else
+                        progok = False
                         Exit Do
                     End If
                 End If
@@ -2517,7 +2518,7 @@ fwwriteend:
     ''' Reads the 8-byte block at faddr and compares it with fbuf(faddr) to fbuf(faddr + 7). "J"
     ''' plus the high address byte selects the page. The low byte must echo twice and is followed by
     ''' the first data byte. Each Chr(26) returns two more bytes, so four of them fill indices 2-9,
-    ''' and only 1-8 are compared.
+    ''' and only 1-8 are compared. A bad echo to either command fails the block unread.
     ''' </summary>
     Private Function rblockVer(ByRef faddr As Integer, ByRef fbuf() As Byte) As Boolean
         Dim tmpBsp(18) As Byte, ByteCount As Byte, high As Byte, low As Byte, rtn As String, Ieprom As String
@@ -2532,7 +2533,7 @@ fwwriteend:
             For i As Byte = 1 To 8
                 tmpBsp(i) = 0
             Next
-            Exit Function
+            Return False
         End If
 
         SendCmd(Chr(low), 3, 1)
@@ -2542,7 +2543,7 @@ fwwriteend:
             For i As Byte = 1 To 8
                 tmpBsp(i) = 0
             Next
-            Exit Function
+            Return False
         End If
 
         tmpBsp(1) = Asc(Mid(Echo, 3, 1))

@@ -128,6 +128,23 @@ Public Class FirmwareTests
     End Sub
 
     ''' <summary>
+    ''' Type 30: a radio that falls silent after the last block gives the verify no echo; the block
+    ''' fails, and a load whose retry is declined says it failed.
+    ''' </summary>
+    <Fact>
+    Public Sub VerifyOfARadioThatFallsSilentFailsTheLoad()
+        Dim s As New Session()
+        Dim r As RadioStub.Radio = Ready(s, &HB0, &H91, "3004")
+        r.OffAfter = ChrW(&HDD) & ChrW(&HEE)
+        PickFirmware(s, "DTX445AN1234.S19", "RADIOTYPE=DTX445AN")
+        s.Answer("Verify Firmware?", "Yes")
+        s.Answer("BELDATIX", "OK")
+        s.Answer("Verify Firmware Error", "No")
+        s.Answer("Radio Programming Error!", "OK")
+        s.Finish()
+    End Sub
+
+    ''' <summary>
     ''' A narrowband type 30 refuses a file without the "N" mark, and a file for another radio type;
     ''' nothing is written.
     ''' </summary>
