@@ -508,6 +508,7 @@ ListenForMod_Sub_End:
     ''' character 3, then the checksum byte: at 259 after 256 data bytes, at 515 after 512. The
     ''' check is sum Mod 256, so a sum of 0x1234 needs checksum 0x34. For any other RadioType
     ''' nothing is read, both values stay 0, and it returns True at once with inbuf unchanged.
+    ''' A reply that does not arrive in time returns False.
     ''' </summary>
     Public Function ListenForAllData() As Boolean
         Dim radiotot As Long, i As Short, ChkSumByte As Integer
@@ -517,14 +518,14 @@ ListenForMod_Sub_End:
             frmMain.UpdateStatusBarText("Reading Radio", "Reading Data from Radio...")
             frmMain.Refresh()
             If RadioType = 7 Or RadioType = 11 Or RadioType = 21 Or RadioType = 22 Then
-                SendCmd("*08", 262, 4)
+                If Not SendCmd("*08", 262, 4) Then Return False
                 For i = 0 To 255
                     inbuf(i) = Asc(Mid(Echo, i + 3, 1))
                     radiotot = radiotot + inbuf(i)
                 Next i
                 ChkSumByte = Asc(Mid(Echo, 259, 1))
             ElseIf (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then        'DTX-145TA
-                SendCmd("*08", 515, 4)
+                If Not SendCmd("*08", 515, 4) Then Return False
                 For i = 0 To 511                                               'read both sides of the buffer
                     inbuf(i) = Asc(Mid(Echo, i + 3, 1))
                     radiotot = radiotot + inbuf(i)
@@ -541,7 +542,8 @@ ListenForMod_Sub_End:
     ''' <summary>
     ''' Reads the image into vbuf for the compare in ProgramRadio. Stops after a matching checksum
     ''' or after the second attempt. For 256-byte types, ten '?' characters are sent first. A
-    ''' 512-byte reply shorter than 511 characters leaves vbuf as it was.
+    ''' 512-byte reply shorter than 511 characters, or a 256-byte reply that does not arrive in
+    ''' time, leaves vbuf as it was.
     ''' </summary>
     Public Function ListenForVerfData() As Boolean
         Dim vstot As Integer, i As Integer, rtrycnt As Short, vcksumbyte As Short
@@ -551,7 +553,7 @@ ListenForMod_Sub_End:
             If RadioType = 7 Or RadioType = 11 Or RadioType = 21 Or RadioType = 22 Then
                 SendCommandToRadio("??????????", 2, Echo)
                 Sleep(15)
-                SendCmd("*08", 262, 4)
+                If Not SendCmd("*08", 262, 4) Then Continue Do
                 For i = 0 To 255
                     vbuf(i) = Asc(Mid(Echo, i + 3, 1))
                     vstot = vstot + (vbuf(i))

@@ -125,6 +125,17 @@ Public Class SerialTests
     End Sub
 
     <Fact>
+    Public Sub ReadWhoseMemoryDumpDoesNotComeSaysSo()
+        Dim s As Session = Reads()
+        ' The radio answers the model query, then falls silent before the memory dump.
+        s.Radio.OffAfter = "*07"
+        s.Click(Sub() s.Main.mradioRead.PerformClick())
+        s.Answer("Data Error!", "OK")
+        s.WaitFor(Function() s.Ui(Function() s.Main._menuRadio_0.Enabled AndAlso Not BELDATIX.Reading))
+        s.Finish()
+    End Sub
+
+    <Fact>
     Public Sub ReadOfAnUnknownModelSaysItIsNotRecognized()
         Dim s As New Session()
         s.Plug(&HB0, &H77, "3004", Image)
