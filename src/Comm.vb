@@ -1421,12 +1421,12 @@ ProgRad_Sub_End:
                     index = k * 8 + baseIdx
                     ' Each 8-byte record holds RX then TX as 32-bit little-endian values. Bytes 28
                     ' 9D 09 09 give 151625000, shown as "151.625000". The Double factors keep the
-                    ' sum from overflowing Integer. A value with fewer than three digits, such as
-                    ' an all-zero record, makes Insert throw ArgumentOutOfRangeException.
+                    ' sum from overflowing Integer. The Hz are padded to nine digits before the
+                    ' point goes in, so an all-zero record gives "000.000000".
                     crd.UserPrefs.RXFreq(k) = CStr(inbuf(index + 3) * 16777216.0 + inbuf(index + 2) * 65536.0 + inbuf(index + 1) * 256 + inbuf(index))
-                    crd.UserPrefs.RXFreq(k) = crd.UserPrefs.RXFreq(k).Insert(3, ".")
+                    crd.UserPrefs.RXFreq(k) = crd.UserPrefs.RXFreq(k).PadLeft(9, "0"c).Insert(3, ".")
                     crd.UserPrefs.TXFreq(k) = CStr(inbuf(index + 7) * 16777216.0 + inbuf(index + 6) * 65536.0 + inbuf(index + 5) * 256 + inbuf(index + 4))
-                    crd.UserPrefs.TXFreq(k) = crd.UserPrefs.TXFreq(k).Insert(3, ".")
+                    crd.UserPrefs.TXFreq(k) = crd.UserPrefs.TXFreq(k).PadLeft(9, "0"c).Insert(3, ".")
                 Next
                 crd.UserPrefs.TCVXO_NegPull = inbuf(470) * 256 + inbuf(469)
                 crd.UserPrefs.TCVXO_PosPull = inbuf(472) * 256 + inbuf(471)

@@ -69,6 +69,25 @@ Public Class SerialTests
         s.Finish()
     End Sub
 
+    ''' <summary>
+    ''' A type 48 radio whose second frequency record is unprogrammed (all zeros) reads.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadOfAType48RadioWithAnUnprogrammedRecord()
+        Dim s As New Session()
+        Dim r As RadioStub.Radio = s.Plug(&HC8, &H91, "0560", "")
+        r.LoadRdf(s.Type48File())
+        s.Start()
+        s.WaitFor(Function() s.Row(0).StartsWith("Rx: 460.00000"))
+        ' Record 2 unprogrammed, and a TX timeout that only a finished read shows.
+        Array.Clear(r.Memory, 397, 8)
+        r.Memory(230) = 45
+        s.Ui(Sub() s.Main.mradioRead.PerformClick())
+        Assert.Equal("45", s.Ui(Function() s.Main._txtMain_0.Text))
+        Assert.StartsWith("Rx: 462.00000", s.Row(2))
+        s.Finish()
+    End Sub
+
     <Fact>
     Public Sub AutoReadOffIsKeptAndTheNextStartDoesNotRead()
         Dim s As Session = Reads()
