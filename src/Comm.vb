@@ -609,7 +609,7 @@ ListenForMod_Sub_End:
             Next
 
             'if there are 6.25kHz spaced frequencies and  rev < 4.81 then ERROR!
-            If ((Rev < 4.81) And (bflg6_25)) Then
+            If ((Rev < 4.81F) And (bflg6_25)) Then
                 MsgBox("Warning! 6.25 kHz spaced frequencies not compatible with radio revision " + CStr(Rev), MsgBoxStyle.Critical, "Radio Programming Error!")
                 Beep()
                 ProgramRadio = False
@@ -1009,7 +1009,7 @@ ProgRad_Sub_End:
         Dim k As Short, i As Integer, hz As Integer, index As Short, baseIdx As Short, hzOffset As Short
 
         'Channel stuff here
-        If FWRev < 4.81 Then
+        If FWRev < 4.81F Then
             'ensure that the stuff beyond byte 80 is zeroed so we don't put out
             'bad stuff
             inbuf(80) = 0

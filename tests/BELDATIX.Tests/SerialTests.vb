@@ -88,6 +88,29 @@ Public Class SerialTests
         s.Finish()
     End Sub
 
+    ''' <summary>
+    ''' Firmware 4.81 takes 6.25 kHz spaced frequencies: a type 11 DTX-142-O reads its channel on
+    ''' 151.0125 MHz with the 6.25 kHz flags and programs it.
+    ''' </summary>
+    <Fact>
+    Public Sub Firmware481ReadsAndProgramsA625kHzChannel()
+        Dim s As New Session()
+        Dim m() As Byte = s.Plug(&H91, 1, "0481", "").Memory
+        ' Words of six low bits: RX 9386, TX 2402 steps of 6.25 kHz, flagged in bytes 80 and 81.
+        m(0) = 42 : m(1) = 146 : m(4) = 34 : m(5) = 37 : m(80) = 1 : m(81) = 1
+        For c = 1 To 7 : m(c * 8 + 3) = 2 : Next
+        s.Start()
+        s.WaitFor(Function() s.Ui(Function() s.Main.dgvChannel.Enabled))
+        Assert.Equal("Rx: 151.01250, 00 None, |Tx: 151.01250, 00 None|NB", s.Row(0))
+        s.Ui(Sub() s.Main.rtbCustID.Text = "FLEET 9")
+        s.Type(s.Main.rtbCustID, vbCr)
+        s.Click(Sub() s.Main.mradioProgram.PerformClick())
+        s.WaitFor(Function() CustomerID(s.Radio) = "FLEET 9" OrElse s.Ui(Function() s.Windows().Count > 1), 300000)
+        Assert.Equal("FLEET 9", CustomerID(s.Radio))
+        Assert.Equal({1, 1}, {CInt(m(80)), CInt(m(81))})
+        s.Finish()
+    End Sub
+
     <Fact>
     Public Sub AutoReadOffIsKeptAndTheNextStartDoesNotRead()
         Dim s As Session = Reads()
