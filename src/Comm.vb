@@ -3002,7 +3002,7 @@ Test_Com_Start:
                ModelName = "DTX-145-G" Or ModelName = "DTX-145-O" Or _
                ModelName = "DTX-445-H" Or ModelName = "DTX-445-G" Or _
                ModelName = "DTX-445-O" Or ModelName = "DTX-446-O" Or _
-               ModelName = "DTX-445-H" Or ModelName = "DTX-145M" Then
+               ModelName = "DTX-446-G" Or ModelName = "DTX-145M" Then
 
                 If InStr(ModelName, "446-G") <> 0 Then
                     TXFreq = freqToStr7(RadioChannelData.B_ChanStruct(Index, 5) * &H100 + (RadioChannelData.B_ChanStruct(Index, 4)), Index, False)

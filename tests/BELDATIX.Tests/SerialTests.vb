@@ -111,6 +111,24 @@ Public Class SerialTests
         s.Finish()
     End Sub
 
+    ''' <summary>
+    ''' A DTX-446-G not yet narrowband with a wideband channel on 460 MHz is offered the narrowband
+    ''' update, which makes the channel narrowband.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadOfAWidebandDTX446GOffersTheNarrowbandUpdate()
+        Dim s As New Session()
+        Dim m() As Byte = s.Plug(&H2D, &H94, "4501", "DTX-446-G_default.rdf").Memory
+        ' Channel 1 wideband, its TX word 14950 on 460 MHz.
+        m(3) = 1 : m(4) = &H66 : m(5) = &H3A
+        s.Start()
+        s.Answer("FCC Narrowband Update", "Yes")
+        s.Answer("FCC Narrowband Update", "OK")
+        s.WaitFor(Function() s.Row(0) = "Rx: 410.00000, 00 None, |Tx: 460.00000, 00 None|")
+        Assert.Equal(0, s.Ui(Function() RadioData.ChanStruct(0, 3) And 1))
+        s.Finish()
+    End Sub
+
     <Fact>
     Public Sub AutoReadOffIsKeptAndTheNextStartDoesNotRead()
         Dim s As Session = Reads()
