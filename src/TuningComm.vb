@@ -74,7 +74,7 @@ Module TuningComm
 
 
     ''' <summary>
-    ''' Only the first and last characters of cmdstr are sent, 30 ms apart.
+    ''' The characters of cmdstr are sent one at a time, 30 ms apart.
     ''' </summary>
     Public Sub SendDatatoRadio(ByRef cmdstr As String)
         Dim ack As String = ""
@@ -82,12 +82,14 @@ Module TuningComm
         Dim slen As Integer
         Dim tbuf As String
 
-        tmpStr = Left(cmdstr, 1)
-        slen = 1000
-        ack = ""
-        SendChar(tmpStr, slen, ack) 'start char
+        For i As Integer = 1 To Len(cmdstr) - 1
+            tmpStr = Mid(cmdstr, i, 1)
+            slen = 1000
+            ack = ""
+            SendChar(tmpStr, slen, ack) 'every char but the last
 
-        Sleep(30)
+            Sleep(30)
+        Next
 
         tmpStr = Right(cmdstr, 1)
         slen = 1000
