@@ -58,9 +58,9 @@ Module Comm
     ''' <summary>
     ''' Clears the wideband bit (bit 0 of byte 3) on valid channels whose transmit frequency lies in
     ''' the narrowband bands. The change goes to RadioData and to its mirror table: NonB_ChanStruct
-    ''' for type 11, B_ChanStruct for the others. VHF uses 150-170 with the ends excluded; UHF uses
-    ''' 450-470 with the ends included. The four UHF frequencies below keep wideband, and a warning
-    ''' is shown if one of them is already narrowband.
+    ''' for type 11, B_ChanStruct for the others. VHF uses 150-170 and UHF 450-470, both with the
+    ''' ends included, as CheckForWBRadioData does. The four UHF frequencies below keep wideband,
+    ''' and a warning is shown if one of them is already narrowband.
     ''' </summary>
     Public Sub Init_CH_BW()
         Dim Ix As Short, WBNB_Chan As Boolean, sTXFreq As String = "", sTXBW As String = ""
@@ -72,7 +72,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel = True Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.NonB_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
@@ -103,7 +103,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel = True Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.B_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
@@ -132,7 +132,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel = True Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.B_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
@@ -161,7 +161,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.B_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
