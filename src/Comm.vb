@@ -1806,6 +1806,12 @@ ProgRad_Sub_End:
                 index = index + 8
             Next findex
 
+            index = 291
+            For findex = 0 To 7
+                outBuf(index) = RadioChannelData.RXChanDataA(findex)
+                index = index + 8
+            Next findex
+
             index = 292
 
             For findex = 0 To 7
