@@ -2189,7 +2189,8 @@ ProgRad_Sub_End:
                     If addrhi <> 0 Then
                         ' A block entered part way is first read from the radio, so the bytes
                         ' before the offset keep their current contents.
-                        rblock(addrlow, FBuf)
+                        rblock(addrlow, FBuf, progok)
+                        If Not progok Then GoTo fwwriteend
                     Else
                         'Create a new block in this case
                         For index = 1 To 8
@@ -2251,7 +2252,8 @@ ProgRad_Sub_End:
                 GoTo fwwriteend
             End If
         End If
-        ' A block that failed all its attempts ends the writing here with progok False.
+        ' A block that failed all its attempts, or could not be read back, ends the writing here
+        ' with progok False.
 fwwriteend:
         FileClose(fnumber)
 
@@ -2588,9 +2590,9 @@ fwwriteend:
     End Function
     ''' <summary>
     ''' Reads the current 8 bytes at faddr into fbuf(1) to fbuf(8), using the same sequence as
-    ''' rblockVer. After a bad echo, fbuf(1) to fbuf(8) are zeroed.
+    ''' rblockVer. After a bad echo, fbuf(1) to fbuf(8) are zeroed and progok is set False.
     ''' </summary>
-    Private Sub rblock(ByRef faddr As Integer, ByRef fbuf() As Byte)
+    Private Sub rblock(ByRef faddr As Integer, ByRef fbuf() As Byte, ByRef progok As Boolean)
         Dim ByteCount As Byte, high As Byte, low As Byte, rtn As String
 
         high = CByte(faddr \ 256)
@@ -2603,6 +2605,7 @@ fwwriteend:
             For ByteCount = 1 To 8
                 fbuf(ByteCount) = 0
             Next
+            progok = False
             Exit Sub
         End If
 
@@ -2616,6 +2619,7 @@ fwwriteend:
             For ByteCount = 1 To 8
                 fbuf(ByteCount) = 0
             Next
+            progok = False
             Exit Sub
         End If
 
