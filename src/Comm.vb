@@ -58,9 +58,9 @@ Module Comm
     ''' <summary>
     ''' Clears the wideband bit (bit 0 of byte 3) on valid channels whose transmit frequency lies in
     ''' the narrowband bands. The change goes to RadioData and to its mirror table: NonB_ChanStruct
-    ''' for type 11, B_ChanStruct for the others. VHF uses 150-170 with the ends excluded; UHF uses
-    ''' 450-470 with the ends included. The four UHF frequencies below keep wideband, and a warning
-    ''' is shown if one of them is already narrowband.
+    ''' for type 11, B_ChanStruct for the others. VHF uses 150-170 and UHF 450-470, both with the
+    ''' ends included, as CheckForWBRadioData does. The four UHF frequencies below keep wideband,
+    ''' and a warning is shown if one of them is already narrowband.
     ''' </summary>
     Public Sub Init_CH_BW()
         Dim Ix As Short, WBNB_Chan As Boolean, sTXFreq As String = "", sTXBW As String = ""
@@ -72,7 +72,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel = True Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.NonB_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
@@ -103,7 +103,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel = True Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.B_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
@@ -132,7 +132,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel = True Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.B_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
@@ -161,7 +161,7 @@ Module Comm
                     ConvFreq(Ix, sTXFreq, sTXBW)
                     If VHFmodel Then
                         'if freq is 150-170 and bandwidth is WB, turn off wideband
-                        If Val(sTXFreq) > 150 And Val(sTXFreq) < 170 And sTXBW = "WB" Then
+                        If Val(sTXFreq) >= 150 And Val(sTXFreq) <= 170 And sTXBW = "WB" Then
                             RadioData.ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                             RadioChannelData.B_ChanStruct(Ix, 3) = RadioData.ChanStruct(Ix, 3) And &HFE
                         End If
@@ -508,6 +508,7 @@ ListenForMod_Sub_End:
     ''' character 3, then the checksum byte: at 259 after 256 data bytes, at 515 after 512. The
     ''' check is sum Mod 256, so a sum of 0x1234 needs checksum 0x34. For any other RadioType
     ''' nothing is read, both values stay 0, and it returns True at once with inbuf unchanged.
+    ''' A reply that does not arrive in time returns False.
     ''' </summary>
     Public Function ListenForAllData() As Boolean
         Dim radiotot As Long, i As Short, ChkSumByte As Integer
@@ -517,14 +518,14 @@ ListenForMod_Sub_End:
             frmMain.UpdateStatusBarText("Reading Radio", "Reading Data from Radio...")
             frmMain.Refresh()
             If RadioType = 7 Or RadioType = 11 Or RadioType = 21 Or RadioType = 22 Then
-                SendCmd("*08", 262, 4)
+                If Not SendCmd("*08", 262, 4) Then Return False
                 For i = 0 To 255
                     inbuf(i) = Asc(Mid(Echo, i + 3, 1))
                     radiotot = radiotot + inbuf(i)
                 Next i
                 ChkSumByte = Asc(Mid(Echo, 259, 1))
             ElseIf (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then        'DTX-145TA
-                SendCmd("*08", 515, 4)
+                If Not SendCmd("*08", 515, 4) Then Return False
                 For i = 0 To 511                                               'read both sides of the buffer
                     inbuf(i) = Asc(Mid(Echo, i + 3, 1))
                     radiotot = radiotot + inbuf(i)
@@ -541,7 +542,8 @@ ListenForMod_Sub_End:
     ''' <summary>
     ''' Reads the image into vbuf for the compare in ProgramRadio. Stops after a matching checksum
     ''' or after the second attempt. For 256-byte types, ten '?' characters are sent first. A
-    ''' 512-byte reply shorter than 511 characters leaves vbuf as it was.
+    ''' 512-byte reply shorter than 511 characters, or a 256-byte reply that does not arrive in
+    ''' time, leaves vbuf as it was.
     ''' </summary>
     Public Function ListenForVerfData() As Boolean
         Dim vstot As Integer, i As Integer, rtrycnt As Short, vcksumbyte As Short
@@ -551,7 +553,7 @@ ListenForMod_Sub_End:
             If RadioType = 7 Or RadioType = 11 Or RadioType = 21 Or RadioType = 22 Then
                 SendCommandToRadio("??????????", 2, Echo)
                 Sleep(15)
-                SendCmd("*08", 262, 4)
+                If Not SendCmd("*08", 262, 4) Then Continue Do
                 For i = 0 To 255
                     vbuf(i) = Asc(Mid(Echo, i + 3, 1))
                     vstot = vstot + (vbuf(i))
@@ -607,7 +609,7 @@ ListenForMod_Sub_End:
             Next
 
             'if there are 6.25kHz spaced frequencies and  rev < 4.81 then ERROR!
-            If ((Rev < 4.81) And (bflg6_25)) Then
+            If ((Rev < 4.81F) And (bflg6_25)) Then
                 MsgBox("Warning! 6.25 kHz spaced frequencies not compatible with radio revision " + CStr(Rev), MsgBoxStyle.Critical, "Radio Programming Error!")
                 Beep()
                 ProgramRadio = False
@@ -1007,7 +1009,7 @@ ProgRad_Sub_End:
         Dim k As Short, i As Integer, hz As Integer, index As Short, baseIdx As Short, hzOffset As Short
 
         'Channel stuff here
-        If FWRev < 4.81 Then
+        If FWRev < 4.81F Then
             'ensure that the stuff beyond byte 80 is zeroed so we don't put out
             'bad stuff
             inbuf(80) = 0
@@ -1419,12 +1421,12 @@ ProgRad_Sub_End:
                     index = k * 8 + baseIdx
                     ' Each 8-byte record holds RX then TX as 32-bit little-endian values. Bytes 28
                     ' 9D 09 09 give 151625000, shown as "151.625000". The Double factors keep the
-                    ' sum from overflowing Integer. A value with fewer than three digits, such as
-                    ' an all-zero record, makes Insert throw ArgumentOutOfRangeException.
+                    ' sum from overflowing Integer. The Hz are padded to nine digits before the
+                    ' point goes in, so an all-zero record gives "000.000000".
                     crd.UserPrefs.RXFreq(k) = CStr(inbuf(index + 3) * 16777216.0 + inbuf(index + 2) * 65536.0 + inbuf(index + 1) * 256 + inbuf(index))
-                    crd.UserPrefs.RXFreq(k) = crd.UserPrefs.RXFreq(k).Insert(3, ".")
+                    crd.UserPrefs.RXFreq(k) = crd.UserPrefs.RXFreq(k).PadLeft(9, "0"c).Insert(3, ".")
                     crd.UserPrefs.TXFreq(k) = CStr(inbuf(index + 7) * 16777216.0 + inbuf(index + 6) * 65536.0 + inbuf(index + 5) * 256 + inbuf(index + 4))
-                    crd.UserPrefs.TXFreq(k) = crd.UserPrefs.TXFreq(k).Insert(3, ".")
+                    crd.UserPrefs.TXFreq(k) = crd.UserPrefs.TXFreq(k).PadLeft(9, "0"c).Insert(3, ".")
                 Next
                 crd.UserPrefs.TCVXO_NegPull = inbuf(470) * 256 + inbuf(469)
                 crd.UserPrefs.TCVXO_PosPull = inbuf(472) * 256 + inbuf(471)
@@ -1804,6 +1806,12 @@ ProgRad_Sub_End:
                 index = index + 8
             Next findex
 
+            index = 291
+            For findex = 0 To 7
+                outBuf(index) = RadioChannelData.RXChanDataA(findex)
+                index = index + 8
+            Next findex
+
             index = 292
 
             For findex = 0 To 7
@@ -2137,6 +2145,7 @@ ProgRad_Sub_End:
 
         addrlow = 0
         addrhi = 0
+        progok = True
         While Not EOF(fnumber)
 
             sline = LineInput(fnumber)
@@ -2168,7 +2177,7 @@ ProgRad_Sub_End:
                         addrstartlist(nwrites) = addrlow
 
                         If Not progok Then
-                            UpgradeFirmware = True
+                            GoTo fwwriteend
                         End If
                     End If
 
@@ -2180,7 +2189,8 @@ ProgRad_Sub_End:
                     If addrhi <> 0 Then
                         ' A block entered part way is first read from the radio, so the bytes
                         ' before the offset keep their current contents.
-                        rblock(addrlow, FBuf)
+                        rblock(addrlow, FBuf, progok)
+                        If Not progok Then GoTo fwwriteend
                     Else
                         'Create a new block in this case
                         For index = 1 To 8
@@ -2205,7 +2215,7 @@ ProgRad_Sub_End:
                         addrstartlist(nwrites) = addrlow
 
                         If Not progok Then
-                            UpgradeFirmware = True
+                            GoTo fwwriteend
                         End If
 
                         'Prepare for next write
@@ -2239,18 +2249,25 @@ ProgRad_Sub_End:
             addrstartlist(nwrites) = addrlow
 
             If Not progok Then
-                UpgradeFirmware = True
+                GoTo fwwriteend
             End If
         End If
+        ' A block that failed all its attempts, or could not be read back, ends the writing here
+        ' with progok False.
+fwwriteend:
         FileClose(fnumber)
 
         'After last line check the checksum.
         Dim cmdstrg As String = "I" & Chr(0) & "5" & Chr(0)
         SendCommandToRadio(cmdstrg, 1, Echo)
         Beep()
-        MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        If progok Then
+            MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        Else
+            MsgBox("Error updating firmware.", MsgBoxStyle.Critical, "Radio Programming Error!")
+        End If
         ResetStatusBar()
-        UpgradeFirmware = True
+        UpgradeFirmware = progok
 
 updatefwsubend:
     End Function
@@ -2340,6 +2357,7 @@ updatefwsubend:
             Exit Function
         End If
 
+        progok = True
         Do
             'The programming may be repeated when the verification fails
 
@@ -2372,7 +2390,7 @@ updatefwsubend:
                             addrstartlist(nwrites) = addrlow
 
                             If Not progok Then
-                                UpgradeFirmware168 = True
+                                GoTo fwwriteend
                             End If
                         End If
 
@@ -2402,7 +2420,7 @@ updatefwsubend:
                             addrstartlist(nwrites) = addrlow
 
                             If Not progok Then
-                                UpgradeFirmware168 = True
+                                GoTo fwwriteend
                             End If
 
                             'Prepare for next write
@@ -2431,11 +2449,14 @@ updatefwsubend:
                 addrstartlist(nwrites) = addrlow
 
                 If Not progok Then
-                    UpgradeFirmware168 = True
+                    GoTo fwwriteend
                 End If
             End If
+            ' A block that failed all its attempts ends the writing here with progok False, and
+            ' the load fails without a verify.
+fwwriteend:
             FileClose(fnumber)
-            If (Verifyfw) Then
+            If Verifyfw And progok Then
                 If VerifyFirmware168(outbuf, nwrites, addrstartlist) Then
                     Exit Do
                 Else
@@ -2447,6 +2468,7 @@ updatefwsubend:
                         fsize = LOF(fnumber)
                         sline = LineInput(fnumber)
                     Else
+                        progok = False
                         Exit Do
                     End If
                 End If
@@ -2460,9 +2482,13 @@ updatefwsubend:
         Dim cmdstrg As String = "I" & Chr(0) & "5" & Chr(0)
         SendCommandToRadio(cmdstrg, 1, Echo)
         Beep()
-        MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        If progok Then
+            MsgBox("Reset the radio by cycling the power on the radio!", MsgBoxStyle.Critical, "Radio Programming Successful!")
+        Else
+            MsgBox("Error updating firmware.", MsgBoxStyle.Critical, "Radio Programming Error!")
+        End If
         ResetStatusBar()
-        UpgradeFirmware168 = True
+        UpgradeFirmware168 = progok
     End Function
     ''' <summary>
     ''' Reads back every block listed in startaddrs (1-based, nwrites entries) and compares it with
@@ -2502,7 +2528,7 @@ updatefwsubend:
     ''' Reads the 8-byte block at faddr and compares it with fbuf(faddr) to fbuf(faddr + 7). "J"
     ''' plus the high address byte selects the page. The low byte must echo twice and is followed by
     ''' the first data byte. Each Chr(26) returns two more bytes, so four of them fill indices 2-9,
-    ''' and only 1-8 are compared.
+    ''' and only 1-8 are compared. A bad echo to either command fails the block unread.
     ''' </summary>
     Private Function rblockVer(ByRef faddr As Integer, ByRef fbuf() As Byte) As Boolean
         Dim tmpBsp(18) As Byte, ByteCount As Byte, high As Byte, low As Byte, rtn As String, Ieprom As String
@@ -2517,7 +2543,7 @@ updatefwsubend:
             For i As Byte = 1 To 8
                 tmpBsp(i) = 0
             Next
-            Exit Function
+            Return False
         End If
 
         SendCmd(Chr(low), 3, 1)
@@ -2527,7 +2553,7 @@ updatefwsubend:
             For i As Byte = 1 To 8
                 tmpBsp(i) = 0
             Next
-            Exit Function
+            Return False
         End If
 
         tmpBsp(1) = Asc(Mid(Echo, 3, 1))
@@ -2564,9 +2590,9 @@ updatefwsubend:
     End Function
     ''' <summary>
     ''' Reads the current 8 bytes at faddr into fbuf(1) to fbuf(8), using the same sequence as
-    ''' rblockVer. After a bad echo, fbuf(1) to fbuf(8) are zeroed.
+    ''' rblockVer. After a bad echo, fbuf(1) to fbuf(8) are zeroed and progok is set False.
     ''' </summary>
-    Private Sub rblock(ByRef faddr As Integer, ByRef fbuf() As Byte)
+    Private Sub rblock(ByRef faddr As Integer, ByRef fbuf() As Byte, ByRef progok As Boolean)
         Dim ByteCount As Byte, high As Byte, low As Byte, rtn As String
 
         high = CByte(faddr \ 256)
@@ -2579,6 +2605,7 @@ updatefwsubend:
             For ByteCount = 1 To 8
                 fbuf(ByteCount) = 0
             Next
+            progok = False
             Exit Sub
         End If
 
@@ -2592,6 +2619,7 @@ updatefwsubend:
             For ByteCount = 1 To 8
                 fbuf(ByteCount) = 0
             Next
+            progok = False
             Exit Sub
         End If
 
@@ -2706,7 +2734,9 @@ DoWriteBlock:
     End Sub
 
     ''' <summary>
-    ''' A character is resent 50 ms apart until it echoes correctly; there is no retry limit.
+    ''' A character is resent 50 ms apart until it echoes correctly, three sends at most. A
+    ''' character that never echoes ends the command, and Echo then holds only the characters
+    ''' echoed before it, so the caller's compare with the command fails.
     ''' </summary>
     Public Sub SendCmdOrig(ByVal Cmd As String, ByRef Echo As String)
         'sends a command to the radio.
@@ -2717,7 +2747,7 @@ DoWriteBlock:
         'If the echo is not correct, the routine waits 50 msec and sends the
         'same character again.
 
-        Dim i As Integer, s As String, echostr As String, rspstr As String, chars As Integer, EchoStr1 As String
+        Dim i As Integer, s As String, echostr As String, rspstr As String, chars As Integer, EchoStr1 As String, misses As Integer
 
         Echo = ""
         echostr = ""
@@ -2736,11 +2766,13 @@ DoWriteBlock:
             If rspstr = EchoStr1 Then
                 echostr = echostr & Left(EchoStr1, 1)
                 i = i + 1
+                misses = 0
                 Sleep(10)
             Else
+                misses = misses + 1
                 Sleep(50)
             End If
-        Loop While i <= chars
+        Loop While i <= chars And misses < 3
         Echo = echostr
     End Sub
 
@@ -2980,7 +3012,7 @@ Test_Com_Start:
                ModelName = "DTX-145-G" Or ModelName = "DTX-145-O" Or _
                ModelName = "DTX-445-H" Or ModelName = "DTX-445-G" Or _
                ModelName = "DTX-445-O" Or ModelName = "DTX-446-O" Or _
-               ModelName = "DTX-445-H" Or ModelName = "DTX-145M" Then
+               ModelName = "DTX-446-G" Or ModelName = "DTX-145M" Then
 
                 If InStr(ModelName, "446-G") <> 0 Then
                     TXFreq = freqToStr7(RadioChannelData.B_ChanStruct(Index, 5) * &H100 + (RadioChannelData.B_ChanStruct(Index, 4)), Index, False)

@@ -92,6 +92,66 @@ Public Class SerialTests
         s.Finish()
     End Sub
 
+    ''' <summary>
+    ''' A type 48 radio whose second frequency record is unprogrammed (all zeros) reads.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadOfAType48RadioWithAnUnprogrammedRecord()
+        Dim s As New Session()
+        Dim r As RadioStub.Radio = s.Plug(&HC8, &H91, "0560", "")
+        r.LoadRdf(s.Type48File())
+        s.Start()
+        s.WaitFor(Function() s.Row(0).StartsWith("Rx: 460.00000"))
+        ' Record 2 unprogrammed, and a TX timeout that only a finished read shows.
+        Array.Clear(r.Memory, 397, 8)
+        r.Memory(230) = 45
+        s.Ui(Sub() s.Main.mradioRead.PerformClick())
+        Assert.Equal("45", s.Ui(Function() s.Main._txtMain_0.Text))
+        Assert.StartsWith("Rx: 462.00000", s.Row(2))
+        s.Finish()
+    End Sub
+
+    ''' <summary>
+    ''' Firmware 4.81 takes 6.25 kHz spaced frequencies: a type 11 DTX-142-O reads its channel on
+    ''' 151.0125 MHz with the 6.25 kHz flags and programs it.
+    ''' </summary>
+    <Fact>
+    Public Sub Firmware481ReadsAndProgramsA625kHzChannel()
+        Dim s As New Session()
+        Dim m() As Byte = s.Plug(&H91, 1, "0481", "").Memory
+        ' Words of six low bits: RX 9386, TX 2402 steps of 6.25 kHz, flagged in bytes 80 and 81.
+        m(0) = 42 : m(1) = 146 : m(4) = 34 : m(5) = 37 : m(80) = 1 : m(81) = 1
+        For c = 1 To 7 : m(c * 8 + 3) = 2 : Next
+        s.Start()
+        s.WaitFor(Function() s.Ui(Function() s.Main.dgvChannel.Enabled))
+        Assert.Equal("Rx: 151.01250, 00 None, |Tx: 151.01250, 00 None|NB", s.Row(0))
+        s.Ui(Sub() s.Main.rtbCustID.Text = "FLEET 9")
+        s.Type(s.Main.rtbCustID, vbCr)
+        s.Click(Sub() s.Main.mradioProgram.PerformClick())
+        s.WaitFor(Function() CustomerID(s.Radio) = "FLEET 9" OrElse s.Ui(Function() s.Windows().Count > 1), 300000)
+        Assert.Equal("FLEET 9", CustomerID(s.Radio))
+        Assert.Equal({1, 1}, {CInt(m(80)), CInt(m(81))})
+        s.Finish()
+    End Sub
+
+    ''' <summary>
+    ''' A DTX-446-G not yet narrowband with a wideband channel on 460 MHz is offered the narrowband
+    ''' update, which makes the channel narrowband.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadOfAWidebandDTX446GOffersTheNarrowbandUpdate()
+        Dim s As New Session()
+        Dim m() As Byte = s.Plug(&H2D, &H94, "4501", "DTX-446-G_default.rdf").Memory
+        ' Channel 1 wideband, its TX word 14950 on 460 MHz.
+        m(3) = 1 : m(4) = &H66 : m(5) = &H3A
+        s.Start()
+        s.Answer("FCC Narrowband Update", "Yes")
+        s.Answer("FCC Narrowband Update", "OK")
+        s.WaitFor(Function() s.Row(0) = "Rx: 410.00000, 00 None, |Tx: 460.00000, 00 None|")
+        Assert.Equal(0, s.Ui(Function() RadioData.ChanStruct(0, 3) And 1))
+        s.Finish()
+    End Sub
+
     <Fact>
     Public Sub ProgramOfType48DataIntoAType30RadioConvertsTheFrequencies()
         Dim s As Session = Reads()
@@ -160,6 +220,17 @@ Public Class SerialTests
         s.Radio.Off = True
         s.Click(Sub() s.Main.mradioRead.PerformClick())
         s.Answer("No Radio!", "OK")
+        s.WaitFor(Function() s.Ui(Function() s.Main._menuRadio_0.Enabled AndAlso Not BELDATIX.Reading))
+        s.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub ReadWhoseMemoryDumpDoesNotComeSaysSo()
+        Dim s As Session = Reads()
+        ' The radio answers the model query, then falls silent before the memory dump.
+        s.Radio.OffAfter = "*07"
+        s.Click(Sub() s.Main.mradioRead.PerformClick())
+        s.Answer("Data Error!", "OK")
         s.WaitFor(Function() s.Ui(Function() s.Main._menuRadio_0.Enabled AndAlso Not BELDATIX.Reading))
         s.Finish()
     End Sub
