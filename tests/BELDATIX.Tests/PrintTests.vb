@@ -32,20 +32,7 @@ Public Class PrintTests
         Dim rx2 As String = s.Ui(Function() CStr(s.Main.dgvChannel.Rows(1).Cells(0).Value)).Split(","c)(0).Substring(4)
         Dim tx1 As String = s.Ui(Function() CStr(s.Main.dgvChannel.Rows(0).Cells(1).Value)).Split(","c)(0).Substring(4)
 
-        Dim pdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before As New List(Of String)
-        If Directory.Exists(pdfs) Then before.AddRange(Directory.GetFiles(pdfs))
-        s.Click(Sub() s.Main.mfilePrint.PerformClick())
-        s.Answer("Print", "OK")
-        Dim page As String = ""
-        s.WaitFor(Function()
-                      If Not Directory.Exists(pdfs) Then Return False
-                      For Each f In Directory.GetFiles(pdfs).Except(before)
-                          page = Regex.Replace(PdfText(f), " +", " ")
-                          If page.Contains("TX Auxiliary In Gain 59") Then Return True
-                      Next
-                      Return False
-                  End Function, 60000)
+        Dim page As String = Printed(s, "TX Auxiliary In Gain 59")
         Assert.Contains("RALREDOR RADIO MODEL: DTX-445-O", page)
         Assert.Contains("SERIAL NUMBER: A1234", page)
         Assert.Contains("CUSTOMER ID: ACME FLEET 7", page)
@@ -58,20 +45,32 @@ Public Class PrintTests
         Assert.Contains("8 71 81", page)
         ' A transmitter prints its own transmit frequencies and no receive ones.
         s.Pick("DT-445-O")
-        before.AddRange(Directory.GetFiles(pdfs))
-        s.Click(Sub() s.Main.mfilePrint.PerformClick())
-        s.Answer("Print", "OK")
-        s.WaitFor(Function()
-                      For Each f In Directory.GetFiles(pdfs).Except(before)
-                          page = Regex.Replace(PdfText(f), " +", " ")
-                          If page.Contains("RALREDOR RADIO MODEL: DT-445-O") Then Return True
-                      Next
-                      Return False
-                  End Function, 60000)
+        page = Printed(s, "RALREDOR RADIO MODEL: DT-445-O")
         Assert.Contains("TX: 460.00000 00 None", page)
         Assert.DoesNotContain("RX:", page)
         s.Finish()
     End Sub
+
+    ''' <summary>
+    ''' File > Print, OK in the print dialog, and the text of the new PDF page that holds marker.
+    ''' </summary>
+    Private Shared Function Printed(ByVal s As Session, ByVal marker As String) As String
+        Dim pdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before As New List(Of String)
+        If Directory.Exists(pdfs) Then before.AddRange(Directory.GetFiles(pdfs))
+        s.Click(Sub() s.Main.mfilePrint.PerformClick())
+        s.Answer("Print", "OK")
+        Dim page As String = ""
+        s.WaitFor(Function()
+                      If Not Directory.Exists(pdfs) Then Return False
+                      For Each f In Directory.GetFiles(pdfs).Except(before)
+                          page = Regex.Replace(PdfText(f), " +", " ")
+                          If page.Contains(marker) Then Return True
+                      Next
+                      Return False
+                  End Function, 60000)
+        Return page
+    End Function
 
     Private Shared Function PdfText(ByVal file As String) As String
         Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
