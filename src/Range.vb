@@ -59,7 +59,7 @@ Module Range
 		'Anything after this point operates on the 'clean' field
 		
 		'Do not check phone/text fields for minimum digits
-		If thisFieldType = 3 Or thisFieldType = 4 Then Exit Sub
+		If thisFieldType = PHONE_FIELD Or thisFieldType = TEXT_FIELD Then Exit Sub
 		
 		'If the field entry is too short, do not check min/max, let user finish typing
 		If Len(field.Text) < thisMinDigits Then Exit Sub
