@@ -22,12 +22,12 @@ Module Range
 		Dim thisChar As Byte
 		Dim cleanString As String
 		Dim i As Short
-		Dim thisName As String
+		Dim thisText As String
 		
 		'If the field is empty, then there is no need to do any of this
 		If field.Text = "" Then Exit Sub
 		
-		thisName = field.Text
+		thisText = field.Text
 		
 		'Use the tag property to store the format of the data in the cell
 		'e.g. 'I' for integer, 'T' for text, numbers separated by pipe indicating range
@@ -38,10 +38,10 @@ Module Range
 		cleanString = ""
 		
 		'Check each character against criteria for the field
-		For i = 1 To Len(thisName)
+		For i = 1 To Len(thisText)
 			' The loop walks the whole text, so pasted text is filtered the same way as typed
 			' keys.
-			thisChar = CByte(Asc(Mid(thisName, i, 1)))
+			thisChar = CByte(Asc(Mid(thisText, i, 1)))
 			If goodKey(thisFieldType, thisChar) Then
 				'Good key, let it be
 				cleanString = cleanString & Chr(thisChar)
@@ -263,13 +263,13 @@ Module Range
 		Loop While o_char <> ""
 	End Sub
 	
-	Private Function goodKey(ByRef fieldType As Short, ByRef char_Renamed As Byte) As Boolean
+	Private Function goodKey(ByRef fieldType As Short, ByRef charCode As Byte) As Boolean
 		
 		'Returns true of the keypress is ok, given the field type
 		
 		'Check numerics first, because there are consistant across all
 		'fields.
-		If (char_Renamed >= Asc("0")) And (char_Renamed <= Asc("9")) Then
+		If (charCode >= Asc("0")) And (charCode <= Asc("9")) Then
 			goodKey = True
 			Exit Function
 		End If
@@ -279,25 +279,25 @@ Module Range
 		Select Case fieldType
 			Case INTEGER_FIELD
 				'Allow a negative sign if the minimal range is negative
-				If thisMin < 0 And char_Renamed = Asc("-") Then
+				If thisMin < 0 And charCode = Asc("-") Then
 					goodKey = True
 					Exit Function
 				End If
 			Case DOUBLE_FIELD, FREQ_FIELD
 				'Allow decimal points
-				If char_Renamed = Asc(".") Then
+				If charCode = Asc(".") Then
 					goodKey = True
 					Exit Function
 				End If
 			Case PHONE_FIELD
 				'Allow asterisk, pound sign, and comma
-				If char_Renamed = Asc("#") Or char_Renamed = Asc("*") Or char_Renamed = Asc(",") Then
+				If charCode = Asc("#") Or charCode = Asc("*") Or charCode = Asc(",") Then
 					goodKey = True
 					Exit Function
 				End If
 			Case TEXT_FIELD
 				'Allow alphanumeric characters and punctuation
-				If char_Renamed >= Asc(" ") And char_Renamed <= Asc("~") Then
+				If charCode >= Asc(" ") And charCode <= Asc("~") Then
 					goodKey = True
 					Exit Function
 				End If
