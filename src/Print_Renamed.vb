@@ -20,8 +20,7 @@ Module Print_Renamed
     Public Function PrintRadioData(ByRef data As t_Radio) As Boolean
         PrintDoc()
 
-        Dim result = True
-        Return result
+        Return True
     End Function
 
     Private Sub PrintDoc()
