@@ -266,10 +266,10 @@ Module Print_Renamed
         strRXcode = frmConvChnl.cmbRxScc.Items(data.RxSCC)
         ' Index 52 and up is where JMX141Chnl places DQCTable codes, so the invert flag is shown
         ' for those.
-        If data.RxSCC > 51 Then strRXcode = strRXcode & "   DECODE INVERT: " & BoolYesNo(data.QCDecodePol)
+        If data.RxSCC > LAST_CTCSS_QC_CODE Then strRXcode = strRXcode & "   DECODE INVERT: " & BoolYesNo(data.QCDecodePol)
 
         strTXcode = frmConvChnl.cmbTxScc.Items(data.TxSCC)
-        If data.TxSCC > 51 Then strTXcode = strTXcode & "   ENCODE INVERT: " & BoolYesNo(data.QCEncodePol)
+        If data.TxSCC > LAST_CTCSS_QC_CODE Then strTXcode = strTXcode & "   ENCODE INVERT: " & BoolYesNo(data.QCEncodePol)
         '***************BANDWIDTH******************
         ' Types 22, 30, 48 and 45 keep the frequencies in the channel whatever byte 7 holds, as
         ' the grid shows them; for the others a table channel's RX and TX lines stay empty.
