@@ -111,15 +111,15 @@ Module DiskLayer
 		On Error GoTo NoFileErr
 		Dim i As Short
 		Dim ff As Short
-		Dim tmp As String
+		Dim header As String
 		ff = FreeFile()
 		FileOpen(ff, path, OpenMode.Binary, OpenAccess.Read)
 		' Reads just the first five characters to check the header before loading the whole
 		' record.
-		tmp = New String(" ", 5)
-		FileGet(ff, tmp, , False)
+		header = New String(" ", 5)
+		FileGet(ff, header, , False)
 		FileClose(ff)
-		If tmp = "RRCP4" Then
+		If header = "RRCP4" Then
 			' The file is reopened so the full record is read from the start.
 			FileOpen(ff, path, OpenMode.Binary, OpenAccess.Read)
 			FileGet(ff, SourceRadio)
