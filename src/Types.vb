@@ -472,12 +472,12 @@ Module Types
     Public Function freqToStr5(ByRef inFreq As Integer, ByRef channel As Int16, ByRef TXorRX As Boolean) As String
         Dim FreqOffset As Single
         Dim FreqMulti As Double
-        Dim YP As Boolean
+        Dim Done As Boolean
         Dim FreqIf As Double
         Dim FreqBcdRef As Double
         Dim FreqCode As Double
         Dim freqsing As Double
-        Dim tempFreq As Double
+        Dim maxFreq As Double
         Dim minFreq As Double
         Dim LowFreq As Double
         Dim HighFreq As Double
@@ -547,19 +547,19 @@ Module Types
             Else
                 FreqCode = FreqBcdRef + 43.65
             End If
-            YP = False
+            Done = False
 
             ' The accepted window is the radio's own band widened by 5 MHz on each side, held in
             ' Hz. If freqToStr3 returns empty text (negative count or unlisted model), Val gives
             ' 0, and that edge becomes -5 or +5 MHz.
-            tempFreq = (Val(freqToStr3(RadioData.ReadOnlys.RADFRQH)) + 5) * 1000000
+            maxFreq = (Val(freqToStr3(RadioData.ReadOnlys.RADFRQH)) + 5) * 1000000
             minFreq = (Val(freqToStr3(RadioData.ReadOnlys.RADFRQL)) - 5) * 1000000
 
             ' Outside the window the user gets a message box and the function returns empty text.
-            If (FreqCode * 1000000) < (minFreq) Or (FreqCode * 1000000) > (tempFreq) Then
+            If (FreqCode * 1000000) < (minFreq) Or (FreqCode * 1000000) > (maxFreq) Then
                 ' something is wrong
                 MsgBox("Error loading form data...", MsgBoxStyle.Critical, "Form System Error")
-            ElseIf (FreqCode * 1000000) = (minFreq) Or (FreqCode * 1000000) = (tempFreq) Then
+            ElseIf (FreqCode * 1000000) = (minFreq) Or (FreqCode * 1000000) = (maxFreq) Then
                 ' A target exactly on an edge is returned as plain CStr text. It gets no
                 ' five-decimal format, no 250 Hz snap and no HOTEOTFreq update.
                 OutputFreq = CStr(FreqCode)
@@ -567,25 +567,25 @@ Module Types
                 FreqIf = minFreq + 250
 
                 ' This loop walks the grid in 250 Hz steps from minFreq. For a target inside the
-                ' window it ends within (tempFreq - minFreq) / 250 steps, e.g. 160 000 steps for a
+                ' window it ends within (maxFreq - minFreq) / 250 steps, e.g. 160 000 steps for a
                 ' 40 MHz window.
                 Do
                     If FreqIf >= FreqCode * 1000000 Then
                         LowFreq = FreqIf - 250
-                        YP = True
+                        Done = True
                     Else
                         FreqIf = FreqIf + 250
                     End If
-                Loop Until YP = True
-                YP = False
+                Loop Until Done = True
+                Done = False
                 Do
                     If FreqIf >= FreqCode * 1000000 Then
                         HighFreq = FreqIf
-                        YP = True
+                        Done = True
                     Else
                         FreqIf = FreqIf + 250
                     End If
-                Loop Until YP = True
+                Loop Until Done = True
                 ' After both loops LowFreq < target <= HighFreq. HighFreq is the first 250 Hz grid
                 ' point, counted from minFreq, at or above the target. The second loop never
                 ' advances, because FreqIf has already reached the target in the first loop. The
