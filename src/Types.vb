@@ -476,7 +476,7 @@ Module Types
         Dim FreqIf As Double
         Dim FreqBcdRef As Double
         Dim FreqCode As Double
-        Dim freqsing As Double
+        Dim freqCorr As Double
         Dim maxFreq As Double
         Dim minFreq As Double
         Dim LowFreq As Double
@@ -532,14 +532,14 @@ Module Types
                 ' (C - 127.5) / 127.5 maps the stored value 0..255 onto -1..+1, so the correction
                 ' in MHz is at most fmax Hz scaled by FreqBcdRef / FreqOffset. Example: C 255,
                 ' fmax 12500, FreqBcdRef 400 and FreqOffset 396.35 give about +0.0126 MHz.
-                freqsing = 0.000001 * fmax * ((RadioChannelData.RXChanDataC(channel) - 127.5) / 127.5) * FreqBcdRef / FreqOffset
+                freqCorr = 0.000001 * fmax * ((RadioChannelData.RXChanDataC(channel) - 127.5) / 127.5) * FreqBcdRef / FreqOffset
             Else
-                freqsing = 0.000001 * fmax * ((RadioChannelData.TXChanDataC(channel) - 127.5) / 127.5) * FreqBcdRef / FreqOffset
+                freqCorr = 0.000001 * fmax * ((RadioChannelData.TXChanDataC(channel) - 127.5) / 127.5) * FreqBcdRef / FreqOffset
             End If
 
             ' FreqCode is rebuilt from the corrected FreqBcdRef below, but FreqOffset was chosen
             ' from the uncorrected value above.
-            FreqBcdRef = FreqBcdRef + freqsing
+            FreqBcdRef = FreqBcdRef + freqCorr
             FreqBcdRef = Math.Round(FreqBcdRef, 4)
 
             If InStr(ModelName, "142") Then
@@ -621,7 +621,7 @@ Module Types
         Dim baseFreq As Double
         Dim FreqCodeT As Double
         Dim FreqOffsetInStr As Double
-        Dim freqsing As Double
+        Dim freqCorr As Double
         Dim freqR As Double
         If inFreq < 0 Then
             freqToStr6 = ""
@@ -718,11 +718,11 @@ Module Types
                 ' while 128 itself stays +128. The result is in Hz. C 64, baseFreq 400, FreqOffset
                 ' 396.35 and fmax 3765 give about +1900 Hz.
                 If (RadioChannelData.RXChanDataC(channel) > 128) Then
-                    freqsing = (RadioChannelData.RXChanDataC(channel) - 256) / 128 * baseFreq / FreqOffset * fmax
+                    freqCorr = (RadioChannelData.RXChanDataC(channel) - 256) / 128 * baseFreq / FreqOffset * fmax
                 Else
-                    freqsing = RadioChannelData.RXChanDataC(channel) / 128 * baseFreq / FreqOffset * fmax
+                    freqCorr = RadioChannelData.RXChanDataC(channel) / 128 * baseFreq / FreqOffset * fmax
                 End If
-                ' The 43.65 MHz shift applies only to receive values and comes after freqsing, so
+                ' The 43.65 MHz shift applies only to receive values and comes after freqCorr, so
                 ' the correction is scaled by the unshifted FreqIf.
                 If InStr(ModelName, "145") Then
                     baseFreq = FreqIf - 43.65
@@ -732,13 +732,13 @@ Module Types
                 End If
             Else
                 If (RadioChannelData.TXChanDataC(channel) > 128) Then
-                    freqsing = (RadioChannelData.TXChanDataC(channel) - 256) / 128 * baseFreq / FreqOffset * fmax
+                    freqCorr = (RadioChannelData.TXChanDataC(channel) - 256) / 128 * baseFreq / FreqOffset * fmax
                 Else
-                    freqsing = RadioChannelData.TXChanDataC(channel) / 128 * baseFreq / FreqOffset * fmax
+                    freqCorr = RadioChannelData.TXChanDataC(channel) / 128 * baseFreq / FreqOffset * fmax
                 End If
 
             End If
-            baseFreq = ((baseFreq * 1000000) + freqsing) / 1000000
+            baseFreq = ((baseFreq * 1000000) + freqCorr) / 1000000
             If TXorRX Then 'txorbase
                 ' The stored text is the unrounded corrected value; only the returned string is
                 ' snapped to 250 Hz. The RadioType 48 branch above reads these strings back.
@@ -800,7 +800,7 @@ Module Types
         Dim FreqBcdRef As Double
         Dim FreqCodeT As Double
         Dim FreqOffsetInStr As Double
-        Dim freqsing As Double
+        Dim freqCorr As Double
         Dim freqR As Double
         If inFreq < 0 Then
             freqToStr7 = ""
@@ -851,7 +851,7 @@ Module Types
             End If
             freqBaseProg = FreqIf
         End If
-        ' Unlike freqToStr6, every named 445/446 model gets a ratio here, so freqsing grows with
+        ' Unlike freqToStr6, every named 445/446 model gets a ratio here, so freqCorr grows with
         ' FreqIf. The default 131 gives a correction that does not depend on frequency. FreqOffset
         ' is a Single and holds about seven significant digits.
         FreqOffset = 131
@@ -877,10 +877,10 @@ Module Types
 
             If (RadioChannelData.RXChanDataC(channel) > 128) Then
                 ' Example: C 64, fmax 3765 and a 445-O at FreqIf 400 give FreqOffset 0.990875 and
-                ' freqsing of about +1900 Hz, the same as freqToStr6 for that model.
-                freqsing = ((RadioChannelData.RXChanDataC(channel) - 256) * (fmax)) / (128 * FreqOffset)
+                ' freqCorr of about +1900 Hz, the same as freqToStr6 for that model.
+                freqCorr = ((RadioChannelData.RXChanDataC(channel) - 256) * (fmax)) / (128 * FreqOffset)
             Else
-                freqsing = (RadioChannelData.RXChanDataC(channel) * fmax) / (128 * FreqOffset)
+                freqCorr = (RadioChannelData.RXChanDataC(channel) * fmax) / (128 * FreqOffset)
             End If
             If InStr(ModelName, "145") Then
                 freqBaseProg = FreqIf - 43.65
@@ -890,13 +890,13 @@ Module Types
             End If
         Else
             If (RadioChannelData.TXChanDataC(channel) > 128) Then
-                freqsing = ((RadioChannelData.TXChanDataC(channel) - 256) * (fmax)) / (128 * FreqOffset)
+                freqCorr = ((RadioChannelData.TXChanDataC(channel) - 256) * (fmax)) / (128 * FreqOffset)
             Else
-                freqsing = (RadioChannelData.TXChanDataC(channel) * fmax) / (128 * FreqOffset)
+                freqCorr = (RadioChannelData.TXChanDataC(channel) * fmax) / (128 * FreqOffset)
             End If
 
         End If
-        freqBaseProg = ((freqBaseProg * 1000000) + freqsing) / 1000000
+        freqBaseProg = ((freqBaseProg * 1000000) + freqCorr) / 1000000
         ' This uses the same 250 Hz rounding and exact match as freqToStr2.
         If Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
             HOTEOTFreq = True
