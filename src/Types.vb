@@ -221,7 +221,7 @@ Module Types
         ' because each target is a multiple of 1/16 MHz, which a Double stores exactly; 452.93760
         ' rounds to 452.9375 and is flagged. HOTEOTFreq reflects only the latest call. A path that
         ' computed nothing leaves freqD at 0 and clears the flag.
-        If Math.Round((((CDbl(freqD) * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round(((CDbl(freqD) * 1000000) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((CDbl(freqD) * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((CDbl(freqD) * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
+        If Math.Round((((freqD * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round(((freqD * 1000000) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((freqD * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((freqD * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
             HOTEOTFreq = True
         Else
             HOTEOTFreq = False
@@ -285,7 +285,7 @@ Module Types
                 '450.0000
         End Select
         ' This uses the same 250 Hz rounding and exact match as freqToStr2.
-        If Math.Round((((CDbl(freqD) * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round(((CDbl(freqD) * 1000000) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((CDbl(freqD) * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((CDbl(freqD) * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
+        If Math.Round((((freqD * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round(((freqD * 1000000) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((freqD * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((freqD * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
             HOTEOTFreq = True
         Else
             HOTEOTFreq = False
@@ -598,14 +598,14 @@ Module Types
                     FreqCode = HighFreq / 1000000
                 End If
                 ' This uses the same 250 Hz rounding and exact match as freqToStr2.
-                If Math.Round((((CDbl(FreqCode) * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round(((CDbl(FreqCode) * 1000000) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((CDbl(FreqCode) * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((CDbl(FreqCode) * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
+                If Math.Round((((FreqCode * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round(((FreqCode * 1000000) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((FreqCode * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((FreqCode * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
                     HOTEOTFreq = True
                 Else
                     HOTEOTFreq = False
                 End If
 
                 ' The result always has five decimals: 443.6625 becomes "443.66250".
-                OutputFreq = Format(CDbl(FreqCode), "###.00000")
+                OutputFreq = Format(FreqCode, "###.00000")
             End If
         End If
         Return OutputFreq
@@ -749,7 +749,7 @@ Module Types
             End If
         End If
         ' This uses the same 250 Hz rounding and exact match as freqToStr2.
-        If Math.Round((((CDbl(baseFreq) * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round((((CDbl(baseFreq) * 1000000)) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((CDbl(baseFreq) * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Or Math.Round((((CDbl(baseFreq) * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Then
+        If Math.Round((((baseFreq * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round((((baseFreq * 1000000)) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((baseFreq * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Or Math.Round((((baseFreq * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Then
             HOTEOTFreq = True
 
         Else
@@ -758,7 +758,7 @@ Module Types
         End If
         ' This snaps to the nearest 250 Hz (ties to even) and shows five decimals. For 440.0019,
         ' 440001900 / 250 = 1760007.6 rounds to 1760008, giving "440.00200".
-        freqToStr6 = Format((CDbl(Math.Round((((CDbl(baseFreq) * 1000000)) / 250)) * 250 / 1000000)), "###.00000")
+        freqToStr6 = Format((Math.Round((((baseFreq * 1000000)) / 250)) * 250 / 1000000), "###.00000")
     End Function
     Public currAlignmentData As t_Alignments
     ''' <summary>
@@ -898,12 +898,12 @@ Module Types
         End If
         freqBaseProg = ((freqBaseProg * 1000000) + freqCorr) / 1000000
         ' This uses the same 250 Hz rounding and exact match as freqToStr2.
-        If Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
+        If Math.Round((((freqBaseProg * 1000000)) / 250)) * 250 / 1000000 = 452.9375 Or Math.Round((((freqBaseProg * 1000000)) / 250)) * 250 / 1000000 = 457.9375 Or Math.Round((((freqBaseProg * 1000000)) / 250)) * 250 / 1000000 = 459.4375 Or Math.Round((((freqBaseProg * 1000000)) / 250)) * 250 / 1000000 = 469.4375 Then
             HOTEOTFreq = True
         Else
             HOTEOTFreq = False
         End If
-        freqToStr7 = Format((CDbl(Math.Round((((CDbl(freqBaseProg) * 1000000)) / 250)) * 250 / 1000000)), "###.00000")
+        freqToStr7 = Format((Math.Round((((freqBaseProg * 1000000)) / 250)) * 250 / 1000000), "###.00000")
 
     End Function
     '-------------------------------------------------------------------------------
