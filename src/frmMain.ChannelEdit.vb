@@ -326,7 +326,7 @@ Partial Public Class frmMain
                     Msg = "Access denied"
                 Case SE_ERR_OOM
                     Msg = "Out of memory"
-                Case 32
+                Case SE_ERR_DLLNOTFOUND
                     Msg = "DLL not found"
                 Case SE_ERR_SHARE
                     Msg = "A sharing violation occurred"
@@ -340,7 +340,7 @@ Partial Public Class frmMain
                     Msg = "DDE busy"
                 Case SE_ERR_NOASSOC
                     Msg = "No association for file extension"
-                Case 11
+                Case ERROR_BAD_FORMAT
                     Msg = "Invalid EXE file or error in EXE image"
                 Case Else
                     Msg = "Unknown error"
