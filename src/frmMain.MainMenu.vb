@@ -43,7 +43,7 @@ Partial Public Class frmMain
 
         If Not ListenForModel(Response, TextCode, LocalFW, LocalMemMapID) Then
             Beep()
-            MsgBox("Radio is not detected!", 16, "No Radio!")
+            MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
 
             BringToFront()               ' Bring message box back to front since we disabled
             EnableMenus()
@@ -56,7 +56,7 @@ Partial Public Class frmMain
             ' unsupported.
             If TextCode = ModelName And Not RadioType = 22 And Not Response = 22 Then
                 If (AdjustRadioType(Response, RadioType) = 1) Then
-                    MsgBox("Warning: This radio does not support the frequencies requested. Contact RALREDOR for assistance.", 16, "Radio Programming Error!")
+                    MsgBox("Warning: This radio does not support the frequencies requested. Contact RALREDOR for assistance.", MsgBoxStyle.Critical, "Radio Programming Error!")
                     BringToFront()               ' Bring message box back to front since we disabled
                     EnableMenus()
                     Exit Sub
@@ -72,7 +72,7 @@ Partial Public Class frmMain
 
 
             ElseIf (TextCode = ModelName And Not RadioType = 22 And Response = 22) Then
-                MsgBox("Warning! Incorrect radio type and it cannot be programmed.", 16, "Radio Programming Error!")
+                MsgBox("Warning! Incorrect radio type and it cannot be programmed.", MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()               ' Bring message box back to front since we disabled
                 EnableMenus()
                 Exit Sub
@@ -91,12 +91,12 @@ Partial Public Class frmMain
                 ' Do nothing because data is already FCC NB compliant
             Else
                 ' Update data to be NaLa compliant
-                UserReply = MsgBox("This radio information does not conform to the FCC narrowband mandate. To program " & vbCrLf & "it into this radio it must be updated. Do you wish to update for narrowband compliance?", 36, "FCC Narrowband Update")
+                UserReply = MsgBox("This radio information does not conform to the FCC narrowband mandate. To program " & vbCrLf & "it into this radio it must be updated. Do you wish to update for narrowband compliance?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "FCC Narrowband Update")
                 BringToFront()
 
-                ' 6 is the Yes answer of the Yes/No box (style 36). Anything else cancels
+                ' Any answer but Yes in the Yes/No box cancels
                 ' programming.
-                If Not UserReply = 6 Then
+                If Not UserReply = MsgBoxResult.Yes Then
                     NBCompliant = bNBCompliant          ' Reenable Narrowband Freq Forcing if user canceled update
                     EnableMenus()
                     FrameStatus.Visible = False
@@ -148,7 +148,7 @@ Partial Public Class frmMain
         ' Repaints so the progress frame shows before the blocking programming call.
         Me.Refresh()
         If Not ProgramRadio(RadioData, Response, TextCode, LocalFW, LocalMemMapID) Then
-            MsgBox("Programming failed! ", 16, "Radio Programming Error!")
+            MsgBox("Programming failed! ", MsgBoxStyle.Critical, "Radio Programming Error!")
             BringToFront()               ' Bring message box back to front since we disabled
             EnableMenus()
             Exit Sub
@@ -213,7 +213,7 @@ Partial Public Class frmMain
 
         If Not ListenForModel(Response, TextCode, TempFWRev, TempType) Then
             Beep()
-            MsgBox("Radio is not detected!", 16, "No Radio!")
+            MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
             BringToFront()                              ' Bring message box back to front since we disabled
             EnableMenus()
             Exit Sub
@@ -268,20 +268,20 @@ Partial Public Class frmMain
 
 
                 ElseIf ((Mid(FirmwareFile, Len(FirmwareFile) - 8, 1) = "N") And (NBCompliant = False)) Then
-                    user_reply = MsgBox("This firmware update will enforce the FCC Narrowband" & vbCrLf & "Mandate and cannot be undone. Do you wish to continue?", 36, "Narrowband Firmware Update")
+                    user_reply = MsgBox("This firmware update will enforce the FCC Narrowband" & vbCrLf & "Mandate and cannot be undone. Do you wish to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Narrowband Firmware Update")
                     BringToFront()
 
                     ' The order matters. Current data is read, forced to narrowband and written
                     ' back before the narrowband firmware goes in, so channels already meet the
                     ' mandate when the new firmware starts enforcing it. The radio is then reset
                     ' with "*00" and pinged before the upgrade.
-                    If user_reply = 6 Then
+                    If user_reply = MsgBoxResult.Yes Then
                         FrameStatus.Visible = True
                         UpdateStatusBarText("Reading Radio", "Reading Data from Radio...")
 
                         'Attempt to listen for the first data packet from radio
                         If Not ListenForAllData() Then
-                            MsgBox("Radio is not detected!", 16, "No Radio!")
+                            MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
                             BringToFront()                              ' Bring message box back to front since we disabled
                             EnableMenus()
                             Exit Sub
@@ -298,7 +298,7 @@ Partial Public Class frmMain
                             Init_CH_BW()               ' Place channels in NB if they are not already
                             UpdateStatusBarText("Programming Radio", "Sending Current Data to Radio...")
                             If Not ProgramRadio(RadioData, Response, Name, TempFWRev, TempType) Then
-                                MsgBox("Programming failed! ", 16, "Radio Programming Error!")
+                                MsgBox("Programming failed! ", MsgBoxStyle.Critical, "Radio Programming Error!")
                                 BringToFront()               ' Bring message box back to front since we disabled
                                 EnableMenus()
                                 FrameStatus.Visible = False
@@ -361,7 +361,7 @@ Partial Public Class frmMain
             End If
 
         Else
-            MsgBox("Cannot Upgrade Firmware!,wrong radio type or older hardware version", 16, "Cannot Upgrade Firmware!")
+            MsgBox("Cannot Upgrade Firmware!,wrong radio type or older hardware version", MsgBoxStyle.Critical, "Cannot Upgrade Firmware!")
         End If
     End Sub
 
@@ -594,7 +594,7 @@ Partial Public Class frmMain
         If success Then
             success = LoadMainFormData()
             If Not success Then
-                MsgBox("Error loading form data...", 16, "Form System Error")
+                MsgBox("Error loading form data...", MsgBoxStyle.Critical, "Form System Error")
             Else
                 mfileSave.Enabled = True
                 mfilePrint.Enabled = True
@@ -602,7 +602,7 @@ Partial Public Class frmMain
             End If
 
         Else
-            MsgBox("Error reading data file...", 16, "File System Error")
+            MsgBox("Error reading data file...", MsgBoxStyle.Critical, "File System Error")
         End If
     End Sub
 
@@ -614,21 +614,21 @@ Partial Public Class frmMain
             FWRev = 45.01
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         ElseIf RadioType = 30 Then
             RadioType = 30
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         ElseIf RadioType = 48 Then
             RadioType = 48
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         ElseIf RadioType = 22 Then
@@ -636,7 +636,7 @@ Partial Public Class frmMain
             FWRev = 2.01
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         Else
@@ -647,11 +647,11 @@ Partial Public Class frmMain
                 FWRev = 1.16
                 If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                     If Not saveRadioData() Then
-                        MsgBox("Error saving data file...", 16, "File System Error")
+                        MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                     End If
                 End If
             Else
-                MsgBox("Warning! frequency could not exactly be programmed into " & Name, 16, "Radio Programming Error!")
+                MsgBox("Warning! frequency could not exactly be programmed into " & Name, MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()               ' Bring message box back to front since we disabled
                 EnableMenus()
             End If
