@@ -401,7 +401,7 @@ Partial Public Class frmMain
     Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Dim Response As Short
 
-        Response = MsgBox("Are you sure you want to delete this channel?", CType(MsgBoxStyle.YesNo, MsgBoxStyle), "Delete Channel?")
+        Response = MsgBox("Are you sure you want to delete this channel?", MsgBoxStyle.YesNo, "Delete Channel?")
         If Response = MsgBoxResult.Yes Then
             Index = dgvChannel.CurrentCell.RowIndex
             chanselect = dgvChannel.CurrentCell.RowIndex + 1

@@ -344,15 +344,15 @@ Partial Public Class frmMain
         Me.Refresh()
     End Sub
     Private Sub chk_Aux_Out_On_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chk_Aux_Out_On.CheckedChanged
-        RadioData.UserPrefs.AuxOut_On = CType(IIf(chk_Aux_Out_On.CheckState = CheckState.Checked, True, False), Boolean)
+        RadioData.UserPrefs.AuxOut_On = (chk_Aux_Out_On.CheckState = CheckState.Checked)
     End Sub
     Private Sub chkPowerSave_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkPowerSave.CheckedChanged
-        RadioData.UserPrefs.PSEB = CType(IIf(chkPowerSave.CheckState = CheckState.Checked, True, False), Boolean)
+        RadioData.UserPrefs.PSEB = (chkPowerSave.CheckState = CheckState.Checked)
         ' Quick sleep can only be changed while power save is on. When it is disabled, QSEB keeps
         ' its stored value.
-        chkQuickSleep.Enabled = CType(IIf(chkPowerSave.CheckState = CheckState.Checked, True, False), Boolean)
+        chkQuickSleep.Enabled = (chkPowerSave.CheckState = CheckState.Checked)
     End Sub
     Private Sub chkQuickSleep_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkQuickSleep.CheckedChanged
-        RadioData.UserPrefs.QSEB = CType(IIf(chkQuickSleep.CheckState = CheckState.Checked, True, False), Boolean)
+        RadioData.UserPrefs.QSEB = (chkQuickSleep.CheckState = CheckState.Checked)
     End Sub
 End Class
