@@ -239,7 +239,7 @@ Public Class diaDebug
                         ' after "*02" and the four-digit address. Typing 1A2B sends 2B1A, then CR
                         ' LF.
                         Dim StringToSend As String = "*02" & formattedHexint(FreqVal, 4) & Mid(sender.text, 3, 2) & Mid(sender.text, 1, 2) & vbCrLf
-                        SendCommandToRadio(StringToSend, 2, Comm.Echo)
+                        SendCommandToRadio(StringToSend, 2, Echo)
                         sender.SelectionAlignment = HorizontalAlignment.Center
                         frmMain.Cursor = Cursors.Default
                     End If

@@ -79,7 +79,7 @@ Partial Public Class frmMain
         rtbCustID.ForeColor = Color.Black
         rtbCustID.BackColor = Color.White
         ' Only trailing spaces are removed; leading spaces are kept.
-        Types.RadioData.UserPrefs.EECust = RTrim(rtbCustID.Text)  'strip tailing white space
+        RadioData.UserPrefs.EECust = RTrim(rtbCustID.Text)  'strip tailing white space
     End Sub
 
 #End Region '"Methods"
