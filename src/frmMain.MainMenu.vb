@@ -9,10 +9,10 @@ Partial Public Class frmMain
     'Program Radio to (Blank or Same Type Customer ID) - SOLVEVIA Radio
     Private Sub mradioProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mradioProgram.Click
 
-        Dim Response As Byte
+        Dim DetectedType As Byte
         Dim UserReply As Integer
 
-        Dim TextCode As String = ""
+        Dim DetectedModel As String = ""
 
         Dim LocalType As Byte
         Dim LocalFW As Single
@@ -41,7 +41,7 @@ Partial Public Class frmMain
         ' reads this saved value, because RadioType itself is set to 48 there.
         LocalType = RadioType
 
-        If Not ListenForModel(Response, TextCode, LocalFW, LocalMemMapID) Then
+        If Not ListenForModel(DetectedType, DetectedModel, LocalFW, LocalMemMapID) Then
             Beep()
             MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
 
@@ -54,30 +54,30 @@ Partial Public Class frmMain
             ' a radio reporting 22, and a radio reporting 22 only takes type 22 data. Other types
             ' go through AdjustRadioType, where a result of 1 means the requested frequencies are
             ' unsupported.
-            If TextCode = ModelName And Not RadioType = 22 And Not Response = 22 Then
-                If (AdjustRadioType(Response, RadioType) = 1) Then
+            If DetectedModel = ModelName And Not RadioType = 22 And Not DetectedType = 22 Then
+                If (AdjustRadioType(DetectedType, RadioType) = 1) Then
                     MsgBox("Warning: This radio does not support the frequencies requested. Contact RALREDOR for assistance.", MsgBoxStyle.Critical, "Radio Programming Error!")
                     BringToFront()               ' Bring message box back to front since we disabled
                     EnableMenus()
                     Exit Sub
                 End If
 
-            ElseIf (TextCode = ModelName And RadioType = 22) Then
-                If (Response <> RadioType) Then
-                    MsgBox("Warning! Incorrect radio type and it cannot be programmed into " & TextCode, MsgBoxStyle.Critical, "Radio Programming Error!")
+            ElseIf (DetectedModel = ModelName And RadioType = 22) Then
+                If (DetectedType <> RadioType) Then
+                    MsgBox("Warning! Incorrect radio type and it cannot be programmed into " & DetectedModel, MsgBoxStyle.Critical, "Radio Programming Error!")
                     BringToFront()               ' Bring message box back to front since we disabled
                     EnableMenus()
                     Exit Sub
                 End If
 
 
-            ElseIf (TextCode = ModelName And Not RadioType = 22 And Response = 22) Then
+            ElseIf (DetectedModel = ModelName And Not RadioType = 22 And DetectedType = 22) Then
                 MsgBox("Warning! Incorrect radio type and it cannot be programmed.", MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()               ' Bring message box back to front since we disabled
                 EnableMenus()
                 Exit Sub
             Else
-                MsgBox("Warning! " & ModelName & " cannot be programmed into " & TextCode, MsgBoxStyle.Critical, "Radio Programming Error!")
+                MsgBox("Warning! " & ModelName & " cannot be programmed into " & DetectedModel, MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()
                 EnableMenus()
                 Exit Sub
@@ -111,7 +111,7 @@ Partial Public Class frmMain
         ' Data of type 30 is going into a radio that reports 48, so every RX and TX frequency is
         ' re-encoded for the 48 layout. Each is two bytes with the low byte first: RX at indexes
         ' 0/1, TX at 4/5. Bytes &H34, &H12 give &H1234 = 4660.
-        If (LocalType = 30 And Response = 48) Then      ' If Firmware is upgrading and the cust id is matching
+        If (LocalType = 30 And DetectedType = 48) Then      ' If Firmware is upgrading and the cust id is matching
             bConvertX10toX02B = True
             RadioType = 48
             ' Exactly eight channels, 0 to 7, are converted.
@@ -124,7 +124,7 @@ Partial Public Class frmMain
                 Call frmConvChnl.PreConvfreqToValues3(TempTextBox, False, Counter)
                 RadioData.UserPrefs.TXFreq(Counter) = TempTextBox.Text
             Next
-        ElseIf (LocalType = 48 And Response = 30) Then
+        ElseIf (LocalType = 48 And DetectedType = 30) Then
             ' Type 48 data going into a radio that reports 30: the counts are made again from the
             ' frequency texts, TX into the TX slots and RX into the RX slots, and the new counts
             ' replace those AdjustRadioType copied into the channel bytes above.
@@ -135,7 +135,7 @@ Partial Public Class frmMain
                 TempTextBox.Text = freqToStr6(RadioChannelData.B_ChanStruct(Counter2, 1) * 256 + RadioChannelData.B_ChanStruct(Counter2, 0), Counter2, True)
                 Call frmConvChnl.PreConvfreqToValues3(TempTextBox, True, Counter2)
             Next
-            AdjustRadioType(Response, RadioType)
+            AdjustRadioType(DetectedType, RadioType)
         End If
         ' The scratch TextBox was only a carrier for the frequency conversion calls.
         TempTextBox.Dispose()
@@ -147,7 +147,7 @@ Partial Public Class frmMain
         ProgressBar1.Visible = True
         ' Repaints so the progress frame shows before the blocking programming call.
         Me.Refresh()
-        If Not ProgramRadio(RadioData, Response, TextCode, LocalFW, LocalMemMapID) Then
+        If Not ProgramRadio(RadioData, DetectedType, DetectedModel, LocalFW, LocalMemMapID) Then
             MsgBox("Programming failed! ", MsgBoxStyle.Critical, "Radio Programming Error!")
             BringToFront()               ' Bring message box back to front since we disabled
             EnableMenus()
@@ -203,15 +203,15 @@ Partial Public Class frmMain
     'Load new firmware into the radio
     Private Sub mradioFirmware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mradioFirmware.Click
         Dim FirmwareFile As String
-        Dim Response As Byte
-        Dim TextCode As String = ""
+        Dim DetectedType As Byte
+        Dim DetectedModel As String = ""
 
         FirmwareFile = ""
         Dim user_reply As Integer
         Dim TempFWRev As Single
-        Dim TempType As Short
+        Dim TempMemMapID As Short
 
-        If Not ListenForModel(Response, TextCode, TempFWRev, TempType) Then
+        If Not ListenForModel(DetectedType, DetectedModel, TempFWRev, TempMemMapID) Then
             Beep()
             MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
             BringToFront()                              ' Bring message box back to front since we disabled
@@ -221,7 +221,7 @@ Partial Public Class frmMain
 
         ' Types 7, 11, 21 and 22 use UpgradeFirmware. Types 30 and 48 use UpgradeFirmware168 with
         ' the narrowband check. Type 45 uses UpgradeFirmware168 without it.
-        If Response = 7 Or Response = 11 Or Response = 21 Or Response = 22 Then
+        If DetectedType = 7 Or DetectedType = 11 Or DetectedType = 21 Or DetectedType = 22 Then
             'refresh screens and pop up file dialog
             Me.Refresh()
             openFileDialog1.Filter = "Radio Data Files (*.S19)|*.S19"
@@ -234,7 +234,7 @@ Partial Public Class frmMain
                 DisableMenus()
                 UpdateStatusBarText("Programming Firmware", "Sending data to radio...")
                 FrameStatus.Visible = True
-                UpgradeFirmware(FirmwareFile, Response)
+                UpgradeFirmware(FirmwareFile, DetectedType)
                 FrameStatus.Visible = False
                 EnableMenus()
             Else
@@ -242,7 +242,7 @@ Partial Public Class frmMain
                 EnableMenus()
             End If
 
-        ElseIf Response = 30 Or Response = 48 Then
+        ElseIf DetectedType = 30 Or DetectedType = 48 Then
 
             'refresh screens and pop up file dialog
             Me.Refresh()
@@ -262,7 +262,7 @@ Partial Public Class frmMain
                     DisableMenus()
                     UpdateStatusBarText("Programming Firmware", "Sending data to radio...")
                     FrameStatus.Visible = True
-                    UpgradeFirmware168(FirmwareFile, Response)
+                    UpgradeFirmware168(FirmwareFile, DetectedType)
                     FrameStatus.Visible = False
                     EnableMenus()
 
@@ -297,7 +297,7 @@ Partial Public Class frmMain
                             ' Update data to be NaLa compliant
                             Init_CH_BW()               ' Place channels in NB if they are not already
                             UpdateStatusBarText("Programming Radio", "Sending Current Data to Radio...")
-                            If Not ProgramRadio(RadioData, Response, Name, TempFWRev, TempType) Then
+                            If Not ProgramRadio(RadioData, DetectedType, Name, TempFWRev, TempMemMapID) Then
                                 MsgBox("Programming failed! ", MsgBoxStyle.Critical, "Radio Programming Error!")
                                 BringToFront()               ' Bring message box back to front since we disabled
                                 EnableMenus()
@@ -317,7 +317,7 @@ Partial Public Class frmMain
                         'Set up the radio to program customer data.
                         PingRadio()
                         'up grade the firmware.
-                        UpgradeFirmware168(FirmwareFile, Response)
+                        UpgradeFirmware168(FirmwareFile, DetectedType)
 
                         FrameStatus.Visible = False
                         EnableMenus()
@@ -338,7 +338,7 @@ Partial Public Class frmMain
                 FrameStatus.Visible = False
                 EnableMenus()
             End If
-        ElseIf Response = 45 Then
+        ElseIf DetectedType = 45 Then
 
             'refresh screens and pop up file dialog
             Me.Refresh()
@@ -352,7 +352,7 @@ Partial Public Class frmMain
                 DisableMenus()
                 UpdateStatusBarText("Programming Firmware", "Sending data to radio...")
                 FrameStatus.Visible = True
-                UpgradeFirmware168(FirmwareFile, Response)
+                UpgradeFirmware168(FirmwareFile, DetectedType)
                 FrameStatus.Visible = False
                 EnableMenus()
             Else

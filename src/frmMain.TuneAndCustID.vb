@@ -13,11 +13,11 @@ Partial Public Class frmMain
         ' Every exit path below must call EnableMenus again.
         Call DisableMenus()
 
-        Dim RptData As Byte
-        Dim MyRptData As Single
+        Dim DetectedType As Byte
+        Dim DetectedFWRev As Single
 
         'Type of radio not known until after type data has been read, read type
-        If Not ListenForModel(RptData, ModelNm, MyRptData, MemMapID) Then
+        If Not ListenForModel(DetectedType, ModelNm, DetectedFWRev, MemMapID) Then
             Beep()
             MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
             Me.Show()
@@ -27,7 +27,7 @@ Partial Public Class frmMain
 
         ' Only report values 30, 48 and 45 pass; any other value stops here, before the model name
         ' is checked.
-        If Not (RptData = 30) And Not (RptData = 48) And Not (RptData = 45) Then
+        If Not (DetectedType = 30) And Not (DetectedType = 48) And Not (DetectedType = 45) Then
             MsgBox("Radio Model is not capable of computer tuning!", MsgBoxStyle.Critical, "Wrong Model!")
             Me.Show()
             Call EnableMenus()
