@@ -187,7 +187,7 @@ Public Class diaDebug
     ''' other key is limited to uppercase hex digits.
     ''' </summary>
     Private Sub rtb_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles rtbTCVXO_PosPull.KeyPress, rtbTCVXO_NegPull.KeyPress, rtbTX_R_PosPullFreq.KeyPress, rtbTX_R_NegPullFreq.KeyPress, rtbTX_R_CntrPullFreq.KeyPress, rtbTX_N_PosPullFreq.KeyPress, rtbTX_N_NegPullFreq.KeyPress, rtbTX_N_CntrPullFreq.KeyPress
-        Dim FreqVal As Integer = Nothing
+        Dim EEAddress As Integer
 
 
         Select Case e.KeyChar
@@ -216,29 +216,29 @@ Public Class diaDebug
                         MsgBox("The number of characters for " & sender.name & " is less than the 4 required.", MsgBoxStyle.OkOnly, sender.name & " Code Length Error")
                     Else
                         ' Each box is matched by its Name to its ControlValues address. If no name
-                        ' matches, FreqVal stays 0.
+                        ' matches, EEAddress stays 0.
                         Select Case sender.name
                             Case Is = rtbTCVXO_NegPull.Name
-                                FreqVal = ControlValues.TCVXO_NegPull
+                                EEAddress = ControlValues.TCVXO_NegPull
                             Case Is = rtbTCVXO_PosPull.Name
-                                FreqVal = ControlValues.TCVXO_PosPull
+                                EEAddress = ControlValues.TCVXO_PosPull
                             Case Is = rtbTX_R_NegPullFreq.Name
-                                FreqVal = ControlValues.TX_R_NegPullFreq
+                                EEAddress = ControlValues.TX_R_NegPullFreq
                             Case Is = rtbTX_N_NegPullFreq.Name
-                                FreqVal = ControlValues.TX_N_NegPullFreq
+                                EEAddress = ControlValues.TX_N_NegPullFreq
                             Case Is = rtbTX_R_CntrPullFreq.Name
-                                FreqVal = ControlValues.TX_R_CntrPullFreq
+                                EEAddress = ControlValues.TX_R_CntrPullFreq
                             Case Is = rtbTX_N_CntrPullFreq.Name
-                                FreqVal = ControlValues.TX_N_CntrPullFreq
+                                EEAddress = ControlValues.TX_N_CntrPullFreq
                             Case Is = rtbTX_R_PosPullFreq.Name
-                                FreqVal = ControlValues.TX_R_PosPullFreq
+                                EEAddress = ControlValues.TX_R_PosPullFreq
                             Case Is = rtbTX_N_PosPullFreq.Name
-                                FreqVal = ControlValues.TX_N_PosPullFreq
+                                EEAddress = ControlValues.TX_N_PosPullFreq
                         End Select
                         ' The four typed hex digits go out with their two-digit halves swapped
                         ' after "*02" and the four-digit address. Typing 1A2B sends 2B1A, then CR
                         ' LF.
-                        Dim StringToSend As String = "*02" & formattedHexint(FreqVal, 4) & Mid(sender.text, 3, 2) & Mid(sender.text, 1, 2) & vbCrLf
+                        Dim StringToSend As String = "*02" & formattedHexint(EEAddress, 4) & Mid(sender.text, 3, 2) & Mid(sender.text, 1, 2) & vbCrLf
                         SendCommandToRadio(StringToSend, 2, Echo)
                         sender.SelectionAlignment = HorizontalAlignment.Center
                         frmMain.Cursor = Cursors.Default
