@@ -27,7 +27,7 @@ Partial Public Class frmMain
         DisableMenus()
         'enforces txtline2_leave event in case someone programs right after making a change in line 2
         If (rtbCustID.Focused) Then
-            txtCustID_Leave(rtbCustID, New System.EventArgs())
+            rtbCustID_Leave(rtbCustID, New System.EventArgs())
         End If
         'enforces _txtMain_leave event in case someone programs right after making a change in line 1
         If (_txtMain_0.Focused) Then

@@ -54,16 +54,16 @@ Partial Public Class frmMain
         Me.FrameStatus.Visible = False
         Call EnableMenus()
     End Sub
-    Private Sub txtCustID_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Enter
+    Private Sub rtbCustID_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Enter
         rtbCustID.ForeColor = Color.White
         rtbCustID.BackColor = Color.Black 'Change background to black when control gets focus
     End Sub
-    Private Sub txtCustID_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtbCustID.KeyPress
+    Private Sub rtbCustID_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtbCustID.KeyPress
         Dim KeyAscii As Integer = Asc(e.KeyChar) 'Convert Char value of Key pressed to Integer
         If e.KeyChar = vbCr Then
             ' Enter saves the text at once by running the Leave handler, even though focus stays
             ' in the box.
-            Call txtCustID_Leave(sender, New System.EventArgs)
+            Call rtbCustID_Leave(sender, New System.EventArgs)
             Exit Sub
         Else 'Other keypress
             ' Over 34 means 35 characters are already present, so only backspace gets through.
@@ -75,7 +75,7 @@ Partial Public Class frmMain
         ' A blocked key leaves KeyAscii at zero, and Handled keeps it out of the box.
         If KeyAscii = 0 Then e.Handled = True
     End Sub
-    Private Sub txtCustID_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Leave
+    Private Sub rtbCustID_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Leave
         rtbCustID.ForeColor = Color.Black
         rtbCustID.BackColor = Color.White
         ' Only trailing spaces are removed; leading spaces are kept.
