@@ -25,10 +25,8 @@ Partial Public Class frmMain
                     FreqStr = FreqStr & freqToStr2(TmpFreq, Index, False)
                 Else
                     FreqStr = "Rx: "
-                    ' For these models a fixed offset is added before formatting. The Double sum
-                    ' is rounded to the nearest whole number when it is stored in the Integer
-                    ' TmpFreq.
-                    TmpFreq = RadioData.ChanStruct(Index, 1) * &H40S + RadioData.ChanStruct(Index, 0) + 3491.9999999999995
+                    ' For these models a fixed offset is added before formatting.
+                    TmpFreq = RadioData.ChanStruct(Index, 1) * &H40S + RadioData.ChanStruct(Index, 0) + 3492
                     FreqStr = FreqStr & freqToStr(TmpFreq)
                 End If
                 FreqStr = FreqStr & ", " & MakeDQCRXString(Index)
@@ -84,7 +82,7 @@ Partial Public Class frmMain
                     FreqStr = FreqStr & freqToStr4(TmpFreq, Index, False)
                 Else
                     FreqStr = "Rx: "
-                    TmpFreq = RadioChannelData.B_ChanStruct(Index, 1) * &H100S + RadioChannelData.B_ChanStruct(Index, 0) + 6983.999999999999
+                    TmpFreq = RadioChannelData.B_ChanStruct(Index, 1) * &H100S + RadioChannelData.B_ChanStruct(Index, 0) + 6984
                     FreqStr = FreqStr & freqToStr3(TmpFreq)
                 End If
                 FreqStr = FreqStr & ", " & MakeDQCRXString(Index) & ", "
