@@ -445,7 +445,7 @@ Partial Public Class frmMain
         End If
         ModelDescription = CStr(cmbType.Items.Item(cmbType.SelectedIndex))
         cmbType.Enabled = True
-        ' If no power adjustment setting, disable it
+        ' Models without a Quick Sleep setting hide its box
         If ModelName = "DT-142-O" Or ModelName = "DT-142-G" Or _
         ModelName = "DT-442-O" Or ModelName = "DT-442-G" Then
             ' 300-400/450-470MHz DT-4xx-X, DT-1xx-X
@@ -457,19 +457,19 @@ Partial Public Class frmMain
         Else
             chkQuickSleep.Visible = True
         End If
-        ' DR-1xx-X transceivers cannot set Tx Power
+        ' DR-1xx-X receivers have no TX timeout to set
         If ModelName = "DR-142-O" Or ModelName = "DR-142-G" Or _
         ModelName = "DR-442-O" Or ModelName = "DR-442-G" Or ModelName = "DR-442-H" Then
 
             ' 300-400/420-480MHz DR-4xx-X, DR-1xx-X
-            _lblMain_0.Visible = False ' Tx Power label
-            _txtMain_0.Visible = False ' Tx Power value
+            _lblMain_0.Visible = False ' TX Timeout label
+            _txtMain_0.Visible = False ' TX Timeout value
             _lblUOM_0.Visible = False ' W (UOM)
         ElseIf ModelName = "DR-145-O" Or ModelName = "DR-145-G" Or _
         ModelName = "DR-445-O" Or ModelName = "DR-445-G" Or ModelName = "DR-445-H" Then
             ' 136-174MHz DR-4xx-X, DR-1xx-X
-            _lblMain_0.Visible = False ' Tx Power label
-            _txtMain_0.Visible = False ' Tx Power value
+            _lblMain_0.Visible = False ' TX Timeout label
+            _txtMain_0.Visible = False ' TX Timeout value
             _lblUOM_0.Visible = False ' W (UOM)
         Else
             _lblMain_0.Visible = True
