@@ -67,8 +67,7 @@ Partial Public Class frmMain
         Try
             If System.IO.Directory.Exists(MyPath) = False Then
                 ' Create the directory it does not exist. 
-                Dim di As DirectoryInfo
-                di = System.IO.Directory.CreateDirectory(MyPath)
+                System.IO.Directory.CreateDirectory(MyPath)
             End If
         Finally
         End Try
