@@ -53,13 +53,13 @@ Partial Public Class frmMain
                 If RadioData.ChanStruct(Index, 7) > 21 Then 'greater than 21 then error
                     FreqStr = "Rx: ???.???"
                 Else
-                    FreqStr = "Rx: " & CType(RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1), String)
+                    FreqStr = "Rx: " & RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1)
                 End If
                 If RadioData.ChanStruct(Index, 7) > 21 Then 'greater than 21 then error
                     FreqStr = FreqStr & ", Tx: " & "???.???" & MakeDQCTXString(Index) & ",   "
 
                 Else
-                    FreqStr = FreqStr & ", Tx: " & CType(RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1), String)
+                    FreqStr = FreqStr & ", Tx: " & RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1)
                     FreqStr = FreqStr & ", " & MakeDQCTXString(Index)
                     If RadioData.BWTable(RadioData.ChanStruct(Index, 7) - 1) = 0 Then 'is WB
                         FreqStr = FreqStr & ", WB"
