@@ -286,8 +286,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Opens DocName with the desktop's viewer for its file type. Returns the codes ShellExecute
-    ''' gave: above 32 on success, 32 or less as an error code (SE_ERR_FNF for a missing file).
+    ''' Opens DocName with the desktop's viewer for its file type. Returns codes as ShellExecute
+    ''' does: above 32 on success, 32 or less as an error code (SE_ERR_FNF for a missing file).
     ''' </summary>
     Function StartDoc(ByRef DocName As String) As Integer
 
