@@ -420,22 +420,22 @@ Partial Public Class frmMain
     End Function
 
     Private Function LoadMainFormData() As Boolean
-        Dim col As Short
+        Dim ModelIndex As Short
 
         Chan2Copy = 0
         cmbType.Enabled = False
         ' Find the Model
-        For col = 0 To (cmbType.Items.Count - 1)
+        For ModelIndex = 0 To (cmbType.Items.Count - 1)
             ' The match is by substring, so the first entry that contains ModelName anywhere wins.
-            cmbType.SelectedIndex = col
+            cmbType.SelectedIndex = ModelIndex
             If InStr(CStr(cmbType.SelectedItem), ModelName) > 0 Then
-                cmbType.SelectedIndex = col
+                cmbType.SelectedIndex = ModelIndex
                 Exit For
             End If
-        Next col
-        ' A For loop that runs to the end leaves col equal to Items.Count, so this means no entry
+        Next ModelIndex
+        ' A For loop that runs to the end leaves ModelIndex at Items.Count, so this means no entry
         ' contained ModelName.
-        If (col >= cmbType.Items.Count) Then
+        If (ModelIndex >= cmbType.Items.Count) Then
             cmbType.SelectedIndex = 0
             ModelName = ""
             ' The fallback takes the first 8 characters of the first entry, which is the length of
