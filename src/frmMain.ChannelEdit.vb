@@ -286,8 +286,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Opens DocName with the desktop's viewer for its file type. Returns the codes ShellExecute
-    ''' gave: above 32 on success, 32 or less as an error code (SE_ERR_FNF for a missing file).
+    ''' Opens DocName with the desktop's viewer for its file type. Returns codes as ShellExecute
+    ''' does: above 32 on success, 32 or less as an error code (SE_ERR_FNF for a missing file).
     ''' </summary>
     Function StartDoc(ByRef DocName As String) As Integer
 
@@ -326,7 +326,7 @@ Partial Public Class frmMain
                     Msg = "Access denied"
                 Case SE_ERR_OOM
                     Msg = "Out of memory"
-                Case 32
+                Case SE_ERR_DLLNOTFOUND
                     Msg = "DLL not found"
                 Case SE_ERR_SHARE
                     Msg = "A sharing violation occurred"
@@ -340,7 +340,7 @@ Partial Public Class frmMain
                     Msg = "DDE busy"
                 Case SE_ERR_NOASSOC
                     Msg = "No association for file extension"
-                Case 11
+                Case ERROR_BAD_FORMAT
                     Msg = "Invalid EXE file or error in EXE image"
                 Case Else
                     Msg = "Unknown error"
@@ -401,7 +401,7 @@ Partial Public Class frmMain
     Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Dim Response As Short
 
-        Response = MsgBox("Are you sure you want to delete this channel?", CType(MsgBoxStyle.YesNo, MsgBoxStyle), "Delete Channel?")
+        Response = MsgBox("Are you sure you want to delete this channel?", MsgBoxStyle.YesNo, "Delete Channel?")
         If Response = MsgBoxResult.Yes Then
             Index = dgvChannel.CurrentCell.RowIndex
             chanselect = dgvChannel.CurrentCell.RowIndex + 1

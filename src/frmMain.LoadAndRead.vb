@@ -67,8 +67,7 @@ Partial Public Class frmMain
         Try
             If System.IO.Directory.Exists(MyPath) = False Then
                 ' Create the directory it does not exist. 
-                Dim di As DirectoryInfo
-                di = System.IO.Directory.CreateDirectory(MyPath)
+                System.IO.Directory.CreateDirectory(MyPath)
             End If
         Finally
         End Try
@@ -421,22 +420,22 @@ Partial Public Class frmMain
     End Function
 
     Private Function LoadMainFormData() As Boolean
-        Dim col As Short
+        Dim ModelIndex As Short
 
         Chan2Copy = 0
         cmbType.Enabled = False
         ' Find the Model
-        For col = 0 To (cmbType.Items.Count - 1)
+        For ModelIndex = 0 To (cmbType.Items.Count - 1)
             ' The match is by substring, so the first entry that contains ModelName anywhere wins.
-            cmbType.SelectedIndex = col
+            cmbType.SelectedIndex = ModelIndex
             If InStr(CStr(cmbType.SelectedItem), ModelName) > 0 Then
-                cmbType.SelectedIndex = col
+                cmbType.SelectedIndex = ModelIndex
                 Exit For
             End If
-        Next col
-        ' A For loop that runs to the end leaves col equal to Items.Count, so this means no entry
+        Next ModelIndex
+        ' A For loop that runs to the end leaves ModelIndex at Items.Count, so this means no entry
         ' contained ModelName.
-        If (col >= cmbType.Items.Count) Then
+        If (ModelIndex >= cmbType.Items.Count) Then
             cmbType.SelectedIndex = 0
             ModelName = ""
             ' The fallback takes the first 8 characters of the first entry, which is the length of
@@ -445,7 +444,7 @@ Partial Public Class frmMain
         End If
         ModelDescription = CStr(cmbType.Items.Item(cmbType.SelectedIndex))
         cmbType.Enabled = True
-        ' If no power adjustment setting, disable it
+        ' Models without a Quick Sleep setting hide its box
         If ModelName = "DT-142-O" Or ModelName = "DT-142-G" Or _
         ModelName = "DT-442-O" Or ModelName = "DT-442-G" Then
             ' 300-400/450-470MHz DT-4xx-X, DT-1xx-X
@@ -457,19 +456,19 @@ Partial Public Class frmMain
         Else
             chkQuickSleep.Visible = True
         End If
-        ' DR-1xx-X transceivers cannot set Tx Power
+        ' DR-1xx-X receivers have no TX timeout to set
         If ModelName = "DR-142-O" Or ModelName = "DR-142-G" Or _
         ModelName = "DR-442-O" Or ModelName = "DR-442-G" Or ModelName = "DR-442-H" Then
 
             ' 300-400/420-480MHz DR-4xx-X, DR-1xx-X
-            _lblMain_0.Visible = False ' Tx Power label
-            _txtMain_0.Visible = False ' Tx Power value
+            _lblMain_0.Visible = False ' TX Timeout label
+            _txtMain_0.Visible = False ' TX Timeout value
             _lblUOM_0.Visible = False ' W (UOM)
         ElseIf ModelName = "DR-145-O" Or ModelName = "DR-145-G" Or _
         ModelName = "DR-445-O" Or ModelName = "DR-445-G" Or ModelName = "DR-445-H" Then
             ' 136-174MHz DR-4xx-X, DR-1xx-X
-            _lblMain_0.Visible = False ' Tx Power label
-            _txtMain_0.Visible = False ' Tx Power value
+            _lblMain_0.Visible = False ' TX Timeout label
+            _txtMain_0.Visible = False ' TX Timeout value
             _lblUOM_0.Visible = False ' W (UOM)
         Else
             _lblMain_0.Visible = True

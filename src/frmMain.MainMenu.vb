@@ -9,10 +9,10 @@ Partial Public Class frmMain
     'Program Radio to (Blank or Same Type Customer ID) - SOLVEVIA Radio
     Private Sub mradioProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mradioProgram.Click
 
-        Dim Response As Byte
+        Dim DetectedType As Byte
         Dim UserReply As Integer
 
-        Dim TextCode As String = ""
+        Dim DetectedModel As String = ""
 
         Dim LocalType As Byte
         Dim LocalFW As Single
@@ -27,7 +27,7 @@ Partial Public Class frmMain
         DisableMenus()
         'enforces txtline2_leave event in case someone programs right after making a change in line 2
         If (rtbCustID.Focused) Then
-            txtCustID_Leave(rtbCustID, New System.EventArgs())
+            rtbCustID_Leave(rtbCustID, New System.EventArgs())
         End If
         'enforces _txtMain_leave event in case someone programs right after making a change in line 1
         If (_txtMain_0.Focused) Then
@@ -41,9 +41,9 @@ Partial Public Class frmMain
         ' reads this saved value, because RadioType itself is set to 48 there.
         LocalType = RadioType
 
-        If Not ListenForModel(Response, TextCode, LocalFW, LocalMemMapID) Then
+        If Not ListenForModel(DetectedType, DetectedModel, LocalFW, LocalMemMapID) Then
             Beep()
-            MsgBox("Radio is not detected!", 16, "No Radio!")
+            MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
 
             BringToFront()               ' Bring message box back to front since we disabled
             EnableMenus()
@@ -54,30 +54,30 @@ Partial Public Class frmMain
             ' a radio reporting 22, and a radio reporting 22 only takes type 22 data. Other types
             ' go through AdjustRadioType, where a result of 1 means the requested frequencies are
             ' unsupported.
-            If TextCode = ModelName And Not RadioType = 22 And Not Response = 22 Then
-                If (AdjustRadioType(Response, RadioType) = 1) Then
-                    MsgBox("Warning: This radio does not support the frequencies requested. Contact RALREDOR for assistance.", 16, "Radio Programming Error!")
+            If DetectedModel = ModelName And Not RadioType = 22 And Not DetectedType = 22 Then
+                If (AdjustRadioType(DetectedType, RadioType) = 1) Then
+                    MsgBox("Warning: This radio does not support the frequencies requested. Contact RALREDOR for assistance.", MsgBoxStyle.Critical, "Radio Programming Error!")
                     BringToFront()               ' Bring message box back to front since we disabled
                     EnableMenus()
                     Exit Sub
                 End If
 
-            ElseIf (TextCode = ModelName And RadioType = 22) Then
-                If (Response <> RadioType) Then
-                    MsgBox("Warning! Incorrect radio type and it cannot be programmed into " & TextCode, MsgBoxStyle.Critical, "Radio Programming Error!")
+            ElseIf (DetectedModel = ModelName And RadioType = 22) Then
+                If (DetectedType <> RadioType) Then
+                    MsgBox("Warning! Incorrect radio type and it cannot be programmed into " & DetectedModel, MsgBoxStyle.Critical, "Radio Programming Error!")
                     BringToFront()               ' Bring message box back to front since we disabled
                     EnableMenus()
                     Exit Sub
                 End If
 
 
-            ElseIf (TextCode = ModelName And Not RadioType = 22 And Response = 22) Then
-                MsgBox("Warning! Incorrect radio type and it cannot be programmed.", 16, "Radio Programming Error!")
+            ElseIf (DetectedModel = ModelName And Not RadioType = 22 And DetectedType = 22) Then
+                MsgBox("Warning! Incorrect radio type and it cannot be programmed.", MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()               ' Bring message box back to front since we disabled
                 EnableMenus()
                 Exit Sub
             Else
-                MsgBox("Warning! " & ModelName & " cannot be programmed into " & TextCode, MsgBoxStyle.Critical, "Radio Programming Error!")
+                MsgBox("Warning! " & ModelName & " cannot be programmed into " & DetectedModel, MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()
                 EnableMenus()
                 Exit Sub
@@ -91,12 +91,12 @@ Partial Public Class frmMain
                 ' Do nothing because data is already FCC NB compliant
             Else
                 ' Update data to be NaLa compliant
-                UserReply = MsgBox("This radio information does not conform to the FCC narrowband mandate. To program " & vbCrLf & "it into this radio it must be updated. Do you wish to update for narrowband compliance?", 36, "FCC Narrowband Update")
+                UserReply = MsgBox("This radio information does not conform to the FCC narrowband mandate. To program " & vbCrLf & "it into this radio it must be updated. Do you wish to update for narrowband compliance?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "FCC Narrowband Update")
                 BringToFront()
 
-                ' 6 is the Yes answer of the Yes/No box (style 36). Anything else cancels
+                ' Any answer but Yes in the Yes/No box cancels
                 ' programming.
-                If Not UserReply = 6 Then
+                If Not UserReply = MsgBoxResult.Yes Then
                     NBCompliant = bNBCompliant          ' Reenable Narrowband Freq Forcing if user canceled update
                     EnableMenus()
                     FrameStatus.Visible = False
@@ -111,7 +111,7 @@ Partial Public Class frmMain
         ' Data of type 30 is going into a radio that reports 48, so every RX and TX frequency is
         ' re-encoded for the 48 layout. Each is two bytes with the low byte first: RX at indexes
         ' 0/1, TX at 4/5. Bytes &H34, &H12 give &H1234 = 4660.
-        If (LocalType = 30 And Response = 48) Then      ' If Firmware is upgrading and the cust id is matching
+        If (LocalType = 30 And DetectedType = 48) Then      ' If Firmware is upgrading and the cust id is matching
             bConvertX10toX02B = True
             RadioType = 48
             ' Exactly eight channels, 0 to 7, are converted.
@@ -124,7 +124,7 @@ Partial Public Class frmMain
                 Call frmConvChnl.PreConvfreqToValues3(TempTextBox, False, Counter)
                 RadioData.UserPrefs.TXFreq(Counter) = TempTextBox.Text
             Next
-        ElseIf (LocalType = 48 And Response = 30) Then
+        ElseIf (LocalType = 48 And DetectedType = 30) Then
             ' Type 48 data going into a radio that reports 30: the counts are made again from the
             ' frequency texts, TX into the TX slots and RX into the RX slots, and the new counts
             ' replace those AdjustRadioType copied into the channel bytes above.
@@ -135,7 +135,7 @@ Partial Public Class frmMain
                 TempTextBox.Text = freqToStr6(RadioChannelData.B_ChanStruct(Counter2, 1) * 256 + RadioChannelData.B_ChanStruct(Counter2, 0), Counter2, True)
                 Call frmConvChnl.PreConvfreqToValues3(TempTextBox, True, Counter2)
             Next
-            AdjustRadioType(Response, RadioType)
+            AdjustRadioType(DetectedType, RadioType)
         End If
         ' The scratch TextBox was only a carrier for the frequency conversion calls.
         TempTextBox.Dispose()
@@ -147,8 +147,8 @@ Partial Public Class frmMain
         ProgressBar1.Visible = True
         ' Repaints so the progress frame shows before the blocking programming call.
         Me.Refresh()
-        If Not ProgramRadio(RadioData, Response, TextCode, LocalFW, LocalMemMapID) Then
-            MsgBox("Programming failed! ", 16, "Radio Programming Error!")
+        If Not ProgramRadio(RadioData, DetectedType, DetectedModel, LocalFW, LocalMemMapID) Then
+            MsgBox("Programming failed! ", MsgBoxStyle.Critical, "Radio Programming Error!")
             BringToFront()               ' Bring message box back to front since we disabled
             EnableMenus()
             Exit Sub
@@ -203,17 +203,17 @@ Partial Public Class frmMain
     'Load new firmware into the radio
     Private Sub mradioFirmware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mradioFirmware.Click
         Dim FirmwareFile As String
-        Dim Response As Byte
-        Dim TextCode As String = ""
+        Dim DetectedType As Byte
+        Dim DetectedModel As String = ""
 
         FirmwareFile = ""
         Dim user_reply As Integer
         Dim TempFWRev As Single
-        Dim TempType As Short
+        Dim TempMemMapID As Short
 
-        If Not ListenForModel(Response, TextCode, TempFWRev, TempType) Then
+        If Not ListenForModel(DetectedType, DetectedModel, TempFWRev, TempMemMapID) Then
             Beep()
-            MsgBox("Radio is not detected!", 16, "No Radio!")
+            MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
             BringToFront()                              ' Bring message box back to front since we disabled
             EnableMenus()
             Exit Sub
@@ -221,7 +221,7 @@ Partial Public Class frmMain
 
         ' Types 7, 11, 21 and 22 use UpgradeFirmware. Types 30 and 48 use UpgradeFirmware168 with
         ' the narrowband check. Type 45 uses UpgradeFirmware168 without it.
-        If Response = 7 Or Response = 11 Or Response = 21 Or Response = 22 Then
+        If DetectedType = 7 Or DetectedType = 11 Or DetectedType = 21 Or DetectedType = 22 Then
             'refresh screens and pop up file dialog
             Me.Refresh()
             openFileDialog1.Filter = "Radio Data Files (*.S19)|*.S19"
@@ -234,7 +234,7 @@ Partial Public Class frmMain
                 DisableMenus()
                 UpdateStatusBarText("Programming Firmware", "Sending data to radio...")
                 FrameStatus.Visible = True
-                UpgradeFirmware(FirmwareFile, Response)
+                UpgradeFirmware(FirmwareFile, DetectedType)
                 FrameStatus.Visible = False
                 EnableMenus()
             Else
@@ -242,7 +242,7 @@ Partial Public Class frmMain
                 EnableMenus()
             End If
 
-        ElseIf Response = 30 Or Response = 48 Then
+        ElseIf DetectedType = 30 Or DetectedType = 48 Then
 
             'refresh screens and pop up file dialog
             Me.Refresh()
@@ -262,26 +262,26 @@ Partial Public Class frmMain
                     DisableMenus()
                     UpdateStatusBarText("Programming Firmware", "Sending data to radio...")
                     FrameStatus.Visible = True
-                    UpgradeFirmware168(FirmwareFile, Response)
+                    UpgradeFirmware168(FirmwareFile, DetectedType)
                     FrameStatus.Visible = False
                     EnableMenus()
 
 
                 ElseIf ((Mid(FirmwareFile, Len(FirmwareFile) - 8, 1) = "N") And (NBCompliant = False)) Then
-                    user_reply = MsgBox("This firmware update will enforce the FCC Narrowband" & vbCrLf & "Mandate and cannot be undone. Do you wish to continue?", 36, "Narrowband Firmware Update")
+                    user_reply = MsgBox("This firmware update will enforce the FCC Narrowband" & vbCrLf & "Mandate and cannot be undone. Do you wish to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Narrowband Firmware Update")
                     BringToFront()
 
                     ' The order matters. Current data is read, forced to narrowband and written
                     ' back before the narrowband firmware goes in, so channels already meet the
                     ' mandate when the new firmware starts enforcing it. The radio is then reset
                     ' with "*00" and pinged before the upgrade.
-                    If user_reply = 6 Then
+                    If user_reply = MsgBoxResult.Yes Then
                         FrameStatus.Visible = True
                         UpdateStatusBarText("Reading Radio", "Reading Data from Radio...")
 
                         'Attempt to listen for the first data packet from radio
                         If Not ListenForAllData() Then
-                            MsgBox("Radio is not detected!", 16, "No Radio!")
+                            MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
                             BringToFront()                              ' Bring message box back to front since we disabled
                             EnableMenus()
                             Exit Sub
@@ -297,8 +297,8 @@ Partial Public Class frmMain
                             ' Update data to be NaLa compliant
                             Init_CH_BW()               ' Place channels in NB if they are not already
                             UpdateStatusBarText("Programming Radio", "Sending Current Data to Radio...")
-                            If Not ProgramRadio(RadioData, Response, Name, TempFWRev, TempType) Then
-                                MsgBox("Programming failed! ", 16, "Radio Programming Error!")
+                            If Not ProgramRadio(RadioData, DetectedType, Name, TempFWRev, TempMemMapID) Then
+                                MsgBox("Programming failed! ", MsgBoxStyle.Critical, "Radio Programming Error!")
                                 BringToFront()               ' Bring message box back to front since we disabled
                                 EnableMenus()
                                 FrameStatus.Visible = False
@@ -317,7 +317,7 @@ Partial Public Class frmMain
                         'Set up the radio to program customer data.
                         PingRadio()
                         'up grade the firmware.
-                        UpgradeFirmware168(FirmwareFile, Response)
+                        UpgradeFirmware168(FirmwareFile, DetectedType)
 
                         FrameStatus.Visible = False
                         EnableMenus()
@@ -338,7 +338,7 @@ Partial Public Class frmMain
                 FrameStatus.Visible = False
                 EnableMenus()
             End If
-        ElseIf Response = 45 Then
+        ElseIf DetectedType = 45 Then
 
             'refresh screens and pop up file dialog
             Me.Refresh()
@@ -352,7 +352,7 @@ Partial Public Class frmMain
                 DisableMenus()
                 UpdateStatusBarText("Programming Firmware", "Sending data to radio...")
                 FrameStatus.Visible = True
-                UpgradeFirmware168(FirmwareFile, Response)
+                UpgradeFirmware168(FirmwareFile, DetectedType)
                 FrameStatus.Visible = False
                 EnableMenus()
             Else
@@ -361,7 +361,7 @@ Partial Public Class frmMain
             End If
 
         Else
-            MsgBox("Cannot Upgrade Firmware!,wrong radio type or older hardware version", 16, "Cannot Upgrade Firmware!")
+            MsgBox("Cannot Upgrade Firmware!,wrong radio type or older hardware version", MsgBoxStyle.Critical, "Cannot Upgrade Firmware!")
         End If
     End Sub
 
@@ -594,7 +594,7 @@ Partial Public Class frmMain
         If success Then
             success = LoadMainFormData()
             If Not success Then
-                MsgBox("Error loading form data...", 16, "Form System Error")
+                MsgBox("Error loading form data...", MsgBoxStyle.Critical, "Form System Error")
             Else
                 mfileSave.Enabled = True
                 mfilePrint.Enabled = True
@@ -602,7 +602,7 @@ Partial Public Class frmMain
             End If
 
         Else
-            MsgBox("Error reading data file...", 16, "File System Error")
+            MsgBox("Error reading data file...", MsgBoxStyle.Critical, "File System Error")
         End If
     End Sub
 
@@ -614,21 +614,21 @@ Partial Public Class frmMain
             FWRev = 45.01
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         ElseIf RadioType = 30 Then
             RadioType = 30
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         ElseIf RadioType = 48 Then
             RadioType = 48
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         ElseIf RadioType = 22 Then
@@ -636,7 +636,7 @@ Partial Public Class frmMain
             FWRev = 2.01
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
-                    MsgBox("Error saving data file...", 16, "File System Error")
+                    MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
         Else
@@ -647,11 +647,11 @@ Partial Public Class frmMain
                 FWRev = 1.16
                 If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                     If Not saveRadioData() Then
-                        MsgBox("Error saving data file...", 16, "File System Error")
+                        MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                     End If
                 End If
             Else
-                MsgBox("Warning! frequency could not exactly be programmed into " & Name, 16, "Radio Programming Error!")
+                MsgBox("Warning! frequency could not exactly be programmed into " & Name, MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()               ' Bring message box back to front since we disabled
                 EnableMenus()
             End If

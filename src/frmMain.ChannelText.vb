@@ -25,10 +25,8 @@ Partial Public Class frmMain
                     FreqStr = FreqStr & freqToStr2(TmpFreq, Index, False)
                 Else
                     FreqStr = "Rx: "
-                    ' For these models a fixed offset is added before formatting. The Double sum
-                    ' is rounded to the nearest whole number when it is stored in the Integer
-                    ' TmpFreq.
-                    TmpFreq = RadioData.ChanStruct(Index, 1) * &H40S + RadioData.ChanStruct(Index, 0) + 3491.9999999999995
+                    ' For these models a fixed offset is added before formatting.
+                    TmpFreq = RadioData.ChanStruct(Index, 1) * &H40S + RadioData.ChanStruct(Index, 0) + 3492
                     FreqStr = FreqStr & freqToStr(TmpFreq)
                 End If
                 FreqStr = FreqStr & ", " & MakeDQCRXString(Index)
@@ -55,13 +53,13 @@ Partial Public Class frmMain
                 If RadioData.ChanStruct(Index, 7) > 21 Then 'greater than 21 then error
                     FreqStr = "Rx: ???.???"
                 Else
-                    FreqStr = "Rx: " & CType(RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1), String)
+                    FreqStr = "Rx: " & RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1)
                 End If
                 If RadioData.ChanStruct(Index, 7) > 21 Then 'greater than 21 then error
                     FreqStr = FreqStr & ", Tx: " & "???.???" & MakeDQCTXString(Index) & ",   "
 
                 Else
-                    FreqStr = FreqStr & ", Tx: " & CType(RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1), String)
+                    FreqStr = FreqStr & ", Tx: " & RadioData.FreqTable(RadioData.ChanStruct(Index, 7) - 1)
                     FreqStr = FreqStr & ", " & MakeDQCTXString(Index)
                     If RadioData.BWTable(RadioData.ChanStruct(Index, 7) - 1) = 0 Then 'is WB
                         FreqStr = FreqStr & ", WB"
@@ -84,7 +82,7 @@ Partial Public Class frmMain
                     FreqStr = FreqStr & freqToStr4(TmpFreq, Index, False)
                 Else
                     FreqStr = "Rx: "
-                    TmpFreq = RadioChannelData.B_ChanStruct(Index, 1) * &H100S + RadioChannelData.B_ChanStruct(Index, 0) + 6983.999999999999
+                    TmpFreq = RadioChannelData.B_ChanStruct(Index, 1) * &H100S + RadioChannelData.B_ChanStruct(Index, 0) + 6984
                     FreqStr = FreqStr & freqToStr3(TmpFreq)
                 End If
                 FreqStr = FreqStr & ", " & MakeDQCRXString(Index) & ", "
@@ -344,15 +342,15 @@ Partial Public Class frmMain
         Me.Refresh()
     End Sub
     Private Sub chk_Aux_Out_On_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chk_Aux_Out_On.CheckedChanged
-        RadioData.UserPrefs.AuxOut_On = CType(IIf(chk_Aux_Out_On.CheckState = CheckState.Checked, True, False), Boolean)
+        RadioData.UserPrefs.AuxOut_On = (chk_Aux_Out_On.CheckState = CheckState.Checked)
     End Sub
     Private Sub chkPowerSave_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkPowerSave.CheckedChanged
-        RadioData.UserPrefs.PSEB = CType(IIf(chkPowerSave.CheckState = CheckState.Checked, True, False), Boolean)
+        RadioData.UserPrefs.PSEB = (chkPowerSave.CheckState = CheckState.Checked)
         ' Quick sleep can only be changed while power save is on. When it is disabled, QSEB keeps
         ' its stored value.
-        chkQuickSleep.Enabled = CType(IIf(chkPowerSave.CheckState = CheckState.Checked, True, False), Boolean)
+        chkQuickSleep.Enabled = (chkPowerSave.CheckState = CheckState.Checked)
     End Sub
     Private Sub chkQuickSleep_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkQuickSleep.CheckedChanged
-        RadioData.UserPrefs.QSEB = CType(IIf(chkQuickSleep.CheckState = CheckState.Checked, True, False), Boolean)
+        RadioData.UserPrefs.QSEB = (chkQuickSleep.CheckState = CheckState.Checked)
     End Sub
 End Class

@@ -13,11 +13,11 @@ Partial Public Class frmMain
         ' Every exit path below must call EnableMenus again.
         Call DisableMenus()
 
-        Dim RptData As Byte
-        Dim MyRptData As Single
+        Dim DetectedType As Byte
+        Dim DetectedFWRev As Single
 
         'Type of radio not known until after type data has been read, read type
-        If Not ListenForModel(RptData, ModelNm, MyRptData, MemMapID) Then
+        If Not ListenForModel(DetectedType, ModelNm, DetectedFWRev, MemMapID) Then
             Beep()
             MsgBox("Radio is not detected!", MsgBoxStyle.Critical, "No Radio!")
             Me.Show()
@@ -27,7 +27,7 @@ Partial Public Class frmMain
 
         ' Only report values 30, 48 and 45 pass; any other value stops here, before the model name
         ' is checked.
-        If Not (RptData = 30) And Not (RptData = 48) And Not (RptData = 45) Then
+        If Not (DetectedType = 30) And Not (DetectedType = 48) And Not (DetectedType = 45) Then
             MsgBox("Radio Model is not capable of computer tuning!", MsgBoxStyle.Critical, "Wrong Model!")
             Me.Show()
             Call EnableMenus()
@@ -54,16 +54,16 @@ Partial Public Class frmMain
         Me.FrameStatus.Visible = False
         Call EnableMenus()
     End Sub
-    Private Sub txtCustID_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Enter
+    Private Sub rtbCustID_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Enter
         rtbCustID.ForeColor = Color.White
         rtbCustID.BackColor = Color.Black 'Change background to black when control gets focus
     End Sub
-    Private Sub txtCustID_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtbCustID.KeyPress
+    Private Sub rtbCustID_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtbCustID.KeyPress
         Dim KeyAscii As Integer = Asc(e.KeyChar) 'Convert Char value of Key pressed to Integer
         If e.KeyChar = vbCr Then
             ' Enter saves the text at once by running the Leave handler, even though focus stays
             ' in the box.
-            Call txtCustID_Leave(sender, New System.EventArgs)
+            Call rtbCustID_Leave(sender, New System.EventArgs)
             Exit Sub
         Else 'Other keypress
             ' Over 34 means 35 characters are already present, so only backspace gets through.
@@ -75,11 +75,11 @@ Partial Public Class frmMain
         ' A blocked key leaves KeyAscii at zero, and Handled keeps it out of the box.
         If KeyAscii = 0 Then e.Handled = True
     End Sub
-    Private Sub txtCustID_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Leave
+    Private Sub rtbCustID_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbCustID.Leave
         rtbCustID.ForeColor = Color.Black
         rtbCustID.BackColor = Color.White
         ' Only trailing spaces are removed; leading spaces are kept.
-        Types.RadioData.UserPrefs.EECust = RTrim(rtbCustID.Text)  'strip tailing white space
+        RadioData.UserPrefs.EECust = RTrim(rtbCustID.Text)  'strip tailing white space
     End Sub
 
 #End Region '"Methods"
