@@ -622,28 +622,28 @@ Partial Public Class frmAlign
         ' The two pull fields are written only for RadioType 45. For every other type they keep
         ' their previous values.
         If RadioType = 45 Then      'IC-RE68
-            Dim PosOffsetInt As Short
-            Dim NegOffsetInt As Short
+            Dim Center As Short
+            Dim PullOffset As Short
 
             'Calculate for a posititive and negative deviation....since I am far better at doing this with integer values
             'I will keep recalculating whether or not it is posititive or negative deviation...
-            PosOffsetInt = Math.Round(LowValue + (HighValue - LowValue) * 0.58)     'Average low and high to get 0 based off mod balance..here
+            Center = Math.Round(LowValue + (HighValue - LowValue) * 0.58)     'Average low and high to get 0 based off mod balance..here
             ' The offset is scaled by 2.4 and rounded into a Short. Example: a box value of 120
             ' gives (120 - 129) * 2.4 = -21.6, stored as -22.
-            NegOffsetInt = (Val(_txtSelect_6.Text) - PosOffsetInt) * 2.4     'Convert value to raw value
-            If NegOffsetInt < 0 Then    'Negative values should eb recorded as true zeros according to the Far codeplug
+            PullOffset = (Val(_txtSelect_6.Text) - Center) * 2.4     'Convert value to raw value
+            If PullOffset < 0 Then    'Negative values should eb recorded as true zeros according to the Far codeplug
                 ' Negative offsets are stored as a two's-complement byte, so -22 becomes 234. A
                 ' positive offset such as 26 is stored unchanged.
-                currAlignmentData.MODBAL_Pos_Pull = NegOffsetInt + 256
+                currAlignmentData.MODBAL_Pos_Pull = PullOffset + 256
             Else
-                currAlignmentData.MODBAL_Pos_Pull = NegOffsetInt
+                currAlignmentData.MODBAL_Pos_Pull = PullOffset
             End If
 
-            NegOffsetInt = (Val(_txtSelect_7.Text) - PosOffsetInt) * 2.4     'Convert value to raw value
-            If NegOffsetInt < 0 Then    'Negative values should eb recorded as true zeros according to the Far codeplug
-                currAlignmentData.MODBAL_Neg_Pull = NegOffsetInt + 256
+            PullOffset = (Val(_txtSelect_7.Text) - Center) * 2.4     'Convert value to raw value
+            If PullOffset < 0 Then    'Negative values should eb recorded as true zeros according to the Far codeplug
+                currAlignmentData.MODBAL_Neg_Pull = PullOffset + 256
             Else
-                currAlignmentData.MODBAL_Neg_Pull = NegOffsetInt
+                currAlignmentData.MODBAL_Neg_Pull = PullOffset
             End If
         End If
         Save_Successful = True
