@@ -467,8 +467,8 @@ Partial Public Class frmAlign
         ' The loading flag stays set while the controls are filled from stored data and is cleared
         ' before the buttons are enabled.
         loading = True
-        chkInvPow.CheckState = CInt(IIf(Types.RadioData.UserPrefs.InvPowr, CheckState.Checked, CheckState.Unchecked))
-        If Types.RadioData.UserPrefs.InvPowr Then
+        chkInvPow.CheckState = CInt(IIf(RadioData.UserPrefs.InvPowr, CheckState.Checked, CheckState.Unchecked))
+        If RadioData.UserPrefs.InvPowr Then
             chkInvPow.CheckState = CheckState.Checked
         Else
             chkInvPow.CheckState = CheckState.Unchecked

@@ -584,7 +584,7 @@ Partial Public Class frmAlign
 
         Save_Successful = False
 
-        If Strings.Left(Globals_Renamed.ModelName, 2) = "DR" Then
+        If Strings.Left(ModelName, 2) = "DR" Then
             currAlignmentData.FREF1 = CByte(Val(_txtSelect_1.Text))       '-----------------------------------------------------------
             ' The spread between the reference and the plus setting is scaled from a span of 108
             ' to 256. Example: reference 100 and plus 127 give 27 / 108 * 256 = 64.
