@@ -94,7 +94,7 @@ Partial Public Class frmAlign
         ToolTip1.SetToolTip(_optchansel_1, strToolText)
 
         ' Radio type 45 has no bandwidth field. Every other type shows it.
-        If RadioType = 45 Then
+        If RadioType = DTX446 Then
             lblBW.Visible = False
             txtBW.Visible = False
         Else

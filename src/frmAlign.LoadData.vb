@@ -394,7 +394,7 @@ Partial Public Class frmAlign
 
         ' Only radio type 45 has the positive and negative pull fields. For other types they are
         ' hidden and left unset.
-        If RadioType = 45 Then
+        If RadioType = DTX446 Then
             _txtSelect_6.Visible = True
             _txtSelect_6B.Visible = True
             _txtSelect_7.Visible = True

@@ -621,7 +621,7 @@ Partial Public Class frmAlign
 
         ' The two pull fields are written only for RadioType 45. For every other type they keep
         ' their previous values.
-        If RadioType = 45 Then      'IC-RE68
+        If RadioType = DTX446 Then      'IC-RE68
             Dim Center As Short
             Dim PullOffset As Short
 
