@@ -259,7 +259,7 @@ Partial Public Class frmAlign
 					Else
 						' Takes characters 5 through 13 of the stored frequency text. Mid returns
 						' fewer characters, or an empty string, when the text is shorter.
-						txtFreq.Text = CStr(Mid(frmMain.dgvChannel.Rows(index-18).Cells.Item(1).Value,5,9))
+						txtFreq.Text = Mid(frmMain.dgvChannel.Rows(index-18).Cells.Item(1).Value,5,9)
                         txtBW.Text = CStr(frmMain.dgvChannel.Rows(index - 18).Cells.Item(2).Value)
 
                         ' Only the codes "WB", "RR" and "NB" are renamed. Any other bandwidth code
@@ -275,7 +275,7 @@ Partial Public Class frmAlign
                         txtFreq.Text = "Deleted"
                         txtBW.Text = ""
                     Else
-                        txtFreq.Text = CStr(Mid(frmMain.dgvChannel.Rows(index - 38).Cells.Item(1).Value, 5, 9))
+                        txtFreq.Text = Mid(frmMain.dgvChannel.Rows(index - 38).Cells.Item(1).Value, 5, 9)
                         txtBW.Text = CStr(frmMain.dgvChannel.Rows(index - 38).Cells.Item(2).Value)
 
                         If txtBW.Text = "WB" Or txtBW.Text = "RR" Then

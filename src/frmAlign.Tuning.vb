@@ -592,7 +592,7 @@ Partial Public Class frmAlign
             currAlignmentData.FREFM = Math.Abs((CShort(Val(_txtSelect_1.Text)) - CShort(Val(_txtSelect_3.Text))) / 108 * 256)      'build the negatives
         Else    'Have a different way of calculating FREFP and FREFM because of tuning techniques changing
             ' This model keeps the reference inverted, so a box value of 100 is stored as 155.
-            currAlignmentData.FREF1 = 255 - CDbl(Val(_txtSelect_1.Text))
+            currAlignmentData.FREF1 = 255 - Val(_txtSelect_1.Text)
             ' (255 - ref) - (255 - plus) reduces to plus - ref, so this gives the same 64 for 100
             ' and 127. Because there is no Abs here, the sign follows the difference.
             currAlignmentData.FREFP = (255 - CShort(Val(_txtSelect_1.Text)) - (255 - CShort(Val(_txtSelect_2.Text)))) / 108 * 256
