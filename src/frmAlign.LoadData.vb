@@ -394,7 +394,7 @@ Partial Public Class frmAlign
 
         ' Only radio type 45 has the positive and negative pull fields. For other types they are
         ' hidden and left unset.
-        If RadioType = 45 Then
+        If RadioType = DTX446 Then
             _txtSelect_6.Visible = True
             _txtSelect_6B.Visible = True
             _txtSelect_7.Visible = True
@@ -467,8 +467,8 @@ Partial Public Class frmAlign
         ' The loading flag stays set while the controls are filled from stored data and is cleared
         ' before the buttons are enabled.
         loading = True
-        chkInvPow.CheckState = CInt(IIf(Types.RadioData.UserPrefs.InvPowr, CheckState.Checked, CheckState.Unchecked))
-        If Types.RadioData.UserPrefs.InvPowr Then
+        chkInvPow.CheckState = CInt(IIf(RadioData.UserPrefs.InvPowr, CheckState.Checked, CheckState.Unchecked))
+        If RadioData.UserPrefs.InvPowr Then
             chkInvPow.CheckState = CheckState.Checked
         Else
             chkInvPow.CheckState = CheckState.Unchecked
