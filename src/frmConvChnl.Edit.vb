@@ -4,7 +4,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmConvChnl
 	Inherits System.Windows.Forms.Form
 	
-	Private Sub chkNarrow_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkNarrow.Click
+	Private Sub chkNarrow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkNarrow.Click
 		Dim sMsg As String
 		
         ' Val returns a Double, and these values are exact in binary, so "452.9375" and
@@ -24,7 +24,7 @@ Partial Friend Class frmConvChnl
         End If
 	End Sub
 
-    Private Sub chkPQC_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkPQC.Click
+    Private Sub chkPQC_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkPQC.Click
         ' IIf returns 1 or 0, which converts to True or False for Enabled.
         cmdPQC.Enabled = IIf(chkPQC.CheckState <> 0, 1, 0)
     End Sub

@@ -151,8 +151,8 @@ Partial Friend Class frmConvChnl
 		txtTxFreq.SelectionLength = Len(txtTxFreq.Text)
 	End Sub
 	
-	' Runs after Validating, like txtRxFreq_Leave.
-	Private Sub txtTxFreq_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTxFreq.Validated
+	' Runs after Validating, like txtRxFreq_Validated.
+	Private Sub txtTxFreq_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTxFreq.Validated
 		cmbRxFrqTable.SelectedIndex = 0
 		Select Case RadioType
 			Case 21

@@ -531,7 +531,7 @@ ErrorHandler:
 	
     ' Validated follows Validating, as VB6's LostFocus followed Validate: EnterFreq has committed
     ' the entry, or put the last one back, before the range check reads it.
-    Private Sub txtRxFreq_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtRxFreq.Validated
+    Private Sub txtRxFreq_Validated(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtRxFreq.Validated
         Dim ReturnVal As Boolean
         ' Leaving the field always switches the channel to manual entry, even when the text is
         ' unchanged.
