@@ -145,8 +145,8 @@ Partial Friend Class frmConvChnl
         ' nothing beats 100000 Hz, BestFllCompFreqHz and PllLSica stay zero.
         fPllCompFreqHz = 100000.0#
         If RadioType = 48 Then
-            TcvxoNegPullHz = Types.RadioData.UserPrefs.TCVXO_NegPull
-            TcvxoPosPull = Types.RadioData.UserPrefs.TCVXO_PosPull
+            TcvxoNegPullHz = RadioData.UserPrefs.TCVXO_NegPull
+            TcvxoPosPull = RadioData.UserPrefs.TCVXO_PosPull
             For Trials = fMinHz To fMaxHz
 
                 ' Each trial divides 14.4 MHz by Trials to get the comparison frequency temp9 and
@@ -315,23 +315,23 @@ Partial Friend Class frmConvChnl
                     ' Counts are stored as high and low bytes: RX in columns 1 and 0 of
                     ' B_ChanStruct, TX in 5 and 4. A PllLSica of 10159 splits into 39 and 175; a
                     ' BestFllCompFreqHz of 360 splits into 1 and 104.
-                    Types.RadioChannelData.B_ChanStruct(SP, 1) = Int(PllLSica / 256)
-                    Types.RadioChannelData.B_ChanStruct(SP, 0) = PllLSica Mod 256
-                    Types.RadioChannelData.RXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
-                    Types.RadioChannelData.RXChanDataR(SP) = BestFllCompFreqHz Mod 256
-                    Types.RadioChannelData.RXChanDataC(SP) = NLStepsInDesiredVpp
+                    RadioChannelData.B_ChanStruct(SP, 1) = Int(PllLSica / 256)
+                    RadioChannelData.B_ChanStruct(SP, 0) = PllLSica Mod 256
+                    RadioChannelData.RXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
+                    RadioChannelData.RXChanDataR(SP) = BestFllCompFreqHz Mod 256
+                    RadioChannelData.RXChanDataC(SP) = NLStepsInDesiredVpp
                 Else
-                    Types.RadioChannelData.B_ChanStruct(SP, 5) = Int(PllLSica / 256)
-                    Types.RadioChannelData.B_ChanStruct(SP, 4) = PllLSica Mod 256
-                    Types.RadioChannelData.TXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
-                    Types.RadioChannelData.TXChanDataR(SP) = BestFllCompFreqHz Mod 256
-                    Types.RadioChannelData.TXChanDataC(SP) = NLStepsInDesiredVpp
+                    RadioChannelData.B_ChanStruct(SP, 5) = Int(PllLSica / 256)
+                    RadioChannelData.B_ChanStruct(SP, 4) = PllLSica Mod 256
+                    RadioChannelData.TXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
+                    RadioChannelData.TXChanDataR(SP) = BestFllCompFreqHz Mod 256
+                    RadioChannelData.TXChanDataC(SP) = NLStepsInDesiredVpp
                     If InStr(ModelName, "145") <> 0 Then
                         ' Stores the whole-MHz part less 100 for 145 models and less 400
                         ' otherwise, so 450.125 MHz stores 50. RX does not set this field here.
-                        Types.RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 100
+                        RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 100
                     Else
-                        Types.RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 400
+                        RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 400
                     End If
                 End If
             End If
@@ -570,27 +570,27 @@ Partial Friend Class frmConvChnl
         Else
             If rslt = True Then
                 If TXorRX = True Then
-                    Types.RadioChannelData.B_ChanStruct(SP, 1) = Int(PllLSica / 256)
-                    Types.RadioChannelData.B_ChanStruct(SP, 0) = PllLSica Mod 256
-                    Types.RadioChannelData.RXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
-                    Types.RadioChannelData.RXChanDataR(SP) = BestFllCompFreqHz Mod 256
-                    Types.RadioChannelData.RXChanDataC(SP) = NLStepsInDesiredVpp
+                    RadioChannelData.B_ChanStruct(SP, 1) = Int(PllLSica / 256)
+                    RadioChannelData.B_ChanStruct(SP, 0) = PllLSica Mod 256
+                    RadioChannelData.RXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
+                    RadioChannelData.RXChanDataR(SP) = BestFllCompFreqHz Mod 256
+                    RadioChannelData.RXChanDataC(SP) = NLStepsInDesiredVpp
                     ' Unlike ConvfreqToValues3, RX also stores this whole-MHz offset.
                     If InStr(ModelName, "145") <> 0 Then
-                        Types.RadioChannelData.RXChanDataA(SP) = Int(EnteredFreq) - 100
+                        RadioChannelData.RXChanDataA(SP) = Int(EnteredFreq) - 100
                     Else
-                        Types.RadioChannelData.RXChanDataA(SP) = Int(EnteredFreq) - 400
+                        RadioChannelData.RXChanDataA(SP) = Int(EnteredFreq) - 400
                     End If
                 Else
-                    Types.RadioChannelData.B_ChanStruct(SP, 5) = Int(PllLSica / 256)
-                    Types.RadioChannelData.B_ChanStruct(SP, 4) = PllLSica Mod 256
-                    Types.RadioChannelData.TXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
-                    Types.RadioChannelData.TXChanDataR(SP) = BestFllCompFreqHz Mod 256
-                    Types.RadioChannelData.TXChanDataC(SP) = NLStepsInDesiredVpp
+                    RadioChannelData.B_ChanStruct(SP, 5) = Int(PllLSica / 256)
+                    RadioChannelData.B_ChanStruct(SP, 4) = PllLSica Mod 256
+                    RadioChannelData.TXChanDataR2(SP) = Int(BestFllCompFreqHz / 256)
+                    RadioChannelData.TXChanDataR(SP) = BestFllCompFreqHz Mod 256
+                    RadioChannelData.TXChanDataC(SP) = NLStepsInDesiredVpp
                     If InStr(ModelName, "145") <> 0 Then
-                        Types.RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 100
+                        RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 100
                     Else
-                        Types.RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 400
+                        RadioChannelData.TXChanDataA(SP) = Int(EnteredFreq) - 400
                     End If
                 End If
             End If
