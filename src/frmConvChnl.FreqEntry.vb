@@ -230,7 +230,7 @@ Partial Friend Class frmConvChnl
 	
 	Public Function ConvfreqToValues(ByRef field As System.Windows.Forms.TextBox, ByRef TXorRX As Boolean) As Boolean
 		ConvfreqToValues = True
-		Dim SCC_Renamed, Freq_IFpWx2 As Integer
+		Dim MinDivisor, MaxDivisor As Integer
 		Dim IFx2, FFLO_Renamed, FFLO_IFpWx2, FDelta, Freq As Double
 		Dim Wmult As Single
 		Dim IFUnits As Double
@@ -248,19 +248,19 @@ Partial Friend Class frmConvChnl
 		' Band setup covers only Freq below 200 or above 350. Values from 200 to 350 leave the
 		' divider range, IFUnits and FFLO_IFpWx2 unset.
 		If Freq < 200 Then
-			SCC_Renamed = Int(32 * 15)
+			MinDivisor = Int(32 * 15)
 		End If
 		If Freq < 200 Then
-			Freq_IFpWx2 = Int(24 * 30)
+			MaxDivisor = Int(24 * 30)
 		End If
 		If Freq < 200 Then
 			IFUnits = 5100
 		End If
 		If Freq > 350 Then
-			SCC_Renamed = Int(32 * 10)
+			MinDivisor = Int(32 * 10)
 		End If
 		If Freq > 350 Then
-			Freq_IFpWx2 = Int(24 * 16)
+			MaxDivisor = Int(24 * 16)
 		End If
 		If Freq > 350 Then
 			IFUnits = 12500
@@ -275,7 +275,7 @@ Partial Friend Class frmConvChnl
 		Dim i, j As Double
 		Dim Q_LO As Double
 		Dim FD2, FD2abs, FDeltaMin2, Q_LO_BEST As Double
-		Dim SCC_Best, FD2rel As Double
+		Dim BestDivisor, FD2rel As Double
 		'LOOP THRU CRYSTAL POSSIBILITIES
 		'FIND XTAL THAT GETS WITHIN MIN
 		FDeltaMin = IFUnits
@@ -283,14 +283,14 @@ Partial Friend Class frmConvChnl
 		' Each divider i in the range is tried and the nearest whole count Q_LO is taken; the
 		' strict "<" keeps the lowest i on ties. For example, 146.52 gives 190170000, and i = 480
 		' gives Q_LO 6339 with step 30000 and zero error.
-		For i = SCC_Renamed To Freq_IFpWx2
+		For i = MinDivisor To MaxDivisor
 			'   FUNDAMENTAL CASE
 			Q_LO = FFLO_IFpWx2 * i / 14400000
 			Q_LO = Int(Q_LO + 0.5)
 			RDSC = 14400000 / i
 			FD2 = (RDSC * Q_LO) - FFLO_IFpWx2
 			FD2abs = System.Math.Abs(FD2)
-			If FD2abs < FDeltaMin2 Then SCC_Best = i
+			If FD2abs < FDeltaMin2 Then BestDivisor = i
 			If FD2abs < FDeltaMin2 Then Q_LO_BEST = Q_LO
 			If FD2abs < FDeltaMin2 Then FD2rel = FD2
 			If FD2abs < FDeltaMin2 Then FDeltaMin2 = FD2abs
@@ -324,12 +324,12 @@ Partial Friend Class frmConvChnl
 				' Q_LO_BEST is split into a high and a low byte, e.g. 6339 gives 24 and 195.
 				RadioChannelData.B_ChanStruct(SP, 1) = Int(Q_LO_BEST / 256)
 				RadioChannelData.B_ChanStruct(SP, 0) = Q_LO_BEST Mod 256
-				RadioChannelData.RXChanDataR(SP) = SCC_Best
+				RadioChannelData.RXChanDataR(SP) = BestDivisor
 				RadioChannelData.RXChanDataC(SP) = DeltaF
 			Else
 				RadioChannelData.B_ChanStruct(SP, 5) = Int(Q_LO_BEST / 256)
 				RadioChannelData.B_ChanStruct(SP, 4) = Q_LO_BEST Mod 256
-				RadioChannelData.TXChanDataR(SP) = SCC_Best
+				RadioChannelData.TXChanDataR(SP) = BestDivisor
 				RadioChannelData.TXChanDataC(SP) = DeltaF
 			End If
 		End If
