@@ -244,7 +244,6 @@ Partial Friend Class frmConvChnl
 		Freq = CDbl(field.Text)
 		
 		FFLO_Renamed = (CDbl(field.Text)) * 1000000
-		Freq = Freq
 		' Band setup covers only Freq below 200 or above 350. Values from 200 to 350 leave the
 		' divider range, IFUnits and FFLO_IFpWx2 unset.
 		If Freq < 200 Then

@@ -11,7 +11,6 @@ Partial Friend Class frmConvChnl
     Public Function dot_star_tag(ByVal frequency As Single, ByVal bw As Byte) As String
         'code handles UHF and VHF frequency tables
         Dim s As String
-        Dim dot_star_tag_Renamed As String
         Dim index As Integer
 
         ' A frequency not listed keeps 0, so unknown values and unused table slots (frequency 0)
@@ -374,9 +373,7 @@ Partial Friend Class frmConvChnl
         ' "00" pads to two digits only, and indexes of 100 and up print three, so labels are not
         ' fixed width. For example, 462.575 gives "10" & "  " & FormatFreq(...) & "  White Dot",
         ' and 464.8375 starts with "122".
-        dot_star_tag_Renamed = Format(index, "00") & s
-
-        dot_star_tag = dot_star_tag_Renamed
+        dot_star_tag = Format(index, "00") & s
     End Function
 
 	''' <summary>

@@ -3,8 +3,6 @@ Option Explicit On
 Partial Friend Class frmConvChnl
 	Inherits System.Windows.Forms.Form
 	
-    Dim a As Integer
-
     Public Function LoadConvData() As Boolean
 
         ' Any runtime error, such as CSng on blank or non-numeric text, jumps to ErrorHandler. The
