@@ -3,8 +3,6 @@ Option Explicit On
 Partial Friend Class frmConvChnl
 	Inherits System.Windows.Forms.Form
 	
-    Dim a As Integer
-
     Public Function LoadConvData() As Boolean
 
         ' Any runtime error, such as CSng on blank or non-numeric text, jumps to ErrorHandler. The
@@ -531,7 +529,7 @@ ErrorHandler:
 	
     ' Validated follows Validating, as VB6's LostFocus followed Validate: EnterFreq has committed
     ' the entry, or put the last one back, before the range check reads it.
-    Private Sub txtRxFreq_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtRxFreq.Validated
+    Private Sub txtRxFreq_Validated(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtRxFreq.Validated
         Dim ReturnVal As Boolean
         ' Leaving the field always switches the channel to manual entry, even when the text is
         ' unchanged.
