@@ -19,29 +19,29 @@ Module DiskLayer
 		frmMain.Refresh()
 
 		' Set up the filters
-		Globals_Renamed.SaveFileDialog1.Filter = "Radio Data Files (*.rdf)|*.rdf"
+		SaveFileDialog1.Filter = "Radio Data Files (*.rdf)|*.rdf"
 		
-		Globals_Renamed.SaveFileDialog1.FilterIndex = 2
+		SaveFileDialog1.FilterIndex = 2
 		
-		Globals_Renamed.SaveFileDialog1.FilterIndex = 1
+		SaveFileDialog1.FilterIndex = 1
 		' The first time through, this falls back to the program folder and points the Open dialog
 		' at the same place.
-		If Globals_Renamed.SaveFileDialog1.InitialDirectory = "" Then
-			Globals_Renamed.SaveFileDialog1.InitialDirectory = Application.StartupPath
-			Globals_Renamed.openFileDialog1.InitialDirectory = Application.StartupPath
+		If SaveFileDialog1.InitialDirectory = "" Then
+			SaveFileDialog1.InitialDirectory = Application.StartupPath
+			openFileDialog1.InitialDirectory = Application.StartupPath
 		End If
 		
-		Globals_Renamed.openFileDialog1.InitialDirectory = Globals_Renamed.SaveFileDialog1.InitialDirectory
-		Globals_Renamed.SaveFileDialog1.InitialDirectory = Globals_Renamed.SaveFileDialog1.InitialDirectory
+		openFileDialog1.InitialDirectory = SaveFileDialog1.InitialDirectory
+		SaveFileDialog1.InitialDirectory = SaveFileDialog1.InitialDirectory
 		' Ensure there's a sane initial path in the Save dialog
 		
 		
-		If (Globals_Renamed.SaveFileDialog1.ShowDialog() = DialogResult.OK) Then
+		If (SaveFileDialog1.ShowDialog() = DialogResult.OK) Then
 			' Remembers the chosen folder for both dialogs, so the next save or open starts where
 			' this one ended.
-			Globals_Renamed.SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(Globals_Renamed.SaveFileDialog1.FileName)
-			Globals_Renamed.openFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(Globals_Renamed.SaveFileDialog1.FileName)
-			path = Globals_Renamed.SaveFileDialog1.FileName
+			SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
+			openFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
+			path = SaveFileDialog1.FileName
 			ret = writeData(RadioData, path)
 		End If
 		saveRadioData = ret
@@ -77,23 +77,23 @@ Module DiskLayer
 		frmMain.Refresh()
 
 		' Set up the filters
-		Globals_Renamed.openFileDialog1.Filter = "Radio Data Files (*.rdf)|*.rdf"
+		openFileDialog1.Filter = "Radio Data Files (*.rdf)|*.rdf"
 		
-		Globals_Renamed.openFileDialog1.FilterIndex = 2
+		openFileDialog1.FilterIndex = 2
 		' Seeds the Open folder from the Save folder, or from the program folder when neither has
 		' been used yet.
-		If Globals_Renamed.openFileDialog1.InitialDirectory = "" Then
-			If Globals_Renamed.SaveFileDialog1.InitialDirectory = "" Then
-				Globals_Renamed.SaveFileDialog1.InitialDirectory = Application.StartupPath
-				Globals_Renamed.openFileDialog1.InitialDirectory = Application.StartupPath
+		If openFileDialog1.InitialDirectory = "" Then
+			If SaveFileDialog1.InitialDirectory = "" Then
+				SaveFileDialog1.InitialDirectory = Application.StartupPath
+				openFileDialog1.InitialDirectory = Application.StartupPath
 			Else
-				Globals_Renamed.openFileDialog1.InitialDirectory = Globals_Renamed.SaveFileDialog1.InitialDirectory
+				openFileDialog1.InitialDirectory = SaveFileDialog1.InitialDirectory
 			End If
 		End If
-		If (Globals_Renamed.openFileDialog1.ShowDialog() = DialogResult.OK) Then
-			Globals_Renamed.SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(Globals_Renamed.openFileDialog1.FileName)
-			Globals_Renamed.openFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(Globals_Renamed.openFileDialog1.FileName)
-			path = Globals_Renamed.openFileDialog1.FileName
+		If (openFileDialog1.ShowDialog() = DialogResult.OK) Then
+			SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(openFileDialog1.FileName)
+			openFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(openFileDialog1.FileName)
+			path = openFileDialog1.FileName
 			ret = True
 			
 			If path <> "" Then

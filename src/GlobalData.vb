@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Module Globals_Renamed
+Module GlobalData
 
     Public Const MyDebug As Boolean = False
     Public Const PROGDELAY As Short = 15

@@ -1,6 +1,6 @@
 Imports System.Drawing.Printing
 
-Module Print_Renamed
+Module PrintReport
 
     Private Const SEC As String = " sec."
     Private Const MILSEC As String = " msec."

@@ -18,7 +18,7 @@ Partial Friend Class frmConvChnl
         ' stay changed.
         On Error GoTo InvalidEntry
         Temp = ""
-        If Globals_Renamed.RadioType <> 30 And Globals_Renamed.RadioType <> 48 And Globals_Renamed.RadioType <> 45 Then
+        If RadioType <> 30 And RadioType <> 48 And RadioType <> 45 Then
             ' Byte 3 is rebuilt from zero, so no flag from an earlier commit survives.
             RadioData.ChanStruct(SP, 3) = 0
             '2.4.5.3 changed for narrowband scan
@@ -37,7 +37,7 @@ Partial Friend Class frmConvChnl
                 RadioData.ChanStruct(SP, 7) = cmbRxFrqTable.SelectedIndex
             Else
                 RadioData.ChanStruct(SP, 7) = 0
-                Select Case Globals_Renamed.ModelName
+                Select Case ModelName
                     Case "DT-142-O", "DT-142-G", "DT-442-O", "DT-442-G"
                         TwelvFreq = True
                         TxVal = (CDbl(txtTxFreq.Text) - 350) * 160
@@ -55,7 +55,7 @@ Partial Friend Class frmConvChnl
                             End If
                         Next iLenAFS
                         If AFS <> "" Then
-                            Select Case Globals_Renamed.ModelName
+                            Select Case ModelName
                                 Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G", "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DTX-145M"
                                     '2.4.5.5 convert Frequency Range to Frq format
                                     Freq = (Val(AFS) * 100000) + 75
@@ -104,7 +104,7 @@ Partial Friend Class frmConvChnl
                     End If
                 Next iLenAFS
                 If AFS <> "" Then
-                    Select Case Globals_Renamed.ModelName
+                    Select Case ModelName
                         ' DT-142 models reach this case too, so the 350 MHz-based TxVal from the
                         ' first pass is replaced here.
                         Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G", "DT-142-O", "DT-142-G", "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DT-145-O", "DT-145-G", "DTX-145M"
@@ -167,7 +167,7 @@ Partial Friend Class frmConvChnl
 
             Frq6 = RxVal
             RadioData.ChanData(SP).RxSpcChan = False
-            Select Case Globals_Renamed.ModelName
+            Select Case ModelName
                 Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G", "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DTX-145M"
                     ' For the 142/145 family the value is in 2.5 kHz steps. Even values are
                     ' halved. Odd multiples of 5 become (v\5)*2 and mark a special channel. Other
@@ -196,7 +196,7 @@ Partial Friend Class frmConvChnl
 
             Frq6 = TxVal
             RadioData.ChanData(SP).TxSpcChan = False
-            Select Case Globals_Renamed.ModelName
+            Select Case ModelName
                 Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G", "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DTX-145M"
                     If (Frq6 Mod 2 = 1) Then
                         If (Frq6 Mod 5) = 0 Then
@@ -215,14 +215,14 @@ Partial Friend Class frmConvChnl
             End Select
             ' Type 11 stores the halved 6-bit split. Type 21 stores the unhalved value as two
             ' 8-bit bytes. Example: TxVal 18010 gives 70 and 90.
-            If (Globals_Renamed.RadioType = 11) Or (Globals_Renamed.RadioType = 21) Then
+            If (RadioType = 11) Or (RadioType = 21) Then
                 RadioChannelData.NonB_ChanStruct(SP, 5) = Frq6 \ 64
                 RadioChannelData.NonB_ChanStruct(SP, 4) = Frq6 Mod 64
                 RadioChannelData.B_ChanStruct(SP, 1) = RxVal \ 256
                 RadioChannelData.B_ChanStruct(SP, 0) = RxVal Mod 256
                 RadioChannelData.B_ChanStruct(SP, 5) = TxVal \ 256
                 RadioChannelData.B_ChanStruct(SP, 4) = TxVal Mod 256
-                If Globals_Renamed.RadioType = 11 Then
+                If RadioType = 11 Then
                     RadioData.ChanStruct(SP, 1) = RadioChannelData.NonB_ChanStruct(SP, 1)
                     RadioData.ChanStruct(SP, 0) = RadioChannelData.NonB_ChanStruct(SP, 0)
                     RadioData.ChanStruct(SP, 5) = RadioChannelData.NonB_ChanStruct(SP, 5)
@@ -236,7 +236,7 @@ Partial Friend Class frmConvChnl
             End If
             ' For type 22 this copies whatever B_ChanStruct already holds for SP, since this
             ' method fills it only for types 11 and 21.
-            If (Globals_Renamed.RadioType = 22) Or (Globals_Renamed.RadioType = 30) Or (Globals_Renamed.RadioType = 48) Or (Globals_Renamed.RadioType = 45) Then
+            If (RadioType = 22) Or (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then
                 RadioData.ChanStruct(SP, 1) = RadioChannelData.B_ChanStruct(SP, 1)
                 RadioData.ChanStruct(SP, 0) = RadioChannelData.B_ChanStruct(SP, 0)
                 RadioData.ChanStruct(SP, 5) = RadioChannelData.B_ChanStruct(SP, 5)
