@@ -365,7 +365,7 @@ Module PrintReport
                 ' Example: byte 0 = 0 and byte 1 = 0x50 give 20480 - 17460 = 3020.
                 JMX141Chnl.RxFreq = ChanStruct(Chan, 1) * 256 + ChanStruct(Chan, 0) - 17460#
             Else
-                JMX141Chnl.RxFreq = ChanStruct(Chan, 1) * 256 + ChanStruct(Chan, 0) + 6983.999999999999
+                JMX141Chnl.RxFreq = ChanStruct(Chan, 1) * 256 + ChanStruct(Chan, 0) + 6984
             End If
             JMX141Chnl.TxFreq = ChanStruct(Chan, 5) * 256 + ChanStruct(Chan, 4)
         Else 'DTX-140
@@ -377,7 +377,7 @@ Module PrintReport
                 ' 8730 = 4080.
                 JMX141Chnl.RxFreq = ChanStruct(Chan, 1) * 64 + ChanStruct(Chan, 0) - 8730#
             Else
-                JMX141Chnl.RxFreq = ChanStruct(Chan, 1) * 64 + ChanStruct(Chan, 0) + 3491.9999999999995
+                JMX141Chnl.RxFreq = ChanStruct(Chan, 1) * 64 + ChanStruct(Chan, 0) + 3492
             End If
             JMX141Chnl.TxFreq = ChanStruct(Chan, 5) * 64 + ChanStruct(Chan, 4)
         End If

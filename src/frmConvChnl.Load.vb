@@ -66,7 +66,7 @@ Partial Friend Class frmConvChnl
                     ' The two bytes form a 16-bit word, low byte at index 0, then the constant is
                     ' added. CInt rounds the .999... sum up, so a word of 1000 gives
                     ' 7983.999999999999, which becomes 7984.
-                    txtRxFreq.Text = freqToStr3(CInt(RadioChannelData.B_ChanStruct(SP, 1) * 256 + RadioChannelData.B_ChanStruct(SP, 0) + 6983.999999999999))
+                    txtRxFreq.Text = freqToStr3(CInt(RadioChannelData.B_ChanStruct(SP, 1) * 256 + RadioChannelData.B_ChanStruct(SP, 0) + 6984))
                 End If
 
 
@@ -97,7 +97,7 @@ Partial Friend Class frmConvChnl
             If ModelName = "DTX-142-G" Or ModelName = "DTX-142-O" Or ModelName = "DR-142-G" Or ModelName = "DR-142-O" Or ModelName = "DTX-145-G" Or ModelName = "DTX-145-O" Or ModelName = "DR-145-G" Or ModelName = "DR-145-O" Or ModelName = "DTX-145M" Then
                 txtRxFreq.Text = freqToStr4((RadioChannelData.B_ChanStruct(SP, 1) * 256) + RadioChannelData.B_ChanStruct(SP, 0), SP, False)
             Else
-                txtRxFreq.Text = freqToStr3(CInt(RadioChannelData.B_ChanStruct(SP, 1) * 256 + RadioChannelData.B_ChanStruct(SP, 0) + 6983.999999999999))
+                txtRxFreq.Text = freqToStr3(CInt(RadioChannelData.B_ChanStruct(SP, 1) * 256 + RadioChannelData.B_ChanStruct(SP, 0) + 6984))
             End If
 
 
