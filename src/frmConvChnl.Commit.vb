@@ -123,7 +123,7 @@ Partial Friend Class frmConvChnl
             ' Handle RX_SCC
             '    <= 51 Standard channel busy code
             '    > 51 DQC code
-            If (cmbRxScc.SelectedIndex > 51) Then
+            If (cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE) Then
                 RadioData.ChanStruct(SP, 3) = RadioData.ChanStruct(SP, 3) Or &H80 'set bit if  DGS
                 DQC = DQCTable(cmbRxScc.SelectedIndex - 52)
                 If (DQC And &H100) = &H100 Then
@@ -141,7 +141,7 @@ Partial Friend Class frmConvChnl
             ' Handle TX_SCC
             '    <= 51 Standard channel busy code
             '    > 51 DQC code
-            If (cmbTxScc.SelectedIndex > 51) Then
+            If (cmbTxScc.SelectedIndex > LAST_CTCSS_QC_CODE) Then
                 RadioData.ChanStruct(SP, 3) = RadioData.ChanStruct(SP, 3) Or &H10 'set bit if  DGS
                 DQC = DQCTable(cmbTxScc.SelectedIndex - 52)
                 If (DQC And &H100) = &H100 Then
@@ -256,7 +256,7 @@ Partial Friend Class frmConvChnl
             RadioData.ChanStruct(SP, 7) = &H0
 
             Dim DQC As Integer
-            If (cmbRxScc.SelectedIndex > 51) Then
+            If (cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE) Then
                 RadioData.ChanStruct(SP, 3) = RadioData.ChanStruct(SP, 3) Or &H80
                 DQC = DQCTable(cmbRxScc.SelectedIndex - 52)
                 If (DQC And &H100) = &H100 Then
@@ -271,7 +271,7 @@ Partial Friend Class frmConvChnl
             Else
                 RadioData.ChanStruct(SP, 2) = cmbRxScc.SelectedIndex
             End If
-            If (cmbTxScc.SelectedIndex > 51) Then
+            If (cmbTxScc.SelectedIndex > LAST_CTCSS_QC_CODE) Then
                 RadioData.ChanStruct(SP, 3) = RadioData.ChanStruct(SP, 3) Or &H10
                 DQC = DQCTable(cmbTxScc.SelectedIndex - 52)
                 If (DQC And &H100) = &H100 Then

@@ -258,7 +258,7 @@ Partial Friend Class frmConvChnl
                     cmbRxScc.Items.RemoveAt(i)
                     cmbTxScc.Items.RemoveAt(i)
                     i = i - 1
-                Loop Until i <= 51
+                Loop Until i <= LAST_CTCSS_QC_CODE
                 'MURS
                 If RadioData.ChanStruct(SP, 3) And &H2 Then
                     Default_Renamed = True
@@ -308,7 +308,7 @@ Partial Friend Class frmConvChnl
 		Else
 			' Indexes above 51 are DQC codes. Only types 11, 21, 22 and 30 may combine them with a
 			' table frequency; all other types fall back to index 44.
-			If cmbRxScc.SelectedIndex > 51 And (Not (RadioType = 11 Or RadioType = 21 Or RadioType = 22 Or RadioType = 30)) Then
+			If cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE And (Not (RadioType = 11 Or RadioType = 21 Or RadioType = 22 Or RadioType = 30)) Then
 				MsgBox("Table Frequency and DQC Quiet Call selection not possible!")
 				cmbRxScc.SelectedIndex = 44
 			End If
@@ -341,7 +341,7 @@ Partial Friend Class frmConvChnl
         ' Copies the receive code to transmit only on user changes. During LoadConvData the
         ' loading flag keeps the stored transmit code from being overwritten.
         If Not loading Then cmbTxScc.SelectedIndex = cmbRxScc.SelectedIndex
-		If cmbRxScc.SelectedIndex > 51 Then 'DQC quiet call selected
+		If cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then 'DQC quiet call selected
 			' Forcing index 0 raises cmbRxFrqTable_SelectedIndexChanged whenever the index
 			' actually changes, which re-enables chkNarrow.
 			cmbRxFrqTable.SelectedIndex = 0
@@ -362,7 +362,7 @@ Partial Friend Class frmConvChnl
 	
 	Private Sub cmbTxScc_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbTxScc.SelectedIndexChanged
 		'Disallow if DQC quiet call is chosen
-		If cmbTxScc.SelectedIndex > 51 Then ''DQC quiet call selected
+		If cmbTxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then ''DQC quiet call selected
 			cmbRxFrqTable.SelectedIndex = 0
 			chkQCEncodePol.Enabled = True
 			Label13.Visible = False

@@ -108,7 +108,7 @@ Partial Friend Class frmConvChnl
 
             ' Polarity can only be edited for code indexes above 51. For 51 and below the box is
             ' disabled and Label12 is shown.
-            If cmbRxScc.SelectedIndex > 51 Then
+            If cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then
                 chkQCDecodePol.Enabled = True
                 Label12.Visible = False
             Else
@@ -116,7 +116,7 @@ Partial Friend Class frmConvChnl
                 Label12.Visible = True
             End If
 
-            If cmbTxScc.SelectedIndex > 51 Then
+            If cmbTxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then
                 chkQCEncodePol.Enabled = True
                 Label13.Visible = False
             Else
@@ -156,7 +156,7 @@ Partial Friend Class frmConvChnl
             cmbRxScc.SelectedIndex = MakeDQCRXIndex(SP)
             cmbTxScc.SelectedIndex = MakeDQCTXIndex(SP)
 
-            If cmbRxScc.SelectedIndex > 51 Then
+            If cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then
                 chkQCDecodePol.Enabled = True
                 Label12.Visible = False
             Else
@@ -164,7 +164,7 @@ Partial Friend Class frmConvChnl
                 Label12.Visible = True
             End If
 
-            If cmbTxScc.SelectedIndex > 51 Then
+            If cmbTxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then
                 chkQCEncodePol.Enabled = True
                 Label13.Visible = False
             Else
@@ -240,7 +240,7 @@ Partial Friend Class frmConvChnl
             cmbRxScc.SelectedIndex = MakeDQCRXIndex(SP)
             cmbTxScc.SelectedIndex = MakeDQCTXIndex(SP)
 
-            If cmbRxScc.SelectedIndex > 51 Then
+            If cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then
                 chkQCDecodePol.Enabled = True
                 Label12.Visible = False
             Else
@@ -248,7 +248,7 @@ Partial Friend Class frmConvChnl
                 Label12.Visible = True
             End If
 
-            If cmbTxScc.SelectedIndex > 51 Then
+            If cmbTxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then
                 chkQCEncodePol.Enabled = True
                 Label13.Visible = False
             Else
@@ -381,7 +381,7 @@ ErrorHandler:
             ' Turning receive-only off copies the Rx frequency and Rx code into Tx.
             cmbTxScc.SelectedIndex = cmbRxScc.SelectedIndex
 
-            If cmbTxScc.SelectedIndex > 51 Then
+            If cmbTxScc.SelectedIndex > LAST_CTCSS_QC_CODE Then
                 chkQCEncodePol.Enabled = True
             End If
 
