@@ -2919,27 +2919,27 @@ Test_Com_Start:
     ''' </summary>
     Public Function CheckForWBRadioData() As Boolean
         Dim index As Integer
-        Dim dummy As String, TXBW As String
+        Dim TXFreq As String, TXBW As String
 
-        dummy = ""
+        TXFreq = ""
         TXBW = ""
 
         CheckForWBRadioData = False
 
         For index = 0 To 7
             If (RadioData.ChanStruct(index, 3) And 2) <> 2 Then
-                ConvFreq(index, dummy, TXBW)
+                ConvFreq(index, TXFreq, TXBW)
                 If VHFmodel Then
                     'VHF 150 - 170 and WB then quit
-                    If Val(dummy) >= 150 And Val(dummy) <= 170 And TXBW = "WB" Then
+                    If Val(TXFreq) >= 150 And Val(TXFreq) <= 170 And TXBW = "WB" Then
                         CheckForWBRadioData = True
                         Exit For 'Exits the loop
                     End If
                 Else
                     'Case of UHF and 450 - 470 and WB then quit
-                    If Val(dummy) >= 450 And Val(dummy) <= 470 And TXBW = "WB" Then
+                    If Val(TXFreq) >= 450 And Val(TXFreq) <= 470 And TXBW = "WB" Then
                         'Case of 452.9375 or 457.9375 or 459.4375 or 469.4375 is allowed to be wideband
-                        If Val(dummy) = 452.9375 Or Val(dummy) = 457.9375 Or Val(dummy) = 459.4375 Or Val(dummy) = 469.4375 Then
+                        If Val(TXFreq) = 452.9375 Or Val(TXFreq) = 457.9375 Or Val(TXFreq) = 459.4375 Or Val(TXFreq) = 469.4375 Then
                         Else
                             CheckForWBRadioData = True
                             Exit For 'Exits the loop
