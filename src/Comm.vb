@@ -1006,7 +1006,7 @@ ProgRad_Sub_End:
     ''' skip the unpacking but still run the model-name steps at the end. Always returns True.
     ''' </summary>
     Public Function InBuftoRadioData(ByRef crd As t_Radio, ByRef inbuf() As Byte) As Boolean
-        Dim k As Short, i As Integer, hz As Integer, index As Short, baseIdx As Short, hzOffset As Short
+        Dim k As Short, i As Integer, chanBit As Integer, index As Short, baseIdx As Short, hzOffset As Short
 
         'Channel stuff here
         If FWRev < 4.81F Then
@@ -1019,11 +1019,11 @@ ProgRad_Sub_End:
         If RadioType = 11 Then
             ' Bit n of byte 80 (RX) and byte 81 (TX) flags channel n as 6.25 kHz spaced, e.g. byte
             ' 80 = 5 marks channels 0 and 2.
-            hz = 1
+            chanBit = 1
             For i = 0 To 7
-                crd.ChanData(i).RxSpcChan = CBool(IIf(CInt(inbuf(80) And hz) <> 0, 1, 0))
-                crd.ChanData(i).TxSpcChan = CBool(IIf(CInt(inbuf(81) And hz) <> 0, 1, 0))
-                hz = (hz * 2)
+                crd.ChanData(i).RxSpcChan = CBool(IIf(CInt(inbuf(80) And chanBit) <> 0, 1, 0))
+                crd.ChanData(i).TxSpcChan = CBool(IIf(CInt(inbuf(81) And chanBit) <> 0, 1, 0))
+                chanBit = (chanBit * 2)
             Next i
 
             Const _UI_LIMIT As Integer = 123
