@@ -1625,7 +1625,7 @@ ProgRad_Sub_End:
     ''' values not listed, the image is inbuf unchanged and the function still returns True.
     ''' </summary>
     Public Function RadioDataToOutbuf(ByRef crd As t_Radio, ByRef Rtype As Byte, ByRef Name As String, ByRef Rev As Single, ByRef mem_map_id As Short) As Boolean
-        Dim findex As Short, cindex As Short, tmp_inc As Short, index As Short, hz As Short
+        Dim findex As Short, cindex As Short, tmp_inc As Short, index As Short, hzOffset As Short
 
         For index = 0 To 511
             outBuf(index) = inbuf(index)
@@ -1721,12 +1721,12 @@ ProgRad_Sub_End:
             If InStr(ModelName, "142") Then
                 ' This must equal hzOffset in InBuftoRadioData. Each difference has to lie in
                 ' 0-255, or the assignment to the Byte buffer raises OverflowException.
-                hz = 160 * 3
+                hzOffset = 160 * 3
             Else
-                hz = 160 * 2
+                hzOffset = 160 * 2
             End If
             For findex = 0 To 7
-                outBuf(index) = RadioChannelData.RXChanDataR(findex) - hz
+                outBuf(index) = RadioChannelData.RXChanDataR(findex) - hzOffset
                 index = index + 4
             Next findex
 
@@ -1741,7 +1741,7 @@ ProgRad_Sub_End:
             index = 178
 
             For findex = 0 To 7
-                outBuf(index) = RadioChannelData.TXChanDataR(findex) - hz
+                outBuf(index) = RadioChannelData.TXChanDataR(findex) - hzOffset
                 index = index + 4
             Next findex
 
