@@ -1625,7 +1625,7 @@ ProgRad_Sub_End:
     ''' values not listed, the image is inbuf unchanged and the function still returns True.
     ''' </summary>
     Public Function RadioDataToOutbuf(ByRef crd As t_Radio, ByRef Rtype As Byte, ByRef Name As String, ByRef Rev As Single, ByRef mem_map_id As Short) As Boolean
-        Dim findex As Short, cindex As Short, tmp_inc As Short, index As Short, hzOffset As Short
+        Dim findex As Short, cindex As Short, chanBit As Short, index As Short, hzOffset As Short
 
         For index = 0 To 511
             outBuf(index) = inbuf(index)
@@ -1636,13 +1636,13 @@ ProgRad_Sub_End:
             'zero out 6.25k freq change and validity bytes
             outBuf(80) = 0
             outBuf(81) = 0
-            tmp_inc = 1
+            chanBit = 1
             For findex = 0 To 7
                 ' Bit n of bytes 80 and 81 is the RX and TX 6.25 kHz flag of channel n, e.g.
                 ' channels 0 and 3 give 1 + 8 = 9. InBuftoRadioData decodes the same bits.
-                If (crd.ChanData(findex).RxSpcChan) Then outBuf(80) += tmp_inc
-                If (crd.ChanData(findex).TxSpcChan) Then outBuf(81) += tmp_inc
-                tmp_inc *= 2
+                If (crd.ChanData(findex).RxSpcChan) Then outBuf(80) += chanBit
+                If (crd.ChanData(findex).TxSpcChan) Then outBuf(81) += chanBit
+                chanBit *= 2
             Next findex
 
             For findex = 0 To 9                             'zones
