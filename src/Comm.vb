@@ -491,7 +491,7 @@ ListenForMod_Sub_End:
 
             If Name <> "Unrecognized" Then Exit While
             If i = 1 Then
-                GoTo ListenForMod_Sub_End
+                GoTo ReadModel_Sub_End
             End If
 
             i = 1
@@ -499,7 +499,7 @@ ListenForMod_Sub_End:
 
         Read_Model = True
 
-ListenForMod_Sub_End:
+ReadModel_Sub_End:
     End Function
 
     ''' <summary>
