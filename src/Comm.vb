@@ -2101,7 +2101,7 @@ ProgRad_Sub_End:
     ''' be a RADIOTYPE= header that fits Rtype, and only S1 records are used.
     ''' </summary>
     Public Function UpgradeFirmware(ByRef fwName As String, ByRef Rtype As Byte) As Boolean
-        Dim i As Short, FBuf(9) As Byte, outbuf(8192) As Byte
+        Dim i As Short, FBuf(9) As Byte, fwImage(8192) As Byte
         Dim fnumber As Short, addrhi As Byte, addrlow As Integer
         Dim nwrites As Short, pcnt As Short, fsize As Integer
         Dim progok As Boolean, index As Short
@@ -2171,7 +2171,7 @@ ProgRad_Sub_End:
                         wblock(addrlow, FBuf, progok)
 
                         For i = 1 To 8
-                            outbuf(addrlow + i - 1) = FBuf(i)
+                            fwImage(addrlow + i - 1) = FBuf(i)
                         Next i
                         nwrites = nwrites + 1
                         addrstartlist(nwrites) = addrlow
@@ -2209,7 +2209,7 @@ ProgRad_Sub_End:
                         'Time to write out the data in buffer
                         wblock(addrlow, FBuf, progok)
                         For i = 1 To 8
-                            outbuf(addrlow + i - 1) = FBuf(i)
+                            fwImage(addrlow + i - 1) = FBuf(i)
                         Next i
                         nwrites = nwrites + 1
                         addrstartlist(nwrites) = addrlow
@@ -2242,7 +2242,7 @@ ProgRad_Sub_End:
         If addrhi <> 0 Then
             wblock(addrlow, FBuf, progok)
             For i = 1 To 8
-                outbuf(addrlow + i - 1) = FBuf(i)
+                fwImage(addrlow + i - 1) = FBuf(i)
             Next i
 
             nwrites = nwrites + 1
@@ -2277,7 +2277,7 @@ updatefwsubend:
     ''' against the module RadioType, not Rtype. Other types return False without writing.
     ''' </summary>
     Public Function UpgradeFirmware168(ByRef fwName As String, ByRef Rtype As Byte) As Boolean
-        Dim iret As Integer, i As Short, outbuf(90112) As Byte
+        Dim iret As Integer, i As Short, fwImage(90112) As Byte
         Dim addrhi As Byte, addrlow As Integer
         Dim nwrites As Integer, pcnt As Short, fsize As Integer
         Dim progok As Boolean
@@ -2384,7 +2384,7 @@ updatefwsubend:
                         If addrhi <> 0 Then 'only if there is data
                             wblock1(addrlow, tmpBsp, progok)
                             For i = 1 To 8
-                                outbuf(addrlow + i - 1) = tmpBsp(i)
+                                fwImage(addrlow + i - 1) = tmpBsp(i)
                             Next i
                             nwrites = nwrites + 1
                             addrstartlist(nwrites) = addrlow
@@ -2414,7 +2414,7 @@ updatefwsubend:
                             'Time to write out the data in buffer
                             wblock1(addrlow, tmpBsp, progok)
                             For i = 1 To 8
-                                outbuf(addrlow + i - 1) = tmpBsp(i)
+                                fwImage(addrlow + i - 1) = tmpBsp(i)
                             Next i
                             nwrites = nwrites + 1
                             addrstartlist(nwrites) = addrlow
@@ -2442,7 +2442,7 @@ updatefwsubend:
             If addrhi <> 0 Then
                 wblock1(addrlow, tmpBsp, progok)
                 For i = 1 To 8
-                    outbuf(addrlow + i - 1) = tmpBsp(i)
+                    fwImage(addrlow + i - 1) = tmpBsp(i)
                 Next i
 
                 nwrites = nwrites + 1
@@ -2457,7 +2457,7 @@ updatefwsubend:
 fwwriteend:
             FileClose(fnumber)
             If Verifyfw And progok Then
-                If VerifyFirmware168(outbuf, nwrites, addrstartlist) Then
+                If VerifyFirmware168(fwImage, nwrites, addrstartlist) Then
                     Exit Do
                 Else
                     iret = MsgBox("Error updating firmware. Do you want to retry? (Do not" & vbCrLf & "power down radio until you are finished retrying.)", MsgBoxStyle.YesNo, "Verify Firmware Error")
