@@ -2284,9 +2284,9 @@ updatefwsubend:
         Dim index As Short, ssize As Short, low As Integer
         Dim sline As String, record As Byte, rtn As String
         Dim addrstartlist(90112) As Integer, fnumber As Short
-        Dim tmpBsp() As Byte
+        Dim blockBuf() As Byte
         nwrites = 0
-        tmpBsp = New Byte(18) {}
+        blockBuf = New Byte(18) {}
         Dim Verifyfw As Boolean = False
         iret = MsgBox("Verifying the firmware takes an additional 10 minutes." & vbCrLf & "Do you want to verify the firmware after programming?", MsgBoxStyle.YesNo, "Verify Firmware?")
         If iret = vbYes Then Verifyfw = True
@@ -2382,9 +2382,9 @@ updatefwsubend:
                     Else
                         'Break in address occured... write data
                         If addrhi <> 0 Then 'only if there is data
-                            wblock1(addrlow, tmpBsp, progok)
+                            wblock1(addrlow, blockBuf, progok)
                             For i = 1 To 8
-                                fwImage(addrlow + i - 1) = tmpBsp(i)
+                                fwImage(addrlow + i - 1) = blockBuf(i)
                             Next i
                             nwrites = nwrites + 1
                             addrstartlist(nwrites) = addrlow
@@ -2402,19 +2402,19 @@ updatefwsubend:
                         ' the radio first: the bytes before its offset are zeros.
                         'Create a new block in this case
                         For index = 1 To 8
-                            tmpBsp(index) = 0
+                            blockBuf(index) = 0
                         Next index
                     End If
                     Do
-                        tmpBsp(addrhi + 1) = CByte("&H" & Mid(sline, record, 2))
+                        blockBuf(addrhi + 1) = CByte("&H" & Mid(sline, record, 2))
                         record = CByte(record + 2)
                         ssize = ssize - 1
                         addrhi = addrhi + 1
                         If addrhi >= 8 Then
                             'Time to write out the data in buffer
-                            wblock1(addrlow, tmpBsp, progok)
+                            wblock1(addrlow, blockBuf, progok)
                             For i = 1 To 8
-                                fwImage(addrlow + i - 1) = tmpBsp(i)
+                                fwImage(addrlow + i - 1) = blockBuf(i)
                             Next i
                             nwrites = nwrites + 1
                             addrstartlist(nwrites) = addrlow
@@ -2427,7 +2427,7 @@ updatefwsubend:
                             addrlow = addrlow + 8
                             addrhi = 0
                             For index = 1 To 8
-                                tmpBsp(index) = 0
+                                blockBuf(index) = 0
                             Next index
                         End If
                     Loop While ssize > 0
@@ -2440,9 +2440,9 @@ updatefwsubend:
             End While
 
             If addrhi <> 0 Then
-                wblock1(addrlow, tmpBsp, progok)
+                wblock1(addrlow, blockBuf, progok)
                 For i = 1 To 8
-                    fwImage(addrlow + i - 1) = tmpBsp(i)
+                    fwImage(addrlow + i - 1) = blockBuf(i)
                 Next i
 
                 nwrites = nwrites + 1
@@ -2531,7 +2531,7 @@ fwwriteend:
     ''' and only 1-8 are compared. A bad echo to either command fails the block unread.
     ''' </summary>
     Private Function rblockVer(ByRef faddr As Integer, ByRef fbuf() As Byte) As Boolean
-        Dim tmpBsp(18) As Byte, ByteCount As Byte, high As Byte, low As Byte, rtn As String, Ieprom As String
+        Dim blockBuf(18) As Byte, ByteCount As Byte, high As Byte, low As Byte, rtn As String, Ieprom As String
         rblockVer = True
         high = CByte(faddr \ 256)
         low = CByte(faddr Mod 256)
@@ -2541,7 +2541,7 @@ fwwriteend:
         If rtn <> Echo Then
             MsgBox("Bad response to command")
             For i As Byte = 1 To 8
-                tmpBsp(i) = 0
+                blockBuf(i) = 0
             Next
             Return False
         End If
@@ -2551,25 +2551,25 @@ fwwriteend:
         If Mid(Echo, 1, 2) <> Chr(low) + Chr(low) Then
             MsgBox("Bad response to command")
             For i As Byte = 1 To 8
-                tmpBsp(i) = 0
+                blockBuf(i) = 0
             Next
             Return False
         End If
 
-        tmpBsp(1) = Asc(Mid(Echo, 3, 1))
-        Ieprom = Hex(tmpBsp(1)) & " "
+        blockBuf(1) = Asc(Mid(Echo, 3, 1))
+        Ieprom = Hex(blockBuf(1)) & " "
         rtn = Hex(fbuf(faddr)) & " "
         For ByteCount = 2 To 8 Step 2
             SendCmd(Chr(26), 4, 1)
             Sleep(15)
-            tmpBsp(ByteCount) = Asc(Mid(Echo, 3, 1))
-            tmpBsp(ByteCount + 1) = Asc(Mid(Echo, 4, 1))
-            Ieprom = Ieprom & Hex(tmpBsp(ByteCount)) & ";" & Hex(tmpBsp(ByteCount + 1)) & " "
+            blockBuf(ByteCount) = Asc(Mid(Echo, 3, 1))
+            blockBuf(ByteCount + 1) = Asc(Mid(Echo, 4, 1))
+            Ieprom = Ieprom & Hex(blockBuf(ByteCount)) & ";" & Hex(blockBuf(ByteCount + 1)) & " "
             rtn = rtn & Hex(fbuf(ByteCount + faddr - 1)) & ";" & Hex(fbuf(ByteCount + 1 + faddr - 1)) & " "
         Next
 
         For ByteCount = 0 To 7
-            If tmpBsp(ByteCount + 1) <> fbuf(ByteCount + faddr) Then
+            If blockBuf(ByteCount + 1) <> fbuf(ByteCount + faddr) Then
                 rblockVer = False
             End If
         Next
