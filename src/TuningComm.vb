@@ -65,7 +65,6 @@ Module TuningComm
             SendCommandToRadio2(tmpstr, 4, Echo)
         ElseIf chnl = 13 Then  'UL
             tmpstr = "*020040" + "E739" + "0001" + "485B" + "0000" + vbCr
-            Dim first As Boolean = False
             SendCommandToRadio2(tmpstr, 4, Echo)
             tmpstr = "*020160F7010000CF029444" + vbCr
             SendCommandToRadio2(tmpstr, 4, Echo)
@@ -80,7 +79,6 @@ Module TuningComm
         Dim ack As String = ""
         Dim tmpStr As String
         Dim slen As Integer
-        Dim tbuf As String
 
         For i As Integer = 1 To Len(cmdstr) - 1
             tmpStr = Mid(cmdstr, i, 1)
