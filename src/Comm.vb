@@ -491,7 +491,7 @@ ListenForMod_Sub_End:
 
             If Name <> "Unrecognized" Then Exit While
             If i = 1 Then
-                GoTo ListenForMod_Sub_End
+                GoTo ReadModel_Sub_End
             End If
 
             i = 1
@@ -499,7 +499,7 @@ ListenForMod_Sub_End:
 
         Read_Model = True
 
-ListenForMod_Sub_End:
+ReadModel_Sub_End:
     End Function
 
     ''' <summary>
@@ -1006,7 +1006,7 @@ ProgRad_Sub_End:
     ''' skip the unpacking but still run the model-name steps at the end. Always returns True.
     ''' </summary>
     Public Function InBuftoRadioData(ByRef crd As t_Radio, ByRef inbuf() As Byte) As Boolean
-        Dim k As Short, i As Integer, hz As Integer, index As Short, baseIdx As Short, hzOffset As Short
+        Dim k As Short, i As Integer, chanBit As Integer, index As Short, baseIdx As Short, hzOffset As Short
 
         'Channel stuff here
         If FWRev < 4.81F Then
@@ -1019,11 +1019,11 @@ ProgRad_Sub_End:
         If RadioType = 11 Then
             ' Bit n of byte 80 (RX) and byte 81 (TX) flags channel n as 6.25 kHz spaced, e.g. byte
             ' 80 = 5 marks channels 0 and 2.
-            hz = 1
+            chanBit = 1
             For i = 0 To 7
-                crd.ChanData(i).RxSpcChan = CBool(IIf(CInt(inbuf(80) And hz) <> 0, 1, 0))
-                crd.ChanData(i).TxSpcChan = CBool(IIf(CInt(inbuf(81) And hz) <> 0, 1, 0))
-                hz = (hz * 2)
+                crd.ChanData(i).RxSpcChan = CBool(IIf(CInt(inbuf(80) And chanBit) <> 0, 1, 0))
+                crd.ChanData(i).TxSpcChan = CBool(IIf(CInt(inbuf(81) And chanBit) <> 0, 1, 0))
+                chanBit = (chanBit * 2)
             Next i
 
             Const _UI_LIMIT As Integer = 123
@@ -1625,7 +1625,7 @@ ProgRad_Sub_End:
     ''' values not listed, the image is inbuf unchanged and the function still returns True.
     ''' </summary>
     Public Function RadioDataToOutbuf(ByRef crd As t_Radio, ByRef Rtype As Byte, ByRef Name As String, ByRef Rev As Single, ByRef mem_map_id As Short) As Boolean
-        Dim findex As Short, cindex As Short, tmp_inc As Short, index As Short, hz As Short
+        Dim findex As Short, cindex As Short, chanBit As Short, index As Short, hzOffset As Short
 
         For index = 0 To 511
             outBuf(index) = inbuf(index)
@@ -1636,13 +1636,13 @@ ProgRad_Sub_End:
             'zero out 6.25k freq change and validity bytes
             outBuf(80) = 0
             outBuf(81) = 0
-            tmp_inc = 1
+            chanBit = 1
             For findex = 0 To 7
                 ' Bit n of bytes 80 and 81 is the RX and TX 6.25 kHz flag of channel n, e.g.
                 ' channels 0 and 3 give 1 + 8 = 9. InBuftoRadioData decodes the same bits.
-                If (crd.ChanData(findex).RxSpcChan) Then outBuf(80) += tmp_inc
-                If (crd.ChanData(findex).TxSpcChan) Then outBuf(81) += tmp_inc
-                tmp_inc *= 2
+                If (crd.ChanData(findex).RxSpcChan) Then outBuf(80) += chanBit
+                If (crd.ChanData(findex).TxSpcChan) Then outBuf(81) += chanBit
+                chanBit *= 2
             Next findex
 
             For findex = 0 To 9                             'zones
@@ -1721,12 +1721,12 @@ ProgRad_Sub_End:
             If InStr(ModelName, "142") Then
                 ' This must equal hzOffset in InBuftoRadioData. Each difference has to lie in
                 ' 0-255, or the assignment to the Byte buffer raises OverflowException.
-                hz = 160 * 3
+                hzOffset = 160 * 3
             Else
-                hz = 160 * 2
+                hzOffset = 160 * 2
             End If
             For findex = 0 To 7
-                outBuf(index) = RadioChannelData.RXChanDataR(findex) - hz
+                outBuf(index) = RadioChannelData.RXChanDataR(findex) - hzOffset
                 index = index + 4
             Next findex
 
@@ -1741,7 +1741,7 @@ ProgRad_Sub_End:
             index = 178
 
             For findex = 0 To 7
-                outBuf(index) = RadioChannelData.TXChanDataR(findex) - hz
+                outBuf(index) = RadioChannelData.TXChanDataR(findex) - hzOffset
                 index = index + 4
             Next findex
 
@@ -2101,7 +2101,7 @@ ProgRad_Sub_End:
     ''' be a RADIOTYPE= header that fits Rtype, and only S1 records are used.
     ''' </summary>
     Public Function UpgradeFirmware(ByRef fwName As String, ByRef Rtype As Byte) As Boolean
-        Dim i As Short, FBuf(9) As Byte, outbuf(8192) As Byte
+        Dim i As Short, FBuf(9) As Byte, fwImage(8192) As Byte
         Dim fnumber As Short, addrhi As Byte, addrlow As Integer
         Dim nwrites As Short, pcnt As Short, fsize As Integer
         Dim progok As Boolean, index As Short
@@ -2171,7 +2171,7 @@ ProgRad_Sub_End:
                         wblock(addrlow, FBuf, progok)
 
                         For i = 1 To 8
-                            outbuf(addrlow + i - 1) = FBuf(i)
+                            fwImage(addrlow + i - 1) = FBuf(i)
                         Next i
                         nwrites = nwrites + 1
                         addrstartlist(nwrites) = addrlow
@@ -2209,7 +2209,7 @@ ProgRad_Sub_End:
                         'Time to write out the data in buffer
                         wblock(addrlow, FBuf, progok)
                         For i = 1 To 8
-                            outbuf(addrlow + i - 1) = FBuf(i)
+                            fwImage(addrlow + i - 1) = FBuf(i)
                         Next i
                         nwrites = nwrites + 1
                         addrstartlist(nwrites) = addrlow
@@ -2242,7 +2242,7 @@ ProgRad_Sub_End:
         If addrhi <> 0 Then
             wblock(addrlow, FBuf, progok)
             For i = 1 To 8
-                outbuf(addrlow + i - 1) = FBuf(i)
+                fwImage(addrlow + i - 1) = FBuf(i)
             Next i
 
             nwrites = nwrites + 1
@@ -2277,16 +2277,16 @@ updatefwsubend:
     ''' against the module RadioType, not Rtype. Other types return False without writing.
     ''' </summary>
     Public Function UpgradeFirmware168(ByRef fwName As String, ByRef Rtype As Byte) As Boolean
-        Dim iret As Integer, i As Short, outbuf(90112) As Byte
+        Dim iret As Integer, i As Short, fwImage(90112) As Byte
         Dim addrhi As Byte, addrlow As Integer
         Dim nwrites As Integer, pcnt As Short, fsize As Integer
         Dim progok As Boolean
         Dim index As Short, ssize As Short, low As Integer
         Dim sline As String, record As Byte, rtn As String
         Dim addrstartlist(90112) As Integer, fnumber As Short
-        Dim tmpBsp() As Byte
+        Dim blockBuf() As Byte
         nwrites = 0
-        tmpBsp = New Byte(18) {}
+        blockBuf = New Byte(18) {}
         Dim Verifyfw As Boolean = False
         iret = MsgBox("Verifying the firmware takes an additional 10 minutes." & vbCrLf & "Do you want to verify the firmware after programming?", MsgBoxStyle.YesNo, "Verify Firmware?")
         If iret = vbYes Then Verifyfw = True
@@ -2382,9 +2382,9 @@ updatefwsubend:
                     Else
                         'Break in address occured... write data
                         If addrhi <> 0 Then 'only if there is data
-                            wblock1(addrlow, tmpBsp, progok)
+                            wblock1(addrlow, blockBuf, progok)
                             For i = 1 To 8
-                                outbuf(addrlow + i - 1) = tmpBsp(i)
+                                fwImage(addrlow + i - 1) = blockBuf(i)
                             Next i
                             nwrites = nwrites + 1
                             addrstartlist(nwrites) = addrlow
@@ -2402,19 +2402,19 @@ updatefwsubend:
                         ' the radio first: the bytes before its offset are zeros.
                         'Create a new block in this case
                         For index = 1 To 8
-                            tmpBsp(index) = 0
+                            blockBuf(index) = 0
                         Next index
                     End If
                     Do
-                        tmpBsp(addrhi + 1) = CByte("&H" & Mid(sline, record, 2))
+                        blockBuf(addrhi + 1) = CByte("&H" & Mid(sline, record, 2))
                         record = CByte(record + 2)
                         ssize = ssize - 1
                         addrhi = addrhi + 1
                         If addrhi >= 8 Then
                             'Time to write out the data in buffer
-                            wblock1(addrlow, tmpBsp, progok)
+                            wblock1(addrlow, blockBuf, progok)
                             For i = 1 To 8
-                                outbuf(addrlow + i - 1) = tmpBsp(i)
+                                fwImage(addrlow + i - 1) = blockBuf(i)
                             Next i
                             nwrites = nwrites + 1
                             addrstartlist(nwrites) = addrlow
@@ -2427,7 +2427,7 @@ updatefwsubend:
                             addrlow = addrlow + 8
                             addrhi = 0
                             For index = 1 To 8
-                                tmpBsp(index) = 0
+                                blockBuf(index) = 0
                             Next index
                         End If
                     Loop While ssize > 0
@@ -2440,9 +2440,9 @@ updatefwsubend:
             End While
 
             If addrhi <> 0 Then
-                wblock1(addrlow, tmpBsp, progok)
+                wblock1(addrlow, blockBuf, progok)
                 For i = 1 To 8
-                    outbuf(addrlow + i - 1) = tmpBsp(i)
+                    fwImage(addrlow + i - 1) = blockBuf(i)
                 Next i
 
                 nwrites = nwrites + 1
@@ -2457,7 +2457,7 @@ updatefwsubend:
 fwwriteend:
             FileClose(fnumber)
             If Verifyfw And progok Then
-                If VerifyFirmware168(outbuf, nwrites, addrstartlist) Then
+                If VerifyFirmware168(fwImage, nwrites, addrstartlist) Then
                     Exit Do
                 Else
                     iret = MsgBox("Error updating firmware. Do you want to retry? (Do not" & vbCrLf & "power down radio until you are finished retrying.)", MsgBoxStyle.YesNo, "Verify Firmware Error")
@@ -2531,7 +2531,7 @@ fwwriteend:
     ''' and only 1-8 are compared. A bad echo to either command fails the block unread.
     ''' </summary>
     Private Function rblockVer(ByRef faddr As Integer, ByRef fbuf() As Byte) As Boolean
-        Dim tmpBsp(18) As Byte, ByteCount As Byte, high As Byte, low As Byte, rtn As String, Ieprom As String
+        Dim blockBuf(18) As Byte, ByteCount As Byte, high As Byte, low As Byte, rtn As String, Ieprom As String
         rblockVer = True
         high = CByte(faddr \ 256)
         low = CByte(faddr Mod 256)
@@ -2541,7 +2541,7 @@ fwwriteend:
         If rtn <> Echo Then
             MsgBox("Bad response to command")
             For i As Byte = 1 To 8
-                tmpBsp(i) = 0
+                blockBuf(i) = 0
             Next
             Return False
         End If
@@ -2551,25 +2551,25 @@ fwwriteend:
         If Mid(Echo, 1, 2) <> Chr(low) + Chr(low) Then
             MsgBox("Bad response to command")
             For i As Byte = 1 To 8
-                tmpBsp(i) = 0
+                blockBuf(i) = 0
             Next
             Return False
         End If
 
-        tmpBsp(1) = Asc(Mid(Echo, 3, 1))
-        Ieprom = Hex(tmpBsp(1)) & " "
+        blockBuf(1) = Asc(Mid(Echo, 3, 1))
+        Ieprom = Hex(blockBuf(1)) & " "
         rtn = Hex(fbuf(faddr)) & " "
         For ByteCount = 2 To 8 Step 2
             SendCmd(Chr(26), 4, 1)
             Sleep(15)
-            tmpBsp(ByteCount) = Asc(Mid(Echo, 3, 1))
-            tmpBsp(ByteCount + 1) = Asc(Mid(Echo, 4, 1))
-            Ieprom = Ieprom & Hex(tmpBsp(ByteCount)) & ";" & Hex(tmpBsp(ByteCount + 1)) & " "
+            blockBuf(ByteCount) = Asc(Mid(Echo, 3, 1))
+            blockBuf(ByteCount + 1) = Asc(Mid(Echo, 4, 1))
+            Ieprom = Ieprom & Hex(blockBuf(ByteCount)) & ";" & Hex(blockBuf(ByteCount + 1)) & " "
             rtn = rtn & Hex(fbuf(ByteCount + faddr - 1)) & ";" & Hex(fbuf(ByteCount + 1 + faddr - 1)) & " "
         Next
 
         For ByteCount = 0 To 7
-            If tmpBsp(ByteCount + 1) <> fbuf(ByteCount + faddr) Then
+            If blockBuf(ByteCount + 1) <> fbuf(ByteCount + faddr) Then
                 rblockVer = False
             End If
         Next
@@ -2919,27 +2919,27 @@ Test_Com_Start:
     ''' </summary>
     Public Function CheckForWBRadioData() As Boolean
         Dim index As Integer
-        Dim dummy As String, TXBW As String
+        Dim TXFreq As String, TXBW As String
 
-        dummy = ""
+        TXFreq = ""
         TXBW = ""
 
         CheckForWBRadioData = False
 
         For index = 0 To 7
             If (RadioData.ChanStruct(index, 3) And 2) <> 2 Then
-                ConvFreq(index, dummy, TXBW)
+                ConvFreq(index, TXFreq, TXBW)
                 If VHFmodel Then
                     'VHF 150 - 170 and WB then quit
-                    If Val(dummy) >= 150 And Val(dummy) <= 170 And TXBW = "WB" Then
+                    If Val(TXFreq) >= 150 And Val(TXFreq) <= 170 And TXBW = "WB" Then
                         CheckForWBRadioData = True
                         Exit For 'Exits the loop
                     End If
                 Else
                     'Case of UHF and 450 - 470 and WB then quit
-                    If Val(dummy) >= 450 And Val(dummy) <= 470 And TXBW = "WB" Then
+                    If Val(TXFreq) >= 450 And Val(TXFreq) <= 470 And TXBW = "WB" Then
                         'Case of 452.9375 or 457.9375 or 459.4375 or 469.4375 is allowed to be wideband
-                        If Val(dummy) = 452.9375 Or Val(dummy) = 457.9375 Or Val(dummy) = 459.4375 Or Val(dummy) = 469.4375 Then
+                        If Val(TXFreq) = 452.9375 Or Val(TXFreq) = 457.9375 Or Val(TXFreq) = 459.4375 Or Val(TXFreq) = 469.4375 Then
                         Else
                             CheckForWBRadioData = True
                             Exit For 'Exits the loop
