@@ -66,7 +66,7 @@ Module Comm
         Dim Ix As Short, WBNB_Chan As Boolean, sTXFreq As String = "", sTXBW As String = ""
         WBNB_Chan = False
 
-        If RadioType = 11 Then
+        If RadioType = DTX142 Then
             For Ix = 0 To 7
                 If (RadioData.ChanStruct(Ix, 3) And 2) <> 2 Then
                     ConvFreq(Ix, sTXFreq, sTXBW)
@@ -97,7 +97,7 @@ Module Comm
                     End If
                 End If
             Next Ix
-        ElseIf RadioType = 21 Then
+        ElseIf RadioType = DTX142B Then
             For Ix = 0 To 7
                 If (RadioData.ChanStruct(Ix, 3) And 2) <> 2 Then
                     ConvFreq(Ix, sTXFreq, sTXBW)
@@ -126,7 +126,7 @@ Module Comm
                     End If
                 End If
             Next Ix
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
             For Ix = 0 To 7
                 If (RadioData.ChanStruct(Ix, 3) And 2) <> 2 Then
                     ConvFreq(Ix, sTXFreq, sTXBW)
@@ -155,7 +155,7 @@ Module Comm
                     End If
                 End If
             Next Ix
-        ElseIf RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+        ElseIf RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
             For Ix = 0 To 7
                 If (RadioData.ChanStruct(Ix, 3) And 2) <> 2 Then
                     ConvFreq(Ix, sTXFreq, sTXBW)
@@ -360,7 +360,7 @@ ListenForMod_Sub_End:
 
             DTOnly = False
 
-            If Rtype = 11 Or Rtype = 21 Or Rtype = 22 Or Rtype = 30 Or Rtype = 48 Or Rtype = 45 Then
+            If Rtype = DTX142 Or Rtype = DTX142B Or Rtype = DTX142C Or Rtype = DTX145A Or Rtype = DTX145B Or Rtype = DTX446 Then
 
                 Select Case Model
                     Case 0
@@ -448,17 +448,17 @@ ListenForMod_Sub_End:
                 ' mem_map_id selects both the writable address map in OKtoWriteHere and the halt
                 ' address in ProgramRadio, so both must know the same ids.
                 Select Case Rtype
-                    Case 11
+                    Case DTX142
                         mem_map_id = 40
-                    Case 21
+                    Case DTX142B
                         mem_map_id = 50
-                    Case 22
+                    Case DTX142C
                         mem_map_id = 50
-                    Case 30
+                    Case DTX145A
                         mem_map_id = 60
-                    Case 48
+                    Case DTX145B
                         mem_map_id = 65
-                    Case 45
+                    Case DTX446
                         mem_map_id = 60
                     Case Else
                         mem_map_id = 40
@@ -517,14 +517,14 @@ ReadModel_Sub_End:
             radiotot = 0
             frmMain.UpdateStatusBarText("Reading Radio", "Reading Data from Radio...")
             frmMain.Refresh()
-            If RadioType = 7 Or RadioType = 11 Or RadioType = 21 Or RadioType = 22 Then
+            If RadioType = JMX141X Or RadioType = DTX142 Or RadioType = DTX142B Or RadioType = DTX142C Then
                 If Not SendCmd("*08", 262, 4) Then Return False
                 For i = 0 To 255
                     inbuf(i) = Asc(Mid(Echo, i + 3, 1))
                     radiotot = radiotot + inbuf(i)
                 Next i
                 ChkSumByte = Asc(Mid(Echo, 259, 1))
-            ElseIf (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then        'DTX-145TA
+            ElseIf (RadioType = DTX145A) Or (RadioType = DTX145B) Or (RadioType = DTX446) Then        'DTX-145TA
                 If Not SendCmd("*08", 515, 4) Then Return False
                 For i = 0 To 511                                               'read both sides of the buffer
                     inbuf(i) = Asc(Mid(Echo, i + 3, 1))
@@ -550,7 +550,7 @@ ReadModel_Sub_End:
         Do
             rtrycnt = rtrycnt + 1
             vstot = 0
-            If RadioType = 7 Or RadioType = 11 Or RadioType = 21 Or RadioType = 22 Then
+            If RadioType = JMX141X Or RadioType = DTX142 Or RadioType = DTX142B Or RadioType = DTX142C Then
                 SendCommandToRadio("??????????", 2, Echo)
                 Sleep(15)
                 If Not SendCmd("*08", 262, 4) Then Continue Do
@@ -559,7 +559,7 @@ ReadModel_Sub_End:
                     vstot = vstot + (vbuf(i))
                 Next i
                 vcksumbyte = Asc(Mid(Echo, 259, 1))
-            ElseIf (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then        'DTX-145TA
+            ElseIf (RadioType = DTX145A) Or (RadioType = DTX145B) Or (RadioType = DTX446) Then        'DTX-145TA
                 SendCmd("*08", 515, 4)
                 If Len(Echo) >= 511 Then                                           'read both sides of the buffer
                     For i = 0 To 511
@@ -594,7 +594,7 @@ ReadModel_Sub_End:
         'If Radio is DTX142, then make sure that the 6.25kHz spaced freqs
         'can be programed in this rev of the radio.
 
-        If Rtype = 11 Then
+        If Rtype = DTX142 Then
             'if this is a DTX142 check for the version below 4.81
             Dim bflg6_25 As Boolean = False
             'determine if any 6.25kHz freqs exist in any channel
@@ -633,9 +633,9 @@ ReadModel_Sub_End:
             GoTo ProgRad_Sub_End
         End If
 
-        If crd.ReadOnlys.RMODEL = 7 Or crd.ReadOnlys.RMODEL = 11 Or crd.ReadOnlys.RMODEL = 21 Or _
-           crd.ReadOnlys.RMODEL = 22 Or crd.ReadOnlys.RMODEL = 30 Or crd.ReadOnlys.RMODEL = 48 Or _
-           crd.ReadOnlys.RMODEL = 45 Then
+        If crd.ReadOnlys.RMODEL = JMX141X Or crd.ReadOnlys.RMODEL = DTX142 Or crd.ReadOnlys.RMODEL = DTX142B Or _
+           crd.ReadOnlys.RMODEL = DTX142C Or crd.ReadOnlys.RMODEL = DTX145A Or crd.ReadOnlys.RMODEL = DTX145B Or _
+           crd.ReadOnlys.RMODEL = DTX446 Then
             ' *02 followed by four hex digits sets the start address. The listed types start at 0,
             ' all others at 2.
             SendCmd("*020000", 2, 1)
@@ -1016,7 +1016,7 @@ ProgRad_Sub_End:
             inbuf(81) = 0
         End If
 
-        If RadioType = 11 Then
+        If RadioType = DTX142 Then
             ' Bit n of byte 80 (RX) and byte 81 (TX) flags channel n as 6.25 kHz spaced, e.g. byte
             ' 80 = 5 marks channels 0 and 2.
             chanBit = 1
@@ -1090,7 +1090,7 @@ ProgRad_Sub_End:
             crd.ReadOnlys.EEDOMYR = inbuf(_EEDOMYR)
             crd.ReadOnlys.EEDOMWK = inbuf(_EEDOMWK)
 
-        ElseIf RadioType = 21 Then
+        ElseIf RadioType = DTX142B Then
             Const _UI_LIMIT As Integer = 123
             Const _EE_CUST As Integer = 88, _EE_CUST_SIZE As Integer = 35
             Const _EE_TOT As Integer = 230
@@ -1113,7 +1113,7 @@ ProgRad_Sub_End:
                 Next i
             Next k
             ' RadioType is 21 in this branch, so Channel_B_Copy always runs.
-            If RadioType <> 22 Then Channel_B_Copy()
+            If RadioType <> DTX142C Then Channel_B_Copy()
             'start of eeprom data stuff.
             'Deal with EE_CUST
             crd.UserPrefs.EECust = ""
@@ -1150,7 +1150,7 @@ ProgRad_Sub_End:
             'Eeproms for the radio
             crd.ReadOnlys.EEDOMYR = inbuf(_EEDOMYR)
             crd.ReadOnlys.EEDOMWK = inbuf(_EEDOMWK)
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
 
             Const _UI_LIMIT As Integer = 123
 
@@ -1181,7 +1181,7 @@ ProgRad_Sub_End:
 
             ' RadioType is 22 in this branch, so Channel_B_Copy does not run. The type-22 channel
             ' data is read from 176 below instead.
-            If RadioType <> 22 Then Channel_B_Copy()
+            If RadioType <> DTX142C Then Channel_B_Copy()
 
             'Unload the Channels in RadioChannelData
             index = 176
@@ -1258,7 +1258,7 @@ ProgRad_Sub_End:
             crd.ReadOnlys.EEDOMYR = inbuf(_EEDOMYR)
             crd.ReadOnlys.EEDOMWK = inbuf(_EEDOMWK)
 
-        ElseIf (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then
+        ElseIf (RadioType = DTX145A) Or (RadioType = DTX145B) Or (RadioType = DTX446) Then
 
             Const _UI_LIMIT As Integer = 123
             Const _EE_FLAG_0 As Integer = &HFA
@@ -1407,7 +1407,7 @@ ProgRad_Sub_End:
             crd.ReadOnlys.EEDOMWK = inbuf(_EEDOMWK)
 
 
-            If (RadioType = 48) Then        'DTX-145TA
+            If (RadioType = DTX145B) Then        'DTX-145TA
                 ' Pull values are 16-bit little-endian pairs: 377 = 0x10 and 378 = 0x27 give
                 ' 0x2710 = 10000.
                 crd.UserPrefs.TX_R_NegPullFreq = inbuf(378) * &H100 + inbuf(377)
@@ -1531,7 +1531,7 @@ ProgRad_Sub_End:
             frmMain._lblUOM_0.Visible = True
         End If
 
-        If (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then
+        If (RadioType = DTX145A) Or (RadioType = DTX145B) Or (RadioType = DTX446) Then
             frmMain.chk_Aux_Out_On.Visible = True
         Else
             frmMain.chk_Aux_Out_On.Visible = False
@@ -1560,8 +1560,8 @@ ProgRad_Sub_End:
 
         AdjustRadioType = 0
 
-        If (Rtype = 11) Then
-            If (RadioType = 11) Then
+        If (Rtype = DTX142) Then
+            If (RadioType = DTX142) Then
                 'RadioData has NonB_ChanStruct data we need to shift
                 'to its proper freq location.
                 For chan = 0 To 7
@@ -1577,7 +1577,7 @@ ProgRad_Sub_End:
 
                 Next chan
 
-            ElseIf (RadioType = 48) Or (RadioType = 45) Or (RadioType = 30) Or (RadioType = 21) Then
+            ElseIf (RadioType = DTX145B) Or (RadioType = DTX446) Or (RadioType = DTX145A) Or (RadioType = DTX142B) Then
                 For chan = 0 To 7
                     If (RX_25(chan)) Then AdjustRadioType = 1
                     If (TX_25(chan)) Then AdjustRadioType = 1
@@ -1591,8 +1591,8 @@ ProgRad_Sub_End:
                 Next chan
             End If
 
-        ElseIf (Rtype = 48) Or (Rtype = 45) Or (Rtype = 30) Or (Rtype = 21) Then
-            If (RadioType = 11) Then
+        ElseIf (Rtype = DTX145B) Or (Rtype = DTX446) Or (Rtype = DTX145A) Or (Rtype = DTX142B) Then
+            If (RadioType = DTX142) Then
                 For chan = 0 To 7
                     Select Case ModelName
                         Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G", "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DTX-145M"
@@ -1606,7 +1606,7 @@ ProgRad_Sub_End:
                     RadioData.ChanStruct(chan, 5) = RadioChannelData.B_ChanStruct(chan, 5)
 
                 Next chan
-            ElseIf (RadioType = 48) Or (RadioType = 45) Or (RadioType = 30) Or (RadioType = 21) Then
+            ElseIf (RadioType = DTX145B) Or (RadioType = DTX446) Or (RadioType = DTX145A) Or (RadioType = DTX142B) Then
                 For chan = 0 To 7
                     RadioData.ChanStruct(chan, 0) = RadioChannelData.B_ChanStruct(chan, 0)
                     RadioData.ChanStruct(chan, 1) = RadioChannelData.B_ChanStruct(chan, 1)
@@ -1614,7 +1614,7 @@ ProgRad_Sub_End:
                     RadioData.ChanStruct(chan, 5) = RadioChannelData.B_ChanStruct(chan, 5)
                 Next chan
             End If
-        ElseIf (Rtype = 22) Then
+        ElseIf (Rtype = DTX142C) Then
             AdjustRadioType = 1
         End If
     End Function
@@ -1632,7 +1632,7 @@ ProgRad_Sub_End:
             DestRadio.Buf(index) = inbuf(index)
         Next index
 
-        If Rtype = 11 Then
+        If Rtype = DTX142 Then
             'zero out 6.25k freq change and validity bytes
             outBuf(80) = 0
             outBuf(81) = 0
@@ -1672,7 +1672,7 @@ ProgRad_Sub_End:
             If crd.UserPrefs.PSEB Then outBuf(251) = outBuf(251) Or 4
             If crd.UserPrefs.QSEB Then outBuf(251) = outBuf(251) Or 16
 
-        ElseIf Rtype = 21 Then
+        ElseIf Rtype = DTX142B Then
             outBuf(80) = 0              'Channel Config Byte C1
             outBuf(81) = 0              'Channel Config Byte C2
 
@@ -1698,7 +1698,7 @@ ProgRad_Sub_End:
             If crd.UserPrefs.PSEB Then outBuf(251) = outBuf(251) Or 4
             If crd.UserPrefs.QSEB Then outBuf(251) = outBuf(251) Or 16
 
-        ElseIf Rtype = 22 Then
+        ElseIf Rtype = DTX142C Then
             outBuf(80) = 0
             outBuf(81) = 0
 
@@ -1767,7 +1767,7 @@ ProgRad_Sub_End:
             If crd.UserPrefs.PSEB Then outBuf(251) = outBuf(251) Or 4
             If crd.UserPrefs.QSEB Then outBuf(251) = outBuf(251) Or 16
 
-        ElseIf (Rtype = 30) Or (Rtype = 48) Then
+        ElseIf (Rtype = DTX145A) Or (Rtype = DTX145B) Then
             outBuf(80) = 0
             outBuf(81) = 0
 
@@ -1859,7 +1859,7 @@ ProgRad_Sub_End:
             If crd.UserPrefs.QSEB Then outBuf(251) = outBuf(251) Or 16
             If crd.UserPrefs.TX_AGC Then outBuf(251) = outBuf(251) Or 32
 
-            If (Rtype = 48) Then        'DTX-145TA
+            If (Rtype = DTX145B) Then        'DTX-145TA
                 'each frequency is stored as 4 bytes, least significant byte first
 
                 index = 389 '0x185
@@ -1895,7 +1895,7 @@ ProgRad_Sub_End:
                     index = index + 8
                 Next
             End If
-        ElseIf (Rtype = 45) Then        'DTX-445-H
+        ElseIf (Rtype = DTX446) Then        'DTX-445-H
             outBuf(80) = 0
             outBuf(81) = 0
 
@@ -2117,11 +2117,11 @@ ProgRad_Sub_End:
 
         'This code should ensure that the right FW is selected.
         sline = LineInput(fnumber)
-        If (Rtype = 11 And (sline <> "RADIOTYPE=DTX142" And sline <> "RADIOTYPE=DTX442")) _
-        Or (Rtype = 21 And (sline <> "RADIOTYPE=DTX142B" And sline <> "RADIOTYPE=DTX442B")) _
-        Or (Rtype = 30 And (sline <> "RADIOTYPE=DTX142B" And sline <> "RADIOTYPE=DTX442B")) _
-        Or (Rtype = 22 And (sline <> "RADIOTYPE=DTX142C" And sline <> "RADIOTYPE=DTX442C")) _
-        Or (Rtype = 30 And (sline <> "RADIOTYPE=DTX145D" And sline <> "RADIOTYPE=DTX445D")) Then
+        If (Rtype = DTX142 And (sline <> "RADIOTYPE=DTX142" And sline <> "RADIOTYPE=DTX442")) _
+        Or (Rtype = DTX142B And (sline <> "RADIOTYPE=DTX142B" And sline <> "RADIOTYPE=DTX442B")) _
+        Or (Rtype = DTX145A And (sline <> "RADIOTYPE=DTX142B" And sline <> "RADIOTYPE=DTX442B")) _
+        Or (Rtype = DTX142C And (sline <> "RADIOTYPE=DTX142C" And sline <> "RADIOTYPE=DTX442C")) _
+        Or (Rtype = DTX145A And (sline <> "RADIOTYPE=DTX145D" And sline <> "RADIOTYPE=DTX445D")) Then
             MsgBox("This file is not for this radio!")
             FileClose(fnumber)
             UpgradeFirmware = False
@@ -2299,7 +2299,7 @@ updatefwsubend:
         sline = LineInput(fnumber)
 
         Select Case RadioType
-            Case 30
+            Case DTX145A
                 If (sline <> "RADIOTYPE=DTX145A" And sline <> "RADIOTYPE=DTX445A" And sline <> "RADIOTYPE=DTX145AN" And sline <> "RADIOTYPE=DTX445AN") Then
                     MsgBox("This file is not for this radio!")
                     FileClose(fnumber)
@@ -2316,7 +2316,7 @@ updatefwsubend:
                     End If
                 End If
 
-            Case 48
+            Case DTX145B
                 'Narrowband firmware can only go in a narrowband compliant radio
                 If NBCompliant Then
                     If (sline <> "RADIOTYPE=DTX145BN") Then
@@ -2327,7 +2327,7 @@ updatefwsubend:
                     End If
                 End If
 
-            Case 45
+            Case DTX446
                 If (sline <> "RADIOTYPE=DTX446" And sline <> "RADIOTYPE=DTX445B") Then
                     MsgBox("This file is not for this radio!")
                     FileClose(fnumber)
@@ -2649,9 +2649,9 @@ fwwriteend:
         wbcount = 0
         ' Blocks from 0x1800 up are not written and count as success. Block addresses are
         ' multiples of 8, so 0x17F8 is the last block written.
-        If ((RadioType = 7) Or (RadioType = 22) Or (RadioType = 21) _
-        Or (RadioType = 11) Or (RadioType = 30) _
-        Or (RadioType = 48) Or (RadioType = 45)) And faddr > &H17FF Then
+        If ((RadioType = JMX141X) Or (RadioType = DTX142C) Or (RadioType = DTX142B) _
+        Or (RadioType = DTX142) Or (RadioType = DTX145A) _
+        Or (RadioType = DTX145B) Or (RadioType = DTX446)) And faddr > &H17FF Then
             progok = True
         Else
 DoWriteBlock:
@@ -2700,7 +2700,7 @@ DoWriteBlock:
         wbcount = 0
         ' Same as wblock, but the untouched area starts at 0x3800 and applies only to types 30, 48
         ' and 45.
-        If ((RadioType = 30) Or (RadioType = 48) Or (RadioType = 45)) And faddr > &H37FF Then
+        If ((RadioType = DTX145A) Or (RadioType = DTX145B) Or (RadioType = DTX446)) And faddr > &H37FF Then
             progok = True
         Else
 DoWriteBlock:
@@ -2762,7 +2762,7 @@ DoWriteBlock:
             EchoStr1 = s + s
             SendChar(s, 100, rspstr)        'Send out the byte and wait for echo
             ' Types 6, 30 and 45 skip the extra 15 ms pause after each character.
-            If (RadioType <> 6) And RadioType <> 30 And RadioType <> 45 Then Sleep(15)
+            If (RadioType <> SST444X) And RadioType <> DTX145A And RadioType <> DTX446 Then Sleep(15)
             If rspstr = EchoStr1 Then
                 echostr = echostr & Left(EchoStr1, 1)
                 i = i + 1
@@ -2960,7 +2960,7 @@ Test_Com_Start:
 
         ConvFreq = False
 
-        If RadioType = 11 Then
+        If RadioType = DTX142 Then
             If RadioData.ChanStruct(Index, 7) = 0 Then
                 If ModelName = "DTX-142-G" Or ModelName = "DTX-142-O" Or _
                 ModelName = "DTX-442-G" Or ModelName = "DTX-442-O" Then
@@ -2973,7 +2973,7 @@ Test_Com_Start:
                     TXBW = "NB"
                 End If
             End If
-        ElseIf RadioType = 21 Then
+        ElseIf RadioType = DTX142B Then
             If RadioData.ChanStruct(Index, 7) = 0 Then
                 If ModelName = "DTX-142-G" Or ModelName = "DTX-142-O" Or _
                  ModelName = "DTX-442-G" Or ModelName = "DTX-442-O" Or _
@@ -2994,7 +2994,7 @@ Test_Com_Start:
                     TXBW = "NB"
                 End If
             End If
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
             If ModelName = "DTX-142-G" Or ModelName = "DTX-142-O" Or _
                 ModelName = "DTX-442-G" Or ModelName = "DTX-442-O" Then
                 TXFreq = freqToStr5(RadioChannelData.B_ChanStruct(Index, 5) * &H100 + (RadioChannelData.B_ChanStruct(Index, 4)), Index, False)
@@ -3005,7 +3005,7 @@ Test_Com_Start:
             Else
                 TXBW = "NB"
             End If
-        ElseIf RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+        ElseIf RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
             If ModelName = "DT-145-G" Or ModelName = "DT-145-O" Or _
                ModelName = "DT-445-H" Or ModelName = "DT-445-G" Or _
                ModelName = "DT-445-O" Or ModelName = "DT-446-T" Or _

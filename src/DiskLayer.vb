@@ -234,19 +234,19 @@ Module DiskLayer
 		' Picks the memory layout from the radio type. Types not listed keep whatever layout was
 		' set before.
 		Select Case RadioType
-			Case 11
+			Case DTX142
 				' 40 = DTX142 through FW V4.50 50 = DTX142 thru FW V5.0
 				MemMapID = 40
-			Case 22
+			Case DTX142C
 				MemMapID = 50
-			Case 7
+			Case JMX141X
 				MemMapID = 30
-			Case 6
+			Case SST444X
 				MemMapID = 5
-			Case 30
+			Case DTX145A
 				' 60 = DTXx45 from FW V4.60 thru FW V5.33
 				MemMapID = 60
-			Case 48
+			Case DTX145B
 				' 65 = DTXx45 from FW V5.60
 				MemMapID = 65
 		End Select
@@ -275,7 +275,7 @@ Module DiskLayer
 			frmMain._lblUOM_0.Visible = True
 		End If
 		' Edit item 6, the tuning menu and Aux Out appear only for types 30, 48 and 45.
-		If RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+		If RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
 			frmMain._mEdit_6.Visible = True
 			frmMain.mTuneRadio.Visible = True
 			frmMain.chk_Aux_Out_On.Visible = True

@@ -92,7 +92,7 @@ Module PrintReport
         Do
             ' Only these radio types print channel rows; for the others, each of the eight passes
             ' draws just the separator.
-            If RadioType = 7 Or RadioType = 11 Or RadioType = 21 Or RadioType = 22 Or RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+            If RadioType = JMX141X Or RadioType = DTX142 Or RadioType = DTX142B Or RadioType = DTX142C Or RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
                 Line = Line + 15   'next line 
                 ' Bit 0x02 of byte 3 marks a deleted channel, which takes one row instead of
                 ' three.
@@ -116,7 +116,7 @@ Module PrintReport
             c = c + 1
         Loop Until c > 7
         Line = Line + 15   'next line 
-        If RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+        If RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
 
             Line = Line + 15   'next line 
 
@@ -273,9 +273,9 @@ Module PrintReport
         '***************BANDWIDTH******************
         ' Types 22, 30, 48 and 45 keep the frequencies in the channel whatever byte 7 holds, as
         ' the grid shows them; for the others a table channel's RX and TX lines stay empty.
-        If data.TableFreq = 0 Or RadioType = 22 Or RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+        If data.TableFreq = 0 Or RadioType = DTX142C Or RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
             '******************************************
-            If RadioType = 45 Then
+            If RadioType = DTX446 Then
                 ' Type 45 prints no bandwidth.
                 RxMod = ""
             ElseIf data.NarrowMode Then
@@ -311,7 +311,7 @@ Module PrintReport
         ' Bit 0x01 of byte 3 set means wide (NarrowMode 0); clear means narrow.
         JMX141Chnl.NarrowMode = IIf(ChanStruct(Chan, 3) And &H1, 0, 1)
 
-        If RadioType = 22 Then
+        If RadioType = DTX142C Then
             ' Byte 1 is the high byte and byte 0 the low: bytes 0x34, 0x12 give 0x1234 = 4660.
             ' These types read B_ChanStruct, not the ChanStruct argument.
             freq = RadioChannelData.B_ChanStruct(Chan, 1) * 256 + RadioChannelData.B_ChanStruct(Chan, 0)
@@ -326,7 +326,7 @@ Module PrintReport
                 fstring = freqToStr5(freq, Chan, False)
                 JMX141Chnl.TxFreq = fstring * 1000000
             End If
-        ElseIf RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+        ElseIf RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
             ' InStr gives the match position, so any nonzero result selects the 446-G conversion.
             If InStr(ModelName, "446-G") Then
                 freq = RadioChannelData.B_ChanStruct(Chan, 1) * 256 + RadioChannelData.B_ChanStruct(Chan, 0)
@@ -354,7 +354,7 @@ Module PrintReport
 
             End If
             ' rx lowband
-        ElseIf RadioType = 21 Then
+        ElseIf RadioType = DTX142B Then
             If (ModelName = "DTX-142-G" Or ModelName = "DTX-142-O" Or
                 ModelName = "DR-142-G" Or ModelName = "DR-142-O" Or
                 ModelName = "DT-142-G" Or ModelName = "DT-142-O" Or

@@ -272,7 +272,7 @@ Module TuningComm
         SendCommandToRadio(tmpstr, 4, Echo)
 
         'for 45s, program the individual mod bal pull
-        If RadioType = 45 Then
+        If RadioType = DTX446 Then
             tmpstr = "*020174" & formattedHex(currAlignmentData.MODBAL_Pos_Pull) _
                 & formattedHex(currAlignmentData.MODBAL_Neg_Pull) & vbCr
             SendCommandToRadio(tmpstr, 4, Echo)

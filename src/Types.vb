@@ -78,7 +78,7 @@ Module Types
         Dim freqsingle As Single
         Dim freqS As String
         freqToStr2 = ""
-        If RadioType = 11 Then
+        If RadioType = DTX142 Then
             If channel >= 0 And channel < 8 Then 'If using any of 8 channels
                 If inFreq < 0 Then
                     freqToStr2 = ""
@@ -188,7 +188,7 @@ Module Types
                         '450.0000
                 End Select
             End If
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
             If inFreq < 0 Then
                 freqToStr2 = ""
                 Exit Function
@@ -304,7 +304,7 @@ Module Types
         freqToStr = ""
         If inFreq <= 0 Then
             freqToStr = ""
-        ElseIf RadioType = 11 Then
+        ElseIf RadioType = DTX142 Then
             Select Case ModelName
                 Case "DR-142-G", "DR-142-O", "DTX-142-G", "DTX-142-O", "DT-142-G", "DT-142-O" 'DR-142, 136 - 174 MHz, 200 Hz res
                     freqD = inFreq * 0.005 + 136 '5.0E-03
@@ -319,7 +319,7 @@ Module Types
                     freqToStr = freqS & StrDup(8 - Len(freqS), "0")
                     '450.0000
             End Select
-        ElseIf RadioType = 21 Then
+        ElseIf RadioType = DTX142B Then
             Select Case ModelName
                 Case "DR-142-G", "DR-142-O", "DTX-142-G", "DTX-142-O", "DT-142-G", "DT-142-O" 'DR-142, 136 - 174 MHz, 200 Hz res
                     ' 2.5 kHz steps: 5600 gives 136 + 14 = 150, shown as "150.0000".
@@ -347,7 +347,7 @@ Module Types
                     freqToStr = freqS & StrDup(9 - Len(freqS), "0")
                     '450.0000
             End Select
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
             Select Case ModelName
                 Case "DR-142-G", "DR-142-O", "DTX-142-G", "DTX-142-O", "DT-142-G", "DT-142-O"  'DR-142, 136 - 174 MHz, 200 Hz res
                     freqD = inFreq / 1000000
@@ -361,7 +361,7 @@ Module Types
                     freqToStr = freqS & StrDup(9 - Len(freqS), "0")
             End Select
 
-        ElseIf RadioType = 30 Or RadioType = 48 Then
+        ElseIf RadioType = DTX145A Or RadioType = DTX145B Then
             Select Case ModelName
                 Case "DR-145-G", "DR-145-O", "DTX-145-G", "DTX-145-O", "DT-145-G", "DT-145-O", "DTX-145M" 'DR-145, 136 - 174 MHz, 200 Hz res
                     freqD = inFreq / 1000000
@@ -374,7 +374,7 @@ Module Types
                     freqS = freqS & IIf(Len(freqS) = 3, ".", "")
                     freqToStr = freqS & StrDup(9 - Len(freqS), "0")
             End Select
-        ElseIf RadioType = 45 Then
+        ElseIf RadioType = DTX446 Then
             Select Case ModelName
                 Case "DR-145-G", "DR-145-O", "DTX-145-G", "DTX-145-O", "DT-145-G", "DT-145-O", "DTX-145M" 'DR-145, 136 - 174 MHz, 200 Hz res
                     freqD = inFreq / 1000000
@@ -629,7 +629,7 @@ Module Types
         End If
         ' RadioType 48 takes the frequency already stored as text in UserPrefs and only flags and
         ' rounds it. No alignment correction is applied on this path.
-        If RadioType = 48 Then
+        If RadioType = DTX145B Then
 
             If TXorRX Then
                 baseFreq = RadioData.UserPrefs.RXFreq(channel)
@@ -685,7 +685,7 @@ Module Types
                 FreqIf = (1.44E+07 / FreqCodeT) * inFreq / 1000000
                 baseFreq = FreqIf
             Else
-                If RadioType = 45 Then
+                If RadioType = DTX446 Then
                     FreqIf = (3.64E+07 / FreqCodeT) * inFreq / 1000000
                 Else
                     FreqIf = (1.44E+07 / FreqCodeT) * inFreq / 1000000
@@ -844,7 +844,7 @@ Module Types
             FreqIf = (1.44E+07 / FreqCodeT) * inFreq / 1000000
             freqBaseProg = FreqIf
         Else
-            If RadioType = 45 Then
+            If RadioType = DTX446 Then
                 FreqIf = (3.64E+07 / FreqCodeT) * inFreq / 1000000
             Else
                 FreqIf = (1.44E+07 / FreqCodeT) * inFreq / 1000000

@@ -18,7 +18,7 @@ Partial Friend Class frmConvChnl
         ' stay changed.
         On Error GoTo InvalidEntry
         Temp = ""
-        If RadioType <> 30 And RadioType <> 48 And RadioType <> 45 Then
+        If RadioType <> DTX145A And RadioType <> DTX145B And RadioType <> DTX446 Then
             ' Byte 3 is rebuilt from zero, so no flag from an earlier commit survives.
             RadioData.ChanStruct(SP, 3) = 0
             '2.4.5.3 changed for narrowband scan
@@ -215,14 +215,14 @@ Partial Friend Class frmConvChnl
             End Select
             ' Type 11 stores the halved 6-bit split. Type 21 stores the unhalved value as two
             ' 8-bit bytes. Example: TxVal 18010 gives 70 and 90.
-            If (RadioType = 11) Or (RadioType = 21) Then
+            If (RadioType = DTX142) Or (RadioType = DTX142B) Then
                 RadioChannelData.NonB_ChanStruct(SP, 5) = Frq6 \ 64
                 RadioChannelData.NonB_ChanStruct(SP, 4) = Frq6 Mod 64
                 RadioChannelData.B_ChanStruct(SP, 1) = RxVal \ 256
                 RadioChannelData.B_ChanStruct(SP, 0) = RxVal Mod 256
                 RadioChannelData.B_ChanStruct(SP, 5) = TxVal \ 256
                 RadioChannelData.B_ChanStruct(SP, 4) = TxVal Mod 256
-                If RadioType = 11 Then
+                If RadioType = DTX142 Then
                     RadioData.ChanStruct(SP, 1) = RadioChannelData.NonB_ChanStruct(SP, 1)
                     RadioData.ChanStruct(SP, 0) = RadioChannelData.NonB_ChanStruct(SP, 0)
                     RadioData.ChanStruct(SP, 5) = RadioChannelData.NonB_ChanStruct(SP, 5)
@@ -236,7 +236,7 @@ Partial Friend Class frmConvChnl
             End If
             ' For type 22 this copies whatever B_ChanStruct already holds for SP, since this
             ' method fills it only for types 11 and 21.
-            If (RadioType = 22) Or (RadioType = 30) Or (RadioType = 48) Or (RadioType = 45) Then
+            If (RadioType = DTX142C) Or (RadioType = DTX145A) Or (RadioType = DTX145B) Or (RadioType = DTX446) Then
                 RadioData.ChanStruct(SP, 1) = RadioChannelData.B_ChanStruct(SP, 1)
                 RadioData.ChanStruct(SP, 0) = RadioChannelData.B_ChanStruct(SP, 0)
                 RadioData.ChanStruct(SP, 5) = RadioChannelData.B_ChanStruct(SP, 5)

@@ -135,7 +135,7 @@ Partial Friend Class frmConvChnl
 
         Select Case RadioType
 
-            Case 11, 21, 30, 45, 48 'XPL-F or LTR or Redstone or GMRS or GMRS Mobile 2to4W
+            Case DTX142, DTX142B, DTX145A, DTX446, DTX145B 'XPL-F or LTR or Redstone or GMRS or GMRS Mobile 2to4W
 
                 chkMonitorLO.Enabled = False
                 chkQCDecodePol.Enabled = True
@@ -187,7 +187,7 @@ Partial Friend Class frmConvChnl
                 If RadioData.ChanStruct(SP, 3) And &H2 Then
                     Default_Renamed = True
                 End If
-            Case 22 ' XPR
+            Case DTX142C ' XPR
                 chkMonitorLO.Enabled = False
                 chkQCDecodePol.Enabled = True
                 chkQCEncodePol.Enabled = True
@@ -222,7 +222,7 @@ Partial Friend Class frmConvChnl
                 If RadioData.ChanStruct(SP, 3) And &H2 Then
                     Default_Renamed = True
                 End If
-            Case 7  'IDT/DTX/DIVER
+            Case JMX141X  'IDT/DTX/DIVER
 
                 chkMonitorLO.Enabled = False
                 chkQCDecodePol.Enabled = False
@@ -300,7 +300,7 @@ Partial Friend Class frmConvChnl
 	Private Sub cmbRxFrqTable_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbRxFrqTable.SelectedIndexChanged
 		
 		If cmbRxFrqTable.SelectedIndex = 0 Then
-			If RadioType = 6 Then
+			If RadioType = SST444X Then
 				chkRXOnly.Enabled = True
 				chkPQC.Enabled = True
 			End If
@@ -308,7 +308,7 @@ Partial Friend Class frmConvChnl
 		Else
 			' Indexes above 51 are DQC codes. Only types 11, 21, 22 and 30 may combine them with a
 			' table frequency; all other types fall back to index 44.
-			If cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE And (Not (RadioType = 11 Or RadioType = 21 Or RadioType = 22 Or RadioType = 30)) Then
+			If cmbRxScc.SelectedIndex > LAST_CTCSS_QC_CODE And (Not (RadioType = DTX142 Or RadioType = DTX142B Or RadioType = DTX142C Or RadioType = DTX145A)) Then
 				MsgBox("Table Frequency and DQC Quiet Call selection not possible!")
 				cmbRxScc.SelectedIndex = 44
 			End If
@@ -355,7 +355,7 @@ Partial Friend Class frmConvChnl
 		If cmbRxScc.SelectedIndex = 0 Or cmbRxScc.SelectedIndex = 44 Then
 			chkMonitorLO.CheckState = 0
 			chkMonitorLO.Enabled = False
-        ElseIf RadioType <> 7 And RadioType <> 11 And RadioType <> 21 And RadioType <> 22 And RadioType <> 30 And RadioType <> 48 Then 'GMRS MOBILE 2to4W
+        ElseIf RadioType <> JMX141X And RadioType <> DTX142 And RadioType <> DTX142B And RadioType <> DTX142C And RadioType <> DTX145A And RadioType <> DTX145B Then 'GMRS MOBILE 2to4W
             chkMonitorLO.Enabled = True
         End If
 	End Sub
@@ -375,7 +375,7 @@ Partial Friend Class frmConvChnl
 		If cmbTxScc.SelectedIndex = 0 Or cmbTxScc.SelectedIndex = 44 Then
 			chkTxInhibit.CheckState = 0
 			chkTxInhibit.Enabled = False
-        ElseIf RadioType <> 7 And RadioType <> 11 And RadioType <> 21 And RadioType <> 22 And RadioType <> 30 And RadioType <> 45 And RadioType <> 48 Then ' XPL does not have Tx Inhibit
+        ElseIf RadioType <> JMX141X And RadioType <> DTX142 And RadioType <> DTX142B And RadioType <> DTX142C And RadioType <> DTX145A And RadioType <> DTX446 And RadioType <> DTX145B Then ' XPL does not have Tx Inhibit
             chkTxInhibit.Enabled = True
         End If
 	End Sub

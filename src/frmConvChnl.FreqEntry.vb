@@ -24,7 +24,7 @@ Partial Friend Class frmConvChnl
 					Dim FreqCorrect As Integer
 					Dim FreqCorrectLong As Long
 					Select Case RadioType
-						Case 11
+						Case DTX142
 							Select Case ModelName
 								Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G"
 									FreqVal = Val(Freq_Renamed) * 100000 + 75
@@ -39,7 +39,7 @@ Partial Friend Class frmConvChnl
 									FreqCorrectLong = FreqVal \ 1250
 									CurText.Text = Format(System.Math.Round(0.0125 * System.Math.Round(CDbl(Freq_Renamed) / 0.0125, 0), 5), "###.00000")
 							End Select
-						Case 21
+						Case DTX142B
 							Select Case ModelName
 								Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G"
 									FreqVal = Val(Freq_Renamed) * 100000 + 75
@@ -50,7 +50,7 @@ Partial Friend Class frmConvChnl
 									FreqCorrectLong = FreqVal \ 625
 									CurText.Text = Format(System.Math.Round(0.00625 * System.Math.Round(CDbl(Freq_Renamed) / 0.00625, 0), 5), "###.00000")
 							End Select
-						Case 30, 48
+						Case DTX145A, DTX145B
 							Select Case ModelName
 								Case "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DTX-145M"
 									If AnyFreq = False Then
@@ -71,7 +71,7 @@ Partial Friend Class frmConvChnl
 										CurText.Text = Format(System.Math.Round(0.00025 * System.Math.Round(CDbl(Freq_Renamed) / 0.00025, 0), 5), "###.00000")
 									End If
 							End Select
-						Case 22
+						Case DTX142C
 							Select Case ModelName
 								Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G"
 									' Radio type 22 only reformats the entry and does not snap it
@@ -155,20 +155,20 @@ Partial Friend Class frmConvChnl
 	Private Sub txtTxFreq_Validated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTxFreq.Validated
 		cmbRxFrqTable.SelectedIndex = 0
 		Select Case RadioType
-			Case 21
+			Case DTX142B
 				FreqRangeCheck(Me.txtTxFreq)
-			Case 22
+			Case DTX142C
 				' Types 22, 30, 48 and 45 clear the transmit entry when the check fails.
 				If FreqRangeCheck2(Me.txtTxFreq, False) = False Then
 					MsgBox("Frequency entered has an offset correction beyond this radios limits.", MsgBoxStyle.Exclamation, "Warning!")
 					txtTxFreq.Text = ""
 				End If
-			Case 30, 48
+			Case DTX145A, DTX145B
 				If FreqRangeCheck3(Me.txtTxFreq, False) = False Then
 					MsgBox("Frequency entered has an offset correction beyond this radios limits.", MsgBoxStyle.Exclamation, "Warning!")
 					txtTxFreq.Text = ""
 				End If
-			Case 45
+			Case DTX446
 				If FreqRangeCheck4(Me.txtTxFreq, False) = False Then
 					MsgBox("Frequency entered has an offset correction beyond this radios limits.", MsgBoxStyle.Exclamation, "Warning!")
 					txtTxFreq.Text = ""

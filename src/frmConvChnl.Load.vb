@@ -11,7 +11,7 @@ Partial Friend Class frmConvChnl
 
         ' For any other RadioType the controls stay as Load left them, and the function still
         ' returns True.
-        If RadioType = 11 Then
+        If RadioType = DTX142 Then
 
 
             optLo.Checked = False
@@ -77,7 +77,7 @@ Partial Friend Class frmConvChnl
 
             End If
 
-        ElseIf RadioType = 21 Then
+        ElseIf RadioType = DTX142B Then
 
             optLo.Checked = False
 
@@ -124,7 +124,7 @@ Partial Friend Class frmConvChnl
                 Label13.Visible = True
             End If
 
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
 
             optLo.Checked = False
 
@@ -172,7 +172,7 @@ Partial Friend Class frmConvChnl
                 Label13.Visible = True
             End If
 
-        ElseIf RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+        ElseIf RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
 
             optLo.Checked = False
 
@@ -299,7 +299,7 @@ ErrorHandler:
                 End If
             ElseIf (Val(txtTxFreq.Text) >= 450 And Val(txtTxFreq.Text) <= 470) And Not chkNarrow.CheckState Then
                 ' Type 45 hides the narrow box at load, so the EOT/HOT handling is skipped for it.
-                If RadioType <> 45 Then
+                If RadioType <> DTX446 Then
                     ' 452.9375, 457.9375, 459.4375 and 469.4375 have fractions of 1/16, so Val
                     ' gives them exactly as Doubles and the = tests are reliable. Text like
                     ' "452.93750" matches as well.
@@ -322,7 +322,7 @@ ErrorHandler:
         Else
             ' Without enforcement the four EOT/HOT frequencies still warn when narrow is on. When
             ' narrow is already off, the box is locked off.
-            If RadioType <> 45 Then
+            If RadioType <> DTX446 Then
 
                 If ((Val(txtTxFreq.Text) = 452.9375) Or (Val(txtTxFreq.Text) = 457.9375) Or (Val(txtTxFreq.Text) = 459.4375) Or (Val(txtTxFreq.Text) = 469.4375)) And chkNarrow.CheckState Then
                     MsgString = "This channel is programmed for EOT/HOT operation and Narrowband. For the proper operation for both EOT/HOT operation, uncheck the narrowband box. Failure to use this setting will result in too low a deviation for satisfactory EOT/HOT communication."
@@ -476,7 +476,7 @@ ErrorHandler:
         chkNarrow.Enabled = True
 
         ' Type 45 never shows the narrow box, which matches its exemption from the EOT/HOT checks.
-        If RadioType = 45 Then
+        If RadioType = DTX446 Then
             chkNarrow.Visible = False
         Else
             chkNarrow.Visible = True
@@ -534,9 +534,9 @@ ErrorHandler:
         ' Leaving the field always switches the channel to manual entry, even when the text is
         ' unchanged.
         cmbRxFrqTable.SelectedIndex = 0
-        If RadioType = 21 Or RadioType = 11 Then
+        If RadioType = DTX142B Or RadioType = DTX142 Then
             FreqRangeCheck(txtRxFreq)
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
             ' Types 22, 30/48 and 45 clear the field when their range check fails. The 11 and 21
             ' result is not inspected here.
             ReturnVal = FreqRangeCheck2(txtRxFreq, True)
@@ -544,13 +544,13 @@ ErrorHandler:
                 MsgBox("Frequency entered has an offset correction beyond this radios limits.", MsgBoxStyle.Exclamation, "Warning!")
                 txtRxFreq.Text = ""
             End If
-        ElseIf RadioType = 30 Or RadioType = 48 Then
+        ElseIf RadioType = DTX145A Or RadioType = DTX145B Then
             ReturnVal = FreqRangeCheck3(txtRxFreq, True)
             If Not ReturnVal Then
                 MsgBox("Frequency entered has an offset correction beyond this radios limits.", MsgBoxStyle.Exclamation, "Warning!")
                 txtRxFreq.Text = ""
             End If
-        ElseIf RadioType = 45 Then
+        ElseIf RadioType = DTX446 Then
             ReturnVal = FreqRangeCheck4(txtRxFreq, True)
             If Not ReturnVal Then
                 MsgBox("Frequency entered has an offset correction beyond this radios limits.", MsgBoxStyle.Exclamation, "Warning!")

@@ -144,7 +144,7 @@ Partial Friend Class frmConvChnl
         ' 100000 Hz are ever recorded. The strict comparison keeps the earliest trial on a tie. If
         ' nothing beats 100000 Hz, BestDivisor and BestLoCount stay zero.
         BestAbsErrorHz = 100000.0#
-        If RadioType = 48 Then
+        If RadioType = DTX145B Then
             TcvxoNegPullHz = RadioData.UserPrefs.TCVXO_NegPull
             TcvxoPosPull = RadioData.UserPrefs.TCVXO_PosPull
             For Trials = MinDivisor To MaxDivisor
@@ -247,7 +247,7 @@ Partial Friend Class frmConvChnl
             VcoVppStepHz = (396.35 / TargetMHz)
         End If
 
-        If RadioType = 48 Then
+        If RadioType = DTX145B Then
             If BestErrorHz < 0.0# Then
                 ' For RadioType 48, a negative error is scaled by TcvxoPosPull instead of fmax.
                 NLStepsInDesiredVpp = Int(-128 * VcoVppStepHz * BestErrorHz / TcvxoPosPull + 0.5)
@@ -274,7 +274,7 @@ Partial Friend Class frmConvChnl
         PllRinP = FormatNumber(Str((FreqOfLoopCounts / BestDivisor * BestLoCount) / 1000000.0#), 6)
         NearestHzToDesiredFreq = FormatNumber(Str(Int(FreqOfLoopCounts / BestDivisor * BestLoCount) - fDivHz), 0)
 
-        If RadioType = 48 Then
+        If RadioType = DTX145B Then
             If BestErrorHz < 0.0# Then
                 ExtNLMinStepSizeHz = FormatNumber(Str(Val(CStr(PllRinP * 1000000.0#)) / fIFOutHz * TcvxoNegPullHz), 0)
                 If fMultHz > 250000000.0# Then

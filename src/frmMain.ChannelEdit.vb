@@ -16,7 +16,7 @@ Partial Public Class frmMain
         Next Ctr
         ' Type 22 copies only the R and C arrays for receive and transmit. Its R2 and A entries
         ' are left as they were.
-        If RadioType = 22 Then
+        If RadioType = DTX142C Then
             '----------------------------------------------------------
             'Copy Receive Analog channel freq
             '----------------------------------------------------------
@@ -39,7 +39,7 @@ Partial Public Class frmMain
                 RadioChannelData.TXChanDataC(Chan2Copy - 1)
         End If
         ' Types 30 and 48 also copy the R2 and A arrays in both directions.
-        If RadioType = 30 Or RadioType = 48 Then
+        If RadioType = DTX145A Or RadioType = DTX145B Then
             '----------------------------------------------------------
             'Copy Receive Analog channel freq
             '----------------------------------------------------------
@@ -75,13 +75,13 @@ Partial Public Class frmMain
             RadioChannelData.TXChanDataA(chanselect - 1) = _
                 RadioChannelData.TXChanDataA(Chan2Copy - 1)
             ' Only type 48 copies the UserPrefs RXFreq and TXFreq entries as well.
-            If RadioType = 48 Then
+            If RadioType = DTX145B Then
                 RadioData.UserPrefs.RXFreq(chanselect - 1) = _
                     RadioData.UserPrefs.RXFreq(Chan2Copy - 1)
                 RadioData.UserPrefs.TXFreq(chanselect - 1) = _
                 RadioData.UserPrefs.TXFreq(Chan2Copy - 1)
             End If
-        ElseIf RadioType = 45 Then
+        ElseIf RadioType = DTX446 Then
             '----------------------------------------------------------
             'Copy Receive Analog channel freq
             '----------------------------------------------------------
@@ -142,7 +142,7 @@ Partial Public Class frmMain
                 RadioChannelData.B_ChanStruct(Ctr, Ctr2) = _
                      RadioChannelData.B_ChanStruct(Chan2Copy - 1, Ctr2)
             Next Ctr2
-            If RadioType = 22 Then
+            If RadioType = DTX142C Then
                 '----------------------------------------------------------
                 'Copy Receive Analog channel freq
                 '----------------------------------------------------------
@@ -165,7 +165,7 @@ Partial Public Class frmMain
                     RadioChannelData.TXChanDataC(Chan2Copy - 1)
 
             End If
-            If RadioType = 30 Or RadioType = 48 Then
+            If RadioType = DTX145A Or RadioType = DTX145B Then
                 '----------------------------------------------------------
                 'Copy Receive Analog channel freq
                 '----------------------------------------------------------
@@ -200,13 +200,13 @@ Partial Public Class frmMain
                 '----------------------------------------------------------
                 RadioChannelData.TXChanDataA(Ctr) = _
                     RadioChannelData.TXChanDataA(Chan2Copy - 1)
-                If RadioType = 48 Then
+                If RadioType = DTX145B Then
                     RadioData.UserPrefs.RXFreq(Ctr) = _
                         RadioData.UserPrefs.RXFreq(Chan2Copy - 1)
                     RadioData.UserPrefs.TXFreq(Ctr) = _
                        RadioData.UserPrefs.TXFreq(Chan2Copy - 1)
                 End If
-            ElseIf RadioType = 45 Then
+            ElseIf RadioType = DTX446 Then
                 '----------------------------------------------------------
                 'Copy Receive Analog channel freq
                 '----------------------------------------------------------
@@ -416,7 +416,7 @@ Partial Public Class frmMain
             RX_625(Index) = False
             ' For these radio types, a deleted channel is marked by setting bit 1 (&H2) of byte 3,
             ' leaving the other bytes as they were. Other types clear bytes 0 and 1 instead.
-            If RadioType = 7 Or RadioType = 11 Or RadioType = 22 Or RadioType = 21 Or RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then 'I.C.O.M. FORMAT
+            If RadioType = JMX141X Or RadioType = DTX142 Or RadioType = DTX142C Or RadioType = DTX142B Or RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then 'I.C.O.M. FORMAT
                 RadioData.ChanStruct(Index, 3) = RadioData.ChanStruct(Index, 3) Or &H2
             Else
                 RadioData.ChanStruct(Index, 0) = &H0
@@ -494,7 +494,7 @@ Partial Public Class frmMain
         RadioChannelData.TXChanDataA(Index) = RadioChannelData.TXChanDataA(Index - 1)
         RadioChannelData.TXChanDataA(Index - 1) = tempint
         ' Type 48 shows and programs its frequencies from the UserPrefs texts, so they move too.
-        If RadioType = 48 Then
+        If RadioType = DTX145B Then
             Dim tempstr As String = RadioData.UserPrefs.RXFreq(Index)
             RadioData.UserPrefs.RXFreq(Index) = RadioData.UserPrefs.RXFreq(Index - 1)
             RadioData.UserPrefs.RXFreq(Index - 1) = tempstr
@@ -575,7 +575,7 @@ Partial Public Class frmMain
         RadioChannelData.TXChanDataA(Index) = RadioChannelData.TXChanDataA(Index + 1)
         RadioChannelData.TXChanDataA(Index + 1) = tempint
         ' Type 48 shows and programs its frequencies from the UserPrefs texts, so they move too.
-        If RadioType = 48 Then
+        If RadioType = DTX145B Then
             Dim tempstr As String = RadioData.UserPrefs.RXFreq(Index)
             RadioData.UserPrefs.RXFreq(Index) = RadioData.UserPrefs.RXFreq(Index + 1)
             RadioData.UserPrefs.RXFreq(Index + 1) = tempstr
@@ -656,7 +656,7 @@ Partial Public Class frmMain
         Init_Channels = False
         Dim Filename As String
 
-        If RadioType = 22 And (InStr(ModelName, "142") > 0 Or InStr(ModelName, "442") > 0) Then
+        If RadioType = DTX142C And (InStr(ModelName, "142") > 0 Or InStr(ModelName, "442") > 0) Then
             ' Type 22 uses a "B" file: ModelName "DT-142-O" gives "DT-142-OB_default.rdf", while
             ' other types give "DT-142-O_default.rdf". Only the 142 and 442 models come as type
             ' 22, so the others load their own file whatever data is in hand.

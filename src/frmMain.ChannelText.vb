@@ -13,7 +13,7 @@ Partial Public Class frmMain
         Dim TmpStr As String
 
 
-        If RadioType = 11 Then
+        If RadioType = DTX142 Then
             ' Byte 7 of zero means the frequencies are stored in the channel itself. A nonzero
             ' value is a 1-based index into FreqTable.
             If RadioData.ChanStruct(Index, 7) = 0 Then 'must be non-scan Entry
@@ -68,7 +68,7 @@ Partial Public Class frmMain
                     End If
                 End If
             End If
-        ElseIf RadioType = 21 Then
+        ElseIf RadioType = DTX142B Then
             If RadioData.ChanStruct(Index, 7) = 0 Then 'must be non-scan Entry
                 If ModelName = ("DTX-142-G") Or ModelName = ("DTX-142-O") Or ModelName = ("DR-142-G") Or ModelName = ("DR-142-O") Then
                     FreqStr = "Rx: "
@@ -113,7 +113,7 @@ Partial Public Class frmMain
                     FreqStr = FreqStr + ", NB"
                 End If
             End If
-        ElseIf RadioType = 22 Then
+        ElseIf RadioType = DTX142C Then
             FreqStr = "Rx: "
             TmpFreq = RadioChannelData.B_ChanStruct(Index, 1) * &H100S + RadioChannelData.B_ChanStruct(Index, 0)
             FreqStr = FreqStr & freqToStr5(TmpFreq, Index, True)
@@ -134,7 +134,7 @@ Partial Public Class frmMain
             Else
                 FreqStr = FreqStr + ", NB"
             End If
-        ElseIf RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+        ElseIf RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
             ' The Rx and Tx parts are chosen by two separate model lists. DR- models get only Rx,
             ' DT- models only Tx, and DTX- models both. A model in neither list leaves only the
             ' width suffix.
@@ -174,7 +174,7 @@ Partial Public Class frmMain
 
         ' Narrow-band detection works on the formatted text. It depends on the formatter producing
         ' these exact digit strings and on "NB" appearing only as the width label.
-        If (RadioType <> 45) Then
+        If (RadioType <> DTX446) Then
             If ((InStr(FreqStr, "452.9375") > 0 Or (InStr(FreqStr, "457.9375") > 0 Or (InStr(FreqStr, "459.4375") > 0 Or (InStr(FreqStr, "469.4375") > 0))))) And (InStr(FreqStr, "NB") > 0) Then
                 If HaveNarrowBand = "" Then
                     ' Channel numbers are stored 1-based. Str puts a leading space before positive
@@ -268,7 +268,7 @@ Partial Public Class frmMain
             mfilePrint.Enabled = True
             mradioProgram.Enabled = True
             mRadioID.Enabled = True
-            If RadioType = 30 Or RadioType = 48 Or RadioType = 45 Then
+            If RadioType = DTX145A Or RadioType = DTX145B Or RadioType = DTX446 Then
                 _mEdit_6.Visible = True
                 mTuneRadio.Enabled = True
                 mTuneRadio.Visible = True

@@ -169,7 +169,7 @@ Partial Public Class frmMain
                         If ReadRadio() Then
                             ' Type 11 gets no channel copy or paste in the right-click menu.
                             ' ReadRadio applies the same rule.
-                            If (RadioType = 11) Then
+                            If (RadioType = DTX142) Then
                                 ' Disable the Right-click menu for copy/paste
                                 cmsCopyChan.Visible = False
                                 cmsPasteChan.Visible = False
@@ -354,7 +354,7 @@ Partial Public Class frmMain
         End If
         RadioType = TempID
 
-        If RadioType = 11 Then
+        If RadioType = DTX142 Then
             ' Disable the Right-click menu for copy/paste
             cmsCopyChan.Visible = False
             cmsPasteChan.Visible = False
@@ -502,7 +502,7 @@ Partial Public Class frmMain
         HaveNarrowBand = ""
 
         Select Case RadioType
-            Case 11, 21, 22, 30, 48
+            Case DTX142, DTX142B, DTX142C, DTX145A, DTX145B
                 Index = RadioData.UserPrefs.ChnlLim
                 For ConvIndex = 0 To 7
                     ' Bit value 2 in column 3 marks a deleted channel. Its row shows only
@@ -536,7 +536,7 @@ Partial Public Class frmMain
                 chk_Aux_Out_On.CheckState = VB.IIf(RadioData.UserPrefs.AuxOut_On, 1, 0)
             ' For type 45 the third cell is never filled, which matches SetColWidth hiding that
             ' column for this type.
-            Case 45
+            Case DTX446
                 Index = RadioData.UserPrefs.ChnlLim
                 For ConvIndex = 0 To 7
                     If (RadioData.ChanStruct(ConvIndex, 3) And 2) Then
@@ -595,7 +595,7 @@ Partial Public Class frmMain
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .MultiSelect = False
         End With
-        If (RadioType = 45) Then
+        If (RadioType = DTX446) Then
             ' hide the third column on dgvChannel
             dgvChannel.Columns(2).Visible = False
         Else

@@ -54,7 +54,7 @@ Partial Public Class frmMain
             ' a radio reporting 22, and a radio reporting 22 only takes type 22 data. Other types
             ' go through AdjustRadioType, where a result of 1 means the requested frequencies are
             ' unsupported.
-            If DetectedModel = ModelName And Not RadioType = 22 And Not DetectedType = 22 Then
+            If DetectedModel = ModelName And Not RadioType = DTX142C And Not DetectedType = DTX142C Then
                 If (AdjustRadioType(DetectedType, RadioType) = 1) Then
                     MsgBox("Warning: This radio does not support the frequencies requested. Contact RALREDOR for assistance.", MsgBoxStyle.Critical, "Radio Programming Error!")
                     BringToFront()               ' Bring message box back to front since we disabled
@@ -62,7 +62,7 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
 
-            ElseIf (DetectedModel = ModelName And RadioType = 22) Then
+            ElseIf (DetectedModel = ModelName And RadioType = DTX142C) Then
                 If (DetectedType <> RadioType) Then
                     MsgBox("Warning! Incorrect radio type and it cannot be programmed into " & DetectedModel, MsgBoxStyle.Critical, "Radio Programming Error!")
                     BringToFront()               ' Bring message box back to front since we disabled
@@ -71,7 +71,7 @@ Partial Public Class frmMain
                 End If
 
 
-            ElseIf (DetectedModel = ModelName And Not RadioType = 22 And DetectedType = 22) Then
+            ElseIf (DetectedModel = ModelName And Not RadioType = DTX142C And DetectedType = DTX142C) Then
                 MsgBox("Warning! Incorrect radio type and it cannot be programmed.", MsgBoxStyle.Critical, "Radio Programming Error!")
                 BringToFront()               ' Bring message box back to front since we disabled
                 EnableMenus()
@@ -111,9 +111,9 @@ Partial Public Class frmMain
         ' Data of type 30 is going into a radio that reports 48, so every RX and TX frequency is
         ' re-encoded for the 48 layout. Each is two bytes with the low byte first: RX at indexes
         ' 0/1, TX at 4/5. Bytes &H34, &H12 give &H1234 = 4660.
-        If (LocalType = 30 And DetectedType = 48) Then      ' If Firmware is upgrading and the cust id is matching
+        If (LocalType = DTX145A And DetectedType = DTX145B) Then      ' If Firmware is upgrading and the cust id is matching
             bConvertX10toX02B = True
-            RadioType = 48
+            RadioType = DTX145B
             ' Exactly eight channels, 0 to 7, are converted.
             For Counter = 0 To 7
                 TempTextBox.Text = freqToStr6(RadioChannelData.B_ChanStruct(Counter, 1) * 256 + RadioChannelData.B_ChanStruct(Counter, 0), Counter, True)
@@ -124,7 +124,7 @@ Partial Public Class frmMain
                 Call frmConvChnl.PreConvfreqToValues3(TempTextBox, False, Counter)
                 RadioData.UserPrefs.TXFreq(Counter) = TempTextBox.Text
             Next
-        ElseIf (LocalType = 48 And DetectedType = 30) Then
+        ElseIf (LocalType = DTX145B And DetectedType = DTX145A) Then
             ' Type 48 data going into a radio that reports 30: the counts are made again from the
             ' frequency texts, TX into the TX slots and RX into the RX slots, and the new counts
             ' replace those AdjustRadioType copied into the channel bytes above.
@@ -221,7 +221,7 @@ Partial Public Class frmMain
 
         ' Types 7, 11, 21 and 22 use UpgradeFirmware. Types 30 and 48 use UpgradeFirmware168 with
         ' the narrowband check. Type 45 uses UpgradeFirmware168 without it.
-        If DetectedType = 7 Or DetectedType = 11 Or DetectedType = 21 Or DetectedType = 22 Then
+        If DetectedType = JMX141X Or DetectedType = DTX142 Or DetectedType = DTX142B Or DetectedType = DTX142C Then
             'refresh screens and pop up file dialog
             Me.Refresh()
             openFileDialog1.Filter = "Radio Data Files (*.S19)|*.S19"
@@ -242,7 +242,7 @@ Partial Public Class frmMain
                 EnableMenus()
             End If
 
-        ElseIf DetectedType = 30 Or DetectedType = 48 Then
+        ElseIf DetectedType = DTX145A Or DetectedType = DTX145B Then
 
             'refresh screens and pop up file dialog
             Me.Refresh()
@@ -338,7 +338,7 @@ Partial Public Class frmMain
                 FrameStatus.Visible = False
                 EnableMenus()
             End If
-        ElseIf DetectedType = 45 Then
+        ElseIf DetectedType = DTX446 Then
 
             'refresh screens and pop up file dialog
             Me.Refresh()
@@ -609,30 +609,30 @@ Partial Public Class frmMain
     Private Sub mfileSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mfileSave.Click
         ' Types 45 and 22 are saved with a fixed firmware revision of 45.01 and 2.01. Types 30 and
         ' 48 keep the current FWRev.
-        If RadioType = 45 Then
-            RadioType = 45
+        If RadioType = DTX446 Then
+            RadioType = DTX446
             FWRev = 45.01
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
                     MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
-        ElseIf RadioType = 30 Then
-            RadioType = 30
+        ElseIf RadioType = DTX145A Then
+            RadioType = DTX145A
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
                     MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
-        ElseIf RadioType = 48 Then
-            RadioType = 48
+        ElseIf RadioType = DTX145B Then
+            RadioType = DTX145B
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
                     MsgBox("Error saving data file...", MsgBoxStyle.Critical, "File System Error")
                 End If
             End If
-        ElseIf RadioType = 22 Then
-            RadioType = 22
+        ElseIf RadioType = DTX142C Then
+            RadioType = DTX142C
             FWRev = 2.01
             If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                 If Not saveRadioData() Then
@@ -643,7 +643,7 @@ Partial Public Class frmMain
             ' Any other type is saved as type 21 with revision 1.16, but only when AdjustRadioType
             ' returns 0 for type 21.
             If AdjustRadioType(21, RadioType) = 0 Then
-                RadioType = 21
+                RadioType = DTX142B
                 FWRev = 1.16
                 If RadioDataToOutbuf(RadioData, RadioType, ModelName, FWRev, MemMapID) Then
                     If Not saveRadioData() Then

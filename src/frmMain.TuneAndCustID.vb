@@ -27,7 +27,7 @@ Partial Public Class frmMain
 
         ' Only report values 30, 48 and 45 pass; any other value stops here, before the model name
         ' is checked.
-        If Not (DetectedType = 30) And Not (DetectedType = 48) And Not (DetectedType = 45) Then
+        If Not (DetectedType = DTX145A) And Not (DetectedType = DTX145B) And Not (DetectedType = DTX446) Then
             MsgBox("Radio Model is not capable of computer tuning!", MsgBoxStyle.Critical, "Wrong Model!")
             Me.Show()
             Call EnableMenus()
