@@ -116,7 +116,7 @@ Partial Friend Class frmConvChnl
 		DQCTable(82) = 492 '754-N
 	End Sub
 
-    Public Function EditConvChnlData(ByRef WhichSystem As Short, ByRef Default_Renamed As Boolean) As Boolean
+    Public Function EditConvChnlData(ByRef WhichSystem As Short, ByRef UseDefaults As Boolean) As Boolean
         SP = WhichSystem
         ButtonClicked = False
 
@@ -185,7 +185,7 @@ Partial Friend Class frmConvChnl
                 End If
                 'MURS
                 If RadioData.ChanStruct(SP, 3) And &H2 Then
-                    Default_Renamed = True
+                    UseDefaults = True
                 End If
             Case DTX142C ' XPR
                 chkMonitorLO.Enabled = False
@@ -220,7 +220,7 @@ Partial Friend Class frmConvChnl
                 End If
                 'MURS
                 If RadioData.ChanStruct(SP, 3) And &H2 Then
-                    Default_Renamed = True
+                    UseDefaults = True
                 End If
             Case JMX141X  'IDT/DTX/DIVER
 
@@ -261,7 +261,7 @@ Partial Friend Class frmConvChnl
                 Loop Until i <= LAST_CTCSS_QC_CODE
                 'MURS
                 If RadioData.ChanStruct(SP, 3) And &H2 Then
-                    Default_Renamed = True
+                    UseDefaults = True
                 End If
         End Select
         ' Show is not modal, so the caller's thread continues into loading the data and then into
@@ -270,7 +270,7 @@ Partial Friend Class frmConvChnl
         Visible = False
         Show()
 
-        If (Not Default_Renamed) Then
+        If (Not UseDefaults) Then
             ' Raising loading stops cmbRxScc_SelectedIndexChanged from copying the receive code
             ' over the transmit code while saved data is filled in.
             loading = True

@@ -3,23 +3,23 @@ Partial Friend Class frmConvChnl
 	Dim SelStart As Integer
 	
 	Public Sub EnterFreq(ByRef KeyAscii As Object, ByRef CurText As System.Windows.Forms.TextBox)
-		Dim Freq_Renamed As String
-		Dim Char_Renamed As String
+		Dim FreqText As String
+		Dim CurChar As String
 		Select Case KeyAscii
 			Case 8
 			Case 13
-				Freq_Renamed = ""
+				FreqText = ""
 				Dim I As Integer
 				For I = 1 To Len(CurText.Text)
-					Char_Renamed = Mid(CurText.Text, I, 1)
+					CurChar = Mid(CurText.Text, I, 1)
 					' Dashes count as zeros, so "146.5--" is read as "146.500".
-					If Char_Renamed = "-" Then
-						Freq_Renamed = Freq_Renamed & "0"
+					If CurChar = "-" Then
+						FreqText = FreqText & "0"
 					Else
-						Freq_Renamed = Freq_Renamed & Char_Renamed
+						FreqText = FreqText & CurChar
 					End If
 				Next 
-				If IsNumeric(Freq_Renamed) Then
+				If IsNumeric(FreqText) Then
 					Dim FreqVal As Double
 					Dim FreqCorrect As Integer
 					Dim FreqCorrectLong As Long
@@ -27,48 +27,48 @@ Partial Friend Class frmConvChnl
 						Case DTX142
 							Select Case ModelName
 								Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G"
-									FreqVal = Val(Freq_Renamed) * 100000 + 75
+									FreqVal = Val(FreqText) * 100000 + 75
 									' "\" rounds both operands to whole numbers before dividing,
 									' e.g. 146.52 gives 14652075 \ 500 = 29304.
 									FreqCorrectLong = FreqVal \ 500
 									' Snaps to the model's channel step, e.g. 146.523 / 0.005 =
 									' 29304.6, which rounds to 29305 and shows "146.52500".
-									CurText.Text = Format(System.Math.Round(0.005 * System.Math.Round(CDbl(Freq_Renamed) / 0.005, 0), 5), "###.00000")
+									CurText.Text = Format(System.Math.Round(0.005 * System.Math.Round(CDbl(FreqText) / 0.005, 0), 5), "###.00000")
 								Case "DTX-442-G", "DTX-442-O", "DR-442-O", "DR-442-G"
-									FreqVal = Val(Freq_Renamed) * 100000 + 75
+									FreqVal = Val(FreqText) * 100000 + 75
 									FreqCorrectLong = FreqVal \ 1250
-									CurText.Text = Format(System.Math.Round(0.0125 * System.Math.Round(CDbl(Freq_Renamed) / 0.0125, 0), 5), "###.00000")
+									CurText.Text = Format(System.Math.Round(0.0125 * System.Math.Round(CDbl(FreqText) / 0.0125, 0), 5), "###.00000")
 							End Select
 						Case DTX142B
 							Select Case ModelName
 								Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G"
-									FreqVal = Val(Freq_Renamed) * 100000 + 75
+									FreqVal = Val(FreqText) * 100000 + 75
 									FreqCorrectLong = FreqVal \ 250
-									CurText.Text = Format(System.Math.Round(0.0025 * System.Math.Round(CDbl(Freq_Renamed) / 0.0025, 0), 5), "###.00000")
+									CurText.Text = Format(System.Math.Round(0.0025 * System.Math.Round(CDbl(FreqText) / 0.0025, 0), 5), "###.00000")
 								Case "DTX-442-G", "DTX-442-O", "DR-442-O", "DR-442-G"
-									FreqVal = Val(Freq_Renamed) * 100000 + 75
+									FreqVal = Val(FreqText) * 100000 + 75
 									FreqCorrectLong = FreqVal \ 625
-									CurText.Text = Format(System.Math.Round(0.00625 * System.Math.Round(CDbl(Freq_Renamed) / 0.00625, 0), 5), "###.00000")
+									CurText.Text = Format(System.Math.Round(0.00625 * System.Math.Round(CDbl(FreqText) / 0.00625, 0), 5), "###.00000")
 							End Select
 						Case DTX145A, DTX145B
 							Select Case ModelName
 								Case "DTX-145-G", "DTX-145-O", "DR-145-O", "DR-145-G", "DTX-145M"
 									If AnyFreq = False Then
-										FreqVal = Val(Freq_Renamed) * 100000 + 75
+										FreqVal = Val(FreqText) * 100000 + 75
 										FreqCorrectLong = FreqVal \ 250
-										CurText.Text = Format(System.Math.Round(0.0025 * System.Math.Round(CDbl(Freq_Renamed) / 0.0025, 0), 5), "###.00000")
+										CurText.Text = Format(System.Math.Round(0.0025 * System.Math.Round(CDbl(FreqText) / 0.0025, 0), 5), "###.00000")
 									Else
 										' With AnyFreq set, the finer 0.00025 step is used and no
 										' correction value is computed.
-										CurText.Text = Format(System.Math.Round(0.00025 * System.Math.Round(CDbl(Freq_Renamed) / 0.00025, 0), 5), "###.00000")
+										CurText.Text = Format(System.Math.Round(0.00025 * System.Math.Round(CDbl(FreqText) / 0.00025, 0), 5), "###.00000")
 									End If
 								Case "DTX-445-G", "DTX-445-O", "DR-445-O", "DR-445-G"
 									If AnyFreq = False Then
-										FreqVal = Val(Freq_Renamed) * 100000 + 75
+										FreqVal = Val(FreqText) * 100000 + 75
 										FreqCorrectLong = FreqVal \ 625
-										CurText.Text = Format(System.Math.Round(0.00625 * System.Math.Round(CDbl(Freq_Renamed) / 0.00625, 0), 5), "###.00000")
+										CurText.Text = Format(System.Math.Round(0.00625 * System.Math.Round(CDbl(FreqText) / 0.00625, 0), 5), "###.00000")
 									Else
-										CurText.Text = Format(System.Math.Round(0.00025 * System.Math.Round(CDbl(Freq_Renamed) / 0.00025, 0), 5), "###.00000")
+										CurText.Text = Format(System.Math.Round(0.00025 * System.Math.Round(CDbl(FreqText) / 0.00025, 0), 5), "###.00000")
 									End If
 							End Select
 						Case DTX142C
@@ -76,9 +76,9 @@ Partial Friend Class frmConvChnl
 								Case "DTX-142-G", "DTX-142-O", "DR-142-O", "DR-142-G"
 									' Radio type 22 only reformats the entry and does not snap it
 									' to a step.
-									CurText.Text = Format(CDbl(Freq_Renamed), "###.00000")
+									CurText.Text = Format(CDbl(FreqText), "###.00000")
 								Case "DTX-442-G", "DTX-442-O", "DR-442-O", "DR-442-G"
-									CurText.Text = Format(CDbl(Freq_Renamed), "###.00000")
+									CurText.Text = Format(CDbl(FreqText), "###.00000")
 							End Select
 					End Select
 					' Committed text becomes the value that a later non-numeric entry falls back
@@ -231,10 +231,9 @@ Partial Friend Class frmConvChnl
 	Public Function ConvfreqToValues(ByRef field As System.Windows.Forms.TextBox, ByRef TXorRX As Boolean) As Boolean
 		ConvfreqToValues = True
 		Dim MinDivisor, MaxDivisor As Integer
-		Dim IFx2, FFLO_Renamed, FFLO_IFpWx2, FDelta, Freq As Double
+		Dim IFx2, FFLO, FFLO_IFpWx2, FDelta, Freq As Double
 		Dim Wmult As Single
 		Dim IFUnits As Double
-		Dim RCD_Renamed As Double
 		Dim Clk As Double
 		Dim FDeltaAbs, FDeltaMin As Double
 		Dim FlagXTRA As Integer
@@ -243,7 +242,7 @@ Partial Friend Class frmConvChnl
 		
 		Freq = CDbl(field.Text)
 		
-		FFLO_Renamed = (CDbl(field.Text)) * 1000000
+		FFLO = (CDbl(field.Text)) * 1000000
 		' Band setup covers only Freq below 200 or above 350. Values from 200 to 350 leave the
 		' divider range, IFUnits and FFLO_IFpWx2 unset.
 		If Freq < 200 Then
@@ -265,10 +264,10 @@ Partial Friend Class frmConvChnl
 			IFUnits = 12500
 		End If
 		If Freq < 200 Then
-			FFLO_IFpWx2 = FFLO_Renamed + 43650000
+			FFLO_IFpWx2 = FFLO + 43650000
 		End If
 		If Freq > 350 Then
-			FFLO_IFpWx2 = FFLO_Renamed - 43650000
+			FFLO_IFpWx2 = FFLO - 43650000
 		End If
 		
 		Dim i, j As Double

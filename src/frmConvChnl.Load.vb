@@ -462,7 +462,7 @@ ErrorHandler:
 
 
 
-        Default_Renamed = False
+        UseDefaults = False
 
         txtRxFreq.Text = ""
         txtRxFreq.ForeColor = System.Drawing.Color.Black
@@ -484,7 +484,7 @@ ErrorHandler:
 
         ' The fields are blanked and recolored first, so whatever EditConvChnlData does not fill
         ' stays empty.
-        EditConvChnlData(Index, Default_Renamed)
+        EditConvChnlData(Index, UseDefaults)
 
 
     End Sub

@@ -60,7 +60,7 @@ Partial Friend Class frmConvChnl
     Dim SP As Short
     Dim loading As Boolean
     Dim SelectStr As String
-    Dim Default_Renamed As Boolean
+    Dim UseDefaults As Boolean
 
     ''' <summary>
     ''' Every control field stays Nothing until InitializeComponent runs, so nothing may use them
