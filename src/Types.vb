@@ -75,7 +75,6 @@ Module Types
     '                    Indata In Integer Value 
     Public Function freqToStr2(ByRef inFreq As Integer, ByRef channel As Int16, ByRef txboolf As Boolean) As String
         Dim freqD As Double
-        Dim freqsingle As Single
         Dim freqS As String
         freqToStr2 = ""
         If RadioType = DTX142 Then
@@ -233,8 +232,6 @@ Module Types
         ' Same as the RadioType 22 branch of freqToStr2, but for every RadioType, and it also
         ' covers DT- names and 145/445 models. A zero count gives the band base, not empty text.
         Dim freqD As Double
-        Dim freqtest As Integer
-        Dim roundfreqD As Double
         Dim freqS As String
         freqToStr4 = ""
         If inFreq < 0 Then
@@ -797,11 +794,8 @@ Module Types
         Dim FreqOffset As Single
         Dim freqBaseProg As Double
         Dim FreqIf As Double
-        Dim FreqBcdRef As Double
         Dim FreqCodeT As Double
-        Dim FreqOffsetInStr As Double
         Dim freqCorr As Double
-        Dim freqR As Double
         If inFreq < 0 Then
             freqToStr7 = ""
             Exit Function

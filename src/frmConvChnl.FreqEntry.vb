@@ -21,7 +21,6 @@ Partial Friend Class frmConvChnl
 				Next 
 				If IsNumeric(FreqText) Then
 					Dim FreqVal As Double
-					Dim FreqCorrect As Integer
 					Dim FreqCorrectLong As Long
 					Select Case RadioType
 						Case DTX142
@@ -231,12 +230,10 @@ Partial Friend Class frmConvChnl
 	Public Function ConvfreqToValues(ByRef field As System.Windows.Forms.TextBox, ByRef TXorRX As Boolean) As Boolean
 		ConvfreqToValues = True
 		Dim MinDivisor, MaxDivisor As Integer
-		Dim IFx2, FFLO, FFLO_IFpWx2, FDelta, Freq As Double
+		Dim FFLO, FFLO_IFpWx2, Freq As Double
 		Dim Wmult As Single
 		Dim IFUnits As Double
-		Dim Clk As Double
-		Dim FDeltaAbs, FDeltaMin As Double
-		Dim FlagXTRA As Integer
+		Dim FDeltaMin As Double
 		Dim FmaxCalc As Double
 		Dim RDSC As Double
 		
@@ -270,7 +267,7 @@ Partial Friend Class frmConvChnl
 			FFLO_IFpWx2 = FFLO - 43650000
 		End If
 		
-		Dim i, j As Double
+		Dim i As Double
 		Dim Q_LO As Double
 		Dim FD2, FD2abs, FDeltaMin2, Q_LO_BEST As Double
 		Dim BestDivisor, FD2rel As Double
@@ -304,7 +301,7 @@ Partial Friend Class frmConvChnl
 		
 		If Freq < 200 Then fmax = 5000
 		If Freq > 350 Then fmax = 12500
-		Dim FA, DeltaF As Double
+		Dim DeltaF As Double
 		' A zero best error gives Int(127.5) = 127. Wmult stays 0 at or below 126, so DeltaF is
 		' then 127 whatever the error.
 		DeltaF = Int(-127.5 * (Wmult) * FD2rel / fmax + 127.5)
